@@ -1,0 +1,62 @@
+Partial Class CtlExecTree
+    Inherits System.Windows.Forms.UserControl
+
+    Protected WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Protected WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Protected WithEvents mnu_pop As System.Windows.Forms.ContextMenuStrip
+    Protected WithEvents pop_apply_comp As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_base_feed As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_delete As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_edit As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_edit_faces As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_edit_name As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_edit_setup As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_edit_strl As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_enablemode As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_export As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_export_asis As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_export_delta As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_export_tobe As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_export_toolshape As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_fixture As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_fixture_mountref As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_fixture_shape As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_fixture_wkpcref As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_follow_strl As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_asis As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_csect As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_delta As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_measure As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_measureraw As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_tobe As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_toolparams As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_toolshape As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_workpieces As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_import_workstep As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_machparams As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_ncfuncs As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_optimize_feeds As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_properties As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_sep As System.Windows.Forms.ToolStripSeparator
+    Protected WithEvents pop_show_evaluated_faces As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_show_frame_evaluated_faces As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_show_frame_nominal_faces As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_show_nominal_faces As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_to_selective As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_to_workplan As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents pop_workpieceprops As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents scrollTimer As System.Windows.Forms.Timer
+    Protected WithEvents tb As System.Windows.Forms.ToolStrip
+    Protected WithEvents tb_container As System.Windows.Forms.ToolStripContainer
+    Protected WithEvents tb_delete As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_down As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_edit_setup As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents tb_editable As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_enable As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_new As System.Windows.Forms.ToolStripDropDownButton
+    Protected WithEvents tb_new_compws As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents tb_new_frame As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents tb_new_ncfunc As System.Windows.Forms.ToolStripMenuItem
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Protected WithEvents mnu_setup_placement_workpiece As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_setup_sheet As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_setup_sheet_save As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_setup_sheet_show As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_setup_startpoint As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_setup_wpprops As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_sim_backward As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_sim_forward As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_sim_start As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_simulate As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_tol As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_tol_apply_advice As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_tol_mkdatum As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_tol_mktex As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_tol_mktol As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_cross_section As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_ncfuncs As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_statusbar As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_toolbar As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_toolpos As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_zoomall As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_zoomin As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_zoomout As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents mnu_view_zoomtool As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents status As System.Windows.Forms.ToolStripStatusLabel
+    Protected WithEvents tb_help As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_movetool As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_new As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_open As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_orbit As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_pan As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_pickbody As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_pickedge As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_pickface As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_save As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_statusbar As System.Windows.Forms.StatusStrip
+    Protected WithEvents tb_view_csect As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_view_toolpos As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_zoomall As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_zoomin As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_zoomout As System.Windows.Forms.ToolStripButton
+    Protected WithEvents tb_zoomtool As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_viewmenu As System.Windows.Forms.ToolStripDropDownButton
+    Protected WithEvents tb_view_top As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents tb_view_bottom As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents tb_view_front As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents tb_view_back As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents tb_view_right As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tb_view_left As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Protected WithEvents tb_view_ortho As System.Windows.Forms.ToolStripMenuItem
+End Class
