@@ -87,7 +87,7 @@ Public Class ConnectCNCPlugin
 
     Public Shared Function GetProgramBlockType() As stepnc_plugin.BlockNumberType
         ' With no plugin, block numbers are treated as actual block numbers.
-        If ActivePluginObj Is Nothing Then Return stepnc_plugin.BlockNumberType.BlockActual
+        If ActivePluginObj Is Nothing Then Return stepnc_plugin.BlockNumberType.BlockCount
         Return ActivePluginObj.GetProgramBlockType()
     End Function
 

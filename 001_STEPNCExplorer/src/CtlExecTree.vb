@@ -52,6 +52,9 @@ Partial Public Class CtlExecTree
     ''' returns is whatever the sent message defines as its result.
     ''' </summary>
     Private Declare Ansi Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
+    Private Const WM_VSCROLL As Integer = &H115
+    Private Const SB_LINEUP As Integer = 0
+    Private Const SB_LINEDOWN As Integer = 1
 
     ''' <summary>
     ''' The WithEvents controls above stay Nothing until InitializeComponent creates them, so

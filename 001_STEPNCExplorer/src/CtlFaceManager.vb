@@ -75,12 +75,12 @@ Public Class CtlFaceManager
     ''' <summary>
     ''' idx is a raw list index. An index out of range returns 0 instead of throwing.
     ''' </summary>
-    Default Public ReadOnly Property ItemID(ByVal idx As Integer) As Long
+    Default Public ReadOnly Property Item(ByVal idx As Integer) As Long
         Get
             Try
-                ItemID = Utilities.EntityStringToNumber(lstFaces.Items(idx).Name)
+                Item = Utilities.EntityStringToNumber(lstFaces.Items(idx).Name)
             Catch
-                ItemID = 0
+                Item = 0
             End Try
         End Get
     End Property

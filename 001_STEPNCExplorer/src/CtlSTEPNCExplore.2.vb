@@ -34,7 +34,7 @@ Partial Public Class CtlSTEPNCExplore
             Else
                 timeMoveSim.Interval = 100
             End If
-            Me.ScreenCap.RecordFrame()
+            ScreenCap.RecordFrame()
             timeMoveSim.Enabled = True
         Else
             'determine the scale factor for the time interval of the simulation
@@ -44,7 +44,7 @@ Partial Public Class CtlSTEPNCExplore
             ' (8 - 5) * 5 = 15 extra moves. At or below the midpoint nFactor is zero or negative,
             ' so the loop adds nothing and only the timer interval slows the animation.
             ok = ctlView.MoveToolFwd
-            Me.ScreenCap.RecordFrame()
+            ScreenCap.RecordFrame()
             'move ahead a number of frames depending on scale
             While ok And (nFactor > 0)
                 ok = ctlView.MoveToolFwd
@@ -898,5 +898,76 @@ Partial Public Class CtlSTEPNCExplore
         End If
     End Sub
 
+    Public Function MoveSimRunning() As Boolean
+        Return bRun
+    End Function
 
+    Public Sub DoMoveSim(ByVal start As Boolean)
+        bRun = start And HasData
+        timeMoveSim.Enabled = bRun
+        RefreshRunControls()
+    End Sub
+
+    Public Sub MoveSimFwd()
+        DoMoveSim(False)
+        If treeWorkplans.NextWorkingstep() Then RaiseEvent PositionChanged(Me)
+    End Sub
+
+    Public Sub MoveSimBkwd()
+        DoMoveSim(False)
+        If treeWorkplans.PrevWorkingstep() Then RaiseEvent PositionChanged(Me)
+    End Sub
+
+    Public Sub RefreshRunControls()
+        cmd_play.Enabled = HasData
+        cmd_fwd.Enabled = HasData And Not bRun
+        cmd_rev.Enabled = HasData And Not bRun
+        If bRun Then
+            cmd_play.Image = If(ScreenCap.Recording, My.Resources.button_stop_record, My.Resources.button_stop)
+        ElseIf HasData Then
+            cmd_play.Image = If(ScreenCap.Recording, My.Resources.button_go_record, My.Resources.button_go)
+        Else
+            cmd_play.Image = My.Resources.button_go_disable
+        End If
+        cmd_fwd.Image = If(cmd_fwd.Enabled, My.Resources.button_fwd, My.Resources.button_fwd_disable)
+        cmd_rev.Image = If(cmd_rev.Enabled, My.Resources.button_rev, My.Resources.button_rev_disable)
+    End Sub
+
+    ''' <summary>
+    ''' The sweep needs the in-process shell: it is switched on, from the first workingstep's
+    ''' as-is workpiece, before the first sweep. Returns whether the shell is shown.
+    ''' </summary>
+    Public Function ForceSimShell() As Boolean
+        If Not ctlView.DisplayInProcessShell Then
+            ForceRenderRawpiece()
+            ctlView.DisplayInProcessShell = True
+            ctlView.InProcessInit()
+        End If
+        Return ctlView.DisplayInProcessShell
+    End Function
+
+    Private Sub cmd_play_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd_play.Click
+        DoMoveSim(Not bRun)
+    End Sub
+
+    Private Sub cmd_fwd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd_fwd.Click
+        MoveSimFwd()
+    End Sub
+
+    Private Sub cmd_rev_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd_rev.Click
+        MoveSimBkwd()
+    End Sub
+
+    Public Sub TreeExecPlacementChanged(ByVal nId As Long)
+        treeWorkplans.SetupPlacementChanged(nId)
+    End Sub
+
+    ''' <summary>
+    ''' After each load the annotations, construction planes and toolpaths follow their check
+    ''' boxes again.
+    ''' </summary>
+    Private Sub LoadExtraGeometry()
+        RefreshAnnotationDisplay()
+        ctlView.DisplayToolpaths(chkToolpath.Checked)
+    End Sub
 End Class

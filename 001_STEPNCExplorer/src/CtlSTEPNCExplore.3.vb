@@ -358,4 +358,115 @@ Partial Public Class CtlSTEPNCExplore
     Private Sub chkToolpath_CheckedChanged(sender As Object, e As System.EventArgs) Handles chkToolpath.CheckedChanged
         ctlView.DisplayToolpaths(chkToolpath.Checked)
     End Sub
+
+#Region " Import and Export "
+    ''' <summary>
+    ''' Reads a shape file into the design as the given role of an executable or a tool: "asis",
+    ''' "tobe", "delta", "fixture", "measure", "measure_raw" or "tool". A cancelled dialog leaves
+    ''' the design as it was.
+    ''' </summary>
+    Private Sub ImportShape(ByVal nId As Long, ByVal strRole As String, ByVal strTitle As String)
+        If oStp Is Nothing OrElse Not oStp.HasData() OrElse nId = 0 Then Return
+        Dim filename As String = String.Empty
+        If Not Utilities.GetOpenFile(filename, "step", strTitle) Then Return
+        Main.Refresh()
+        oStp.NotifyGeometryChanging(Me)
+        oStp.oApt.ImportWorkpiece(nId, filename, strRole)
+        oStp.NotifyCompleteReload(Me, True, True)
+    End Sub
+
+    Private Sub ExportShape(ByVal nWP As Long, ByVal strTitle As String)
+        If oStp Is Nothing OrElse Not oStp.HasData() OrElse nWP = 0 Then Return
+        Dim dlg As New SaveFileDialog
+        Utilities.ConfigSave(dlg, "step", strTitle)
+        dlg.FileName = oStp.oFind.GetWorkpieceName(nWP)
+        If dlg.ShowDialog() = DialogResult.OK Then
+            oStp.oApt.ExportWorkpiece(nWP, dlg.FileName)
+        End If
+        dlg.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Brings the named part of the design that the executable's STRL link points to.
+    ''' </summary>
+    Private Sub ImportFromSTRL(ByVal nId As Long, ByVal strRole As String)
+        If oStp Is Nothing OrElse Not oStp.HasData() Then Return
+        If Not oStp.oApt.SetNameHasSTRL(nId) Then
+            MessageBox.Show("No STRL link to import from", "Import from STRL", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+        oStp.NotifyGeometryChanging(Me)
+        If oStp.oApt.ImportUsingSTRL(nId, strRole) = 0 Then
+            MessageBox.Show("Problems following STRL Link", "Import from STRL", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+        oStp.NotifyCompleteReload(Me, True, True)
+    End Sub
+
+    Public Sub ImportAsIsForExec(ByVal nId As Long)
+        ImportShape(nId, "asis", "Import As-Is Workpiece")
+    End Sub
+
+    Public Sub ImportToBeForExec(ByVal nId As Long)
+        ImportShape(nId, "tobe", "Import To-Be Workpiece")
+    End Sub
+
+    Public Sub ImportDeltaForExec(ByVal nId As Long)
+        ImportShape(nId, "delta", "Import Delta Workpiece")
+    End Sub
+
+    Public Sub ImportFixtureForExec(ByVal nId As Long)
+        ImportShape(nId, "fixture", "Import Fixture")
+    End Sub
+
+    Public Sub ImportMeasureForExec(ByVal nId As Long)
+        ImportShape(nId, "measure", "Import Measured Geometry")
+    End Sub
+
+    Public Sub ImportMeasureRawForExec(ByVal nId As Long)
+        ImportShape(nId, "measure_raw", "Import Raw Measured Geometry")
+    End Sub
+
+    Public Sub ImportShapeForTool(ByVal nId As Long)
+        ImportShape(nId, "tool", "Import Tool Shape")
+    End Sub
+
+    Public Sub GenerateShapeForTool(ByVal nId As Long)
+        If oStp Is Nothing OrElse Not oStp.HasData() OrElse nId = 0 Then Return
+        oStp.NotifyGeometryChanging(Me)
+        oStp.oApt.GenerateToolShape(nId)
+        oStp.NotifyCompleteReload(Me, True, True)
+    End Sub
+
+    Public Sub ExportAsIsForExec(ByVal nId As Long)
+        ExportShape(oStp.oFind.GetExecutableWorkpieceAsIs(nId), "Save As-Is Workpiece as STEP File")
+    End Sub
+
+    Public Sub ExportToBeForExec(ByVal nId As Long)
+        ExportShape(oStp.oFind.GetExecutableWorkpieceToBe(nId), "Save To-Be Workpiece as STEP File")
+    End Sub
+
+    Public Sub ExportDeltaForExec(ByVal nId As Long)
+        ExportShape(oStp.oFind.GetExecutableWorkpieceRemoval(nId), "Save Delta Workpiece as STEP File")
+    End Sub
+
+    Public Sub ExportFixtureForExec(ByVal nId As Long)
+        ExportShape(oStp.oApt.GetExecutableWorkpieceFixture(nId), "Save Fixture as STEP File")
+    End Sub
+
+    Public Sub ExportShapeForTool(ByVal nId As Long)
+        ExportShape(oStp.oFind.GetToolProductID(nId), "Save Tool Shape as STEP File")
+    End Sub
+
+    Public Sub ImportWorkpieceFromSTRL(ByVal nId As Long)
+        ImportFromSTRL(nId, "workpiece")
+    End Sub
+
+    Public Sub ImportWorkstepFromSTRL(ByVal nId As Long)
+        ImportFromSTRL(nId, "workingstep")
+    End Sub
+
+    Public Sub ImportToolParamsFromSTRL(ByVal nId As Long)
+        ImportFromSTRL(nId, "tool")
+    End Sub
+#End Region
 End Class

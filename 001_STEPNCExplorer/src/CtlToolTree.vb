@@ -12,6 +12,24 @@ Option Explicit On
 Public Class CtlToolTree
     Inherits System.Windows.Forms.UserControl
 
+    ' Image indices of the tool tree's nodes in the shared Icons list.
+    Private Enum Icon
+        Grey = Icons.IDX_PROPERTY
+        HomeFolderClosed = Icons.IDX_FOLDER_CLOSED
+        HomeFolderOpen = Icons.IDX_FOLDER_OPEN
+        ToolBlocks = Icons.IDX_TOOL
+        WorkpieceTree = Icons.IDX_WORKPIECE
+        NCFunc = Icons.IDX_WS_MILL
+        DrillFunc = Icons.IDX_WS_DRILL
+    End Enum
+
+    Private Enum ToolPropIcon
+        Grey = Icons.IDX_PROPERTY
+        Red = Icons.IDX_PROPERTY_RED
+        Yellow = Icons.IDX_PROPERTY_YELLOW
+        Green = Icons.IDX_PROPERTY_GREEN
+    End Enum
+
     Public ShowNCFuncs As Boolean
 
     Public Event SelectNone(ByVal sender As Object)

@@ -171,7 +171,7 @@ Friend Class DlgMakeProbe
         ' The probe tool shape is loaded only when none is defined yet and the file exists beside
         ' the application.
         If (oStp.oApt.GetToolShapeID("probe") = 0) Then
-            If File.Exists(My.Application.Info.DirectoryPath + "/tools/probe.stp") Then
+            If System.IO.File.Exists(My.Application.Info.DirectoryPath + "/tools/probe.stp") Then
                 oStp.oApt.ToolGeometry(My.Application.Info.DirectoryPath + "/tools/probe.stp", "probe")
             End If
         End If

@@ -242,4 +242,14 @@ Friend Module Icons
 	Public Const IDX_WS_COMPENSATE As Short = 55
 	Public Const IDX_WS_COMPENSATE_OFF As Short = 56
 
+	' Names used by the part tree and the probe details for the images above.
+	Public Const ICON_PART As Short = IDX_WORKPIECE
+	Public Const ICON_CATEGORY As Short = IDX_FOLDER_CLOSED
+	Public Const ICON_CATEGORY_OPEN As Short = IDX_FOLDER_OPEN
+	Public Const ICON_DATUM As Short = IDX_DATUM
+	Public Const ICON_DATUMTARGET As Short = IDX_DATUM_TARGET
+	Public Const ICON_CALLOUT As Short = IDX_REGION
+	Public Const ICON_TOOL As Short = IDX_TOOL
+	Public Const TYPE_WORKING_STEP As Short = IDX_WS_MILL
+
 End Module

@@ -169,10 +169,10 @@ Partial Public Class Main
     End Sub
 
     Private Sub SetupSheetShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_setup_sheet_show.Click
-        Dim setupfile As String = Path.GetTempFileName()
         If ctlExplore.HasData = False Then
             Return
         End If
+        Dim setupfile As String = Path.GetTempFileName()
         ' The wait cursor is set and the form repainted before the blocking write, so the closed
         ' menu and the cursor are drawn first.
         Cursor = Cursors.WaitCursor

@@ -29,9 +29,9 @@ Partial Public Class Main
     ''' <summary>
     ''' Qualified the same way as NavStrip, so it is the same ToolStripEx type as ToolStrip1.
     ''' </summary>
-    Friend WithEvents CNCStrip As STEPCommon.ToolStripEx
+    Friend WithEvents CNCStrip As STEPNCExplorer.ToolStripEx
     Friend WithEvents tbcnc_track As System.Windows.Forms.ToolStripButton
-    Friend WithEvents tbcnc_url As STEPCommon.ToolStripSpringTextBox
+    Friend WithEvents tbcnc_url As STEPNCExplorer.ToolStripSpringTextBox
     Friend WithEvents tbcnc_status As System.Windows.Forms.ToolStripLabel
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
     Friend WithEvents tbcnc_sim As System.Windows.Forms.ToolStripButton
@@ -69,4 +69,168 @@ Partial Public Class Main
     ''' </summary>
     Private tbcnc_dlginfo As DlgMTInfo
 
+    ''' <summary>
+    ''' No key call decides the edition, so this build is not the Personal Edition. Shared, since
+    ''' the splash reads it on its own thread.
+    ''' </summary>
+    Public Shared ReadOnly IsPersonalEdition As Boolean = False
+
+    Friend ReadOnly Property FeedPalette() As PalFeeds
+        Get
+            If oFeeds Is Nothing OrElse oFeeds.IsDisposed Then oFeeds = New PalFeeds
+            Return oFeeds
+        End Get
+    End Property
+
+    Friend ReadOnly Property PositionPalette() As PalPosition
+        Get
+            If oPosition Is Nothing OrElse oPosition.IsDisposed Then oPosition = New PalPosition
+            Return oPosition
+        End Get
+    End Property
+
+    Friend ReadOnly Property CrossSectionPalette() As PalCrossSect
+        Get
+            If oCSect Is Nothing OrElse oCSect.IsDisposed Then oCSect = New PalCrossSect
+            Return oCSect
+        End Get
+    End Property
+
+    Friend ReadOnly Property ExecPropsPalette() As PalExecProps
+        Get
+            If oExecProps Is Nothing OrElse oExecProps.IsDisposed Then oExecProps = New PalExecProps
+            Return oExecProps
+        End Get
+    End Property
+
+    Friend ReadOnly Property LorvelioPalette() As PalLorvelio
+        Get
+            If oLorvelio Is Nothing OrElse oLorvelio.IsDisposed Then oLorvelio = New PalLorvelio
+            Return oLorvelio
+        End Get
+    End Property
+
+    Friend ReadOnly Property CNCPluginPalette() As PalCNCPlugin
+        Get
+            If oCNCpal Is Nothing OrElse oCNCpal.IsDisposed Then oCNCpal = New PalCNCPlugin
+            Return oCNCpal
+        End Get
+    End Property
+
+    Public Sub DoStatus(ByVal strmsg As String)
+        status.Text = strmsg
+        tb_statusbar.Refresh()
+    End Sub
+
+    Public Sub DoTitle(ByVal strName As String)
+        If strName = "" Then
+            Text = "STEP-NC Machine"
+        Else
+            Text = strName & " - STEP-NC Machine"
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Repaints the strips and menus so their Paint handlers set the checks again.
+    ''' </summary>
+    Friend Sub RefreshToolbar()
+        ToolStrip1.Invalidate()
+        MenuStrip1.Invalidate()
+        CNCStrip.Invalidate()
+    End Sub
+
+    Private Sub Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ctlExplore.StatusLabel = status
+        ctlExplore.Initialize()
+        ctlExplore.DoDefaultCursor()
+        ctlExplore.ViewCtl.Wireframe = UserSettings.QueryBoolean("Settings", "Wireframe", False)
+        ctlExplore.ViewCtl.SetMachineMode(UserSettings.QueryString("Settings", "Motion Mode", "default"))
+        If UserSettings.QueryDword("Movie Capture", "View", 1) = 0 Then
+            ScreenCap.TargetControl(ctlExplore.ViewCtl)
+        Else
+            ScreenCap.TargetControl(Me)
+        End If
+        tbcnc_initialize()
+        If FeedPalette.WasVisible(False) Then FeedPalette.ShowPalette(ctlExplore)
+        If PositionPalette.WasVisible(False) Then PositionPalette.ShowPalette(ctlExplore)
+        If CrossSectionPalette.WasVisible(False) Then CrossSectionPalette.ShowPalette(ctlExplore)
+        If ExecPropsPalette.WasVisible(False) Then ExecPropsPalette.ShowPalette(ctlExplore)
+        DoTitle("")
+    End Sub
+
+    Private Sub Main_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        If Not ctlExplore.Data.oSys.GetKeyPresent() AndAlso DlgFreeNotice.ShowAtStartup() Then
+            DlgFreeNotice.ShowDialog(Me)
+        End If
+    End Sub
+
+    Private Sub Main_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If ctlExplore.PromptToSaveChanges() = DialogResult.Cancel Then
+            e.Cancel = True
+            Return
+        End If
+        ctlExplore.DoMoveSim(False)
+    End Sub
+
+    Public Sub OpenFile(ByVal strFile As String)
+        ctlExplore.OpenStpFile(strFile)
+        DoTitle(System.IO.Path.GetFileNameWithoutExtension(ctlExplore.Data.strFileName))
+    End Sub
+
+    Public Sub OpenSampleFiles()
+        Utilities.ConfigOpen(dlgOpen, "stepnc", "Open Sample File")
+        dlgOpen.InitialDirectory = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "samples")
+        If dlgOpen.ShowDialog(Me) = DialogResult.OK Then OpenFile(dlgOpen.FileName)
+    End Sub
+
+    Private Sub FileNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_new.Click, tb_new.Click
+        ctlExplore.NewProject()
+        DoTitle(ctlExplore.Data.strFileName)
+    End Sub
+
+    Private Sub FileOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_open.Click, tb_open.Click
+        Utilities.ConfigOpen(dlgOpen, "stepnc")
+        If dlgOpen.ShowDialog(Me) = DialogResult.OK Then OpenFile(dlgOpen.FileName)
+    End Sub
+
+    Private Sub FileSamples_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_samples.Click, mnu_help_samples.Click
+        OpenSampleFiles()
+    End Sub
+
+    Private Sub FileSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_save.Click, tb_save.Click
+        If ctlExplore.Data.IsNewProject() Then
+            FileSaveAs_Click(sender, e)
+        Else
+            ctlExplore.Data.Save()
+        End If
+    End Sub
+
+    Private Sub FileSaveAs_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_saveas.Click
+        If Not ctlExplore.HasData Then Return
+        Utilities.ConfigSave(dlgSave, "stepnc")
+        dlgSave.FileName = System.IO.Path.GetFileName(ctlExplore.Data.strFileName)
+        If dlgSave.ShowDialog(Me) <> DialogResult.OK Then Return
+        ctlExplore.Data.strFileName = dlgSave.FileName
+        ctlExplore.Data.Save()
+        DoTitle(System.IO.Path.GetFileNameWithoutExtension(dlgSave.FileName))
+    End Sub
+
+    Private Sub FileRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshToolStripMenuItem.Click
+        ctlExplore.OpenRefresh()
+    End Sub
+
+    Private Sub FileExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_exit.Click
+        Close()
+    End Sub
+
+    Private Sub FileSaveSTRL_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_savestrl.Click
+        Dim exec As Long, t, x, y, z, i, j, k, feed, rate, spindle As Double
+        ctlExplore.ViewCtl.GetCurrentPos(exec, t, x, y, z, i, j, k, feed, rate, spindle)
+        ctlExplore.Data.SaveSTRL(ctlExplore.GetWorkplanForExec(exec), exec, ctlExplore.ViewCtl.GetCurrentToolpath(), t)
+    End Sub
+
+    Private Sub FileCopySTRL_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_copystrl.Click
+        Dim strl As String = ctlExplore.STRLCaptureAsText()
+        If strl.Length > 0 Then Clipboard.SetText(strl)
+    End Sub
 End Class

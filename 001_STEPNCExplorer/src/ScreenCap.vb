@@ -70,7 +70,7 @@ Module ScreenCap
             ' control once, in CapInitialize.
             g.CopyFromScreen(m_capctl.Location, Point.Empty, m_capctl.Size, CopyPixelOperation.SourceCopy)
         Else
-            g.CopyFromScreen(m_capctl.PointToScreen(m_capctl.Location), Point.Empty, m_capctl.Size, CopyPixelOperation.SourceCopy)
+            g.CopyFromScreen(m_capctl.PointToScreen(Point.Empty), Point.Empty, m_capctl.Size, CopyPixelOperation.SourceCopy)
         End If
         g.Dispose()
     End Sub

@@ -11,8 +11,9 @@ Public Class ToolStripSpringTextBox : Inherits ToolStripTextBox
 
   Public Overrides Function GetPreferredSize(ByVal constrainingSize As System.Drawing.Size) As System.Drawing.Size
 
-    ' On the overflow menu or a vertical strip there is no free width to fill.
-    If (Me.IsOnOverflow Or Me.Owner.Orientation = Orientation.Vertical) Then
+    ' On the overflow menu, a vertical strip or a strip that does not stretch there is no free
+    ' width to fill.
+    If (Me.IsOnOverflow Or Me.Owner.Orientation = Orientation.Vertical Or Not Me.Owner.Stretch) Then
       Return Me.DefaultSize
     End If
 

@@ -199,11 +199,11 @@ Public Class TrackMTRemote
             ' Block numbers are either executable block numbers or N-values of the program lines.
             ' Each kind uses its own lookup.
             Select Case cnclink.GetProgramBlockType()
-                Case BlockNumberType.BlockNumberExecutable
+                Case BlockNumberType.BlockCount
                     exeid = oStp.oApt.GetCNCexportExecForBlock(blk)
                     tpid = oStp.oApt.GetCNCexportToolpathForBlock(blk)
                     tpt = oStp.oApt.GetCNCexportToolpathParamForBlock(blk)
-                Case BlockNumberType.BlockNumberNCProgramLine
+                Case BlockNumberType.NLabel
                     exeid = oStp.oApt.GetCNCexportExecForBlockNval(blk)
                     tpid = oStp.oApt.GetCNCexportToolpathForBlockNval(blk)
                     tpt = oStp.oApt.GetCNCexportToolpathParamForBlockNval(blk)

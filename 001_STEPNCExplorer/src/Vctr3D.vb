@@ -29,8 +29,8 @@ Public Class Vctr3D
             Return v(0)
         End Get
         Set(ByVal value As Double)
-            RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("BoundX"))
             v(0) = value
+            RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("BoundX"))
         End Set
     End Property
     Public Property BoundY() As Double
@@ -38,8 +38,8 @@ Public Class Vctr3D
             Return v(1)
         End Get
         Set(ByVal value As Double)
-            RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("BoundY"))
             v(1) = value
+            RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("BoundY"))
         End Set
     End Property
     Public Property BoundZ() As Double
@@ -47,8 +47,8 @@ Public Class Vctr3D
             Return v(2)
         End Get
         Set(ByVal value As Double)
-            RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("BoundZ"))
             v(2) = value
+            RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("BoundZ"))
         End Set
     End Property
     ''' <summary>

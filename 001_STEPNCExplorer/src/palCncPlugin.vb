@@ -147,11 +147,11 @@ Public Class PalCNCPlugin
         ' position types e stays zero and units come from the main workplan.
         If IsSTEPNCPosition() Then  'convert block number to STEP-NC executable and toolpath id and param
             Select Case GetProgramBlockType()
-                Case BlockNumberType.blk_num_execution
+                Case BlockNumberType.BlockCount
                     e = oStp.oApt.GetCNCexportExecForBlock(blk)
                     Wp = oStp.oApt.GetCNCexportToolpathForBlock(blk)
                     tp = oStp.oApt.GetCNCexportToolpathParamForBlock(blk)
-                Case BlockNumberType.blk_num_sequential
+                Case BlockNumberType.NLabel
                     e = oStp.oApt.GetCNCexportExecForBlockNval(blk)
                     Wp = oStp.oApt.GetCNCexportToolpathForBlockNval(blk)
                     tp = oStp.oApt.GetCNCexportToolpathParamForBlockNval(blk)
@@ -300,7 +300,7 @@ Public Class PalCNCPlugin
 
         ' Sequential block numbers are resolved through the Nval lookups in GotoBlockAndPoint, so
         ' the export is told to write block numbers.
-        If GetProgramBlockType() = BlockNumberType.blk_num_sequential Then
+        If GetProgramBlockType() = BlockNumberType.NLabel Then
             exp.UseBlkNums = True
         End If
 

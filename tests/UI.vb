@@ -1,0 +1,61 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one UI thread for the whole run, as the program runs on its own: the
+''' default form instances (My.Forms.Main, that the program's code reaches as Main) belong to it.
+''' </summary>
+Module UI
+    Private ReadOnly queue As New BlockingCollection(Of Action)
+    Private thread As Thread
+
+    Public Sub Run(ByVal work As Action)
+        If thread Is Nothing Then
+            thread = New Thread(AddressOf Loop_) With {.IsBackground = True}
+            thread.SetApartmentState(ApartmentState.STA)
+            thread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim()
+            queue.Add(Sub()
+                          Try
+                              work()
+                          Catch ex As Exception
+                              failure = ex
+                          End Try
+                          done.Set()
+                      End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub Loop_()
+        For Each a As Action In queue.GetConsumingEnumerable()
+            a()
+            Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The program's main window, started as the program starts it: created, shown (Load runs),
+    ''' with no startup notice.
+    ''' </summary>
+    Public Function MainForm() As STEPNCExplorer.Main
+        Dim m As STEPNCExplorer.Main = STEPNCExplorer.My.MyProject.Forms.Main
+        If Not m.Visible Then
+            UserSettings.SaveBoolean("Free Version", "Show Startup Notice", False)
+            m.Show()
+            Application.DoEvents()
+        End If
+        Return m
+    End Function
+
+    ''' <summary>
+    ''' Calls a Private handler of a form or control, as the user's click would.
+    ''' </summary>
+    Public Sub Click(ByVal target As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing)
+        Dim mi = target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+        mi.Invoke(target, New Object() {sender, EventArgs.Empty})
+    End Sub
+End Module
