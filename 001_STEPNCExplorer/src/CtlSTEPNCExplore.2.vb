@@ -904,6 +904,10 @@ Partial Public Class CtlSTEPNCExplore
 
     Public Sub DoMoveSim(ByVal start As Boolean)
         bRun = start And HasData
+        If bRun Then
+            If treeWorkplans.SelectedExec() = 0 Then treeWorkplans.OpenFirstSignificantWorkingstep()
+            SetSimTimerFromSlider()
+        End If
         timeMoveSim.Enabled = bRun
         RefreshRunControls()
     End Sub
@@ -920,6 +924,7 @@ Partial Public Class CtlSTEPNCExplore
 
     Public Sub RefreshRunControls()
         cmd_play.Enabled = HasData
+        slideSpeed.Enabled = HasData
         cmd_fwd.Enabled = HasData And Not bRun
         cmd_rev.Enabled = HasData And Not bRun
         If bRun Then

@@ -469,4 +469,151 @@ Partial Public Class CtlSTEPNCExplore
         ImportFromSTRL(nId, "tool")
     End Sub
 #End Region
+
+#Region " Tree Events "
+    ''' <summary>
+    ''' Shows the "for WS" tabs after the Model tab, and the Probing tab, as the tree asks.
+    ''' </summary>
+    Private Sub ShowTabs(ByVal bForWS As Boolean, ByVal bProbe As Boolean)
+        Dim idx As Integer = 1
+        SetTabVisible(tabTools, bForWS)
+        SetTabVisible(tabFeature, bForWS)
+        SetTabVisible(tabTols, bForWS)
+        SetTabVisible(tabProbe, bProbe)
+        AddTabIfAbsent(tabTools, idx)
+        AddTabIfAbsent(tabFeature, idx)
+        AddTabIfAbsent(tabTols, idx)
+        AddTabIfAbsent(tabProbe, idx)
+    End Sub
+
+    Private Function IsProbing(ByVal nId As Long) As Boolean
+        Return oStp.oFind.GetExecutableType(nId) = "WORKPIECE_PROBING"
+    End Function
+
+    Private Sub ShowExec(ByVal nId As Long)
+        ShowToolpathsForExec(nId)
+        RefreshWorkpiecesForExec(nId)
+        RefreshFaceForExec(nId)
+    End Sub
+
+    Private Sub treeWorkplans_SelectExec(ByVal sender As Object, ByVal id As Long) Handles treeWorkplans.SelectExec
+        ShowExec(id)
+        ShowTabs(True, IsProbing(id))
+    End Sub
+
+    Private Sub treeWorkplans_SelectNone(ByVal sender As Object) Handles treeWorkplans.SelectNone, treeWorkplans.SelectProject
+        ShowExec(0)
+    End Sub
+
+    Private Sub treeWorkplans_DeleteRefresh(ByVal sender As Object) Handles treeWorkplans.DeleteRefresh
+        ctlView.InvalidateToolpaths()
+        ShowToolpathsForExec(treeWorkplans.SelectedExec())
+        RefreshRunControls()
+    End Sub
+
+    Private Sub treeWorkplans_ShowingTree(ByVal sender As Object) Handles treeWorkplans.ShowingTree
+        ShowTabs(True, IsProbing(treeWorkplans.SelectedExec()))
+    End Sub
+
+    Private Sub treePartProp_SelectTolerance(ByVal sender As Object, ByVal id As Long) Handles treePartProp.SelectTolerance
+        RefreshWorkpiecesForTolerance(id)
+        RefreshFaceForTolerance(id)
+        ShowToolpathsForExec(0)
+    End Sub
+
+    Private Sub treePartProp_SelectCallout(ByVal sender As Object, ByVal id As Long) Handles treePartProp.SelectCallout
+        RefreshFaceForCallout(id)
+    End Sub
+
+    Private Sub treePartProp_SelectDatum(ByVal sender As Object, ByVal id As Long) Handles treePartProp.SelectDatum
+        ' The "Part Datums" category raises 0: all datums are shown on the parts already shown.
+        If id <> 0 Then RefreshWorkpiecesForDatum(id)
+        RefreshFaceForDatum(id)
+    End Sub
+
+    Private Sub treePartProp_SelectDatumTarget(ByVal sender As Object, ByVal id As Long) Handles treePartProp.SelectDatumTarget
+        ctlView.ClearSelection()
+        ctlView.AddToSelection(id)
+        ctlView.DisplayInstance(id, True)
+    End Sub
+
+    Private Sub treePartProp_SelectTool(ByVal sender As Object, ByVal id As Long) Handles treePartProp.SelectTool
+        ShowToolpathsForToolAndTolerance(id, treePartProp.SelectedTolerance())
+        RefreshFaceForToleranceAndTool(treePartProp.SelectedTolerance(), id)
+    End Sub
+
+    Private Sub treePartProp_SelectPart(ByVal sender As Object, ByVal id As Long) Handles treePartProp.SelectPart
+        HideAllWorkpieces()
+        nWP_other = id
+        DisplayWorkpiece(id, True, False)
+        ResetWorkpieceFaces()
+    End Sub
+
+    Private Sub treePartProp_SelectNone(ByVal sender As Object) Handles treePartProp.SelectNone, treePartProp.SelectCategory
+        RefreshFaceForTolerance(0)
+    End Sub
+
+    Private Sub treePartProp_ShowingTree(ByVal sender As Object) Handles treePartProp.ShowingTree
+        ShowTabs(False, False)
+        ctlView.HideToolpaths()
+    End Sub
+
+    Private Sub treeToolProp_SelectCategory(ByVal sender As Object) Handles treeToolProp.SelectCategory, treeToolProp.SelectOther
+        Dim nTool As Long = treeToolProp.SelectedTool()
+        ShowToolpathsForTool(nTool)
+        RefreshFaceForTool(nTool)
+    End Sub
+
+    Private Sub treeToolProp_SelectTolerance(ByVal sender As Object, ByVal id As Long) Handles treeToolProp.SelectTolerance
+        ShowToolpathsForToolAndTolerance(treeToolProp.SelectedTool(), id)
+        RefreshFaceForToleranceAndTool(id, treeToolProp.SelectedTool())
+    End Sub
+
+    Private Sub treeToolProp_SelectExec(ByVal sender As Object, ByVal id As Long) Handles treeToolProp.SelectExec, treeFeatureProp.SelectExec
+        ShowExec(id)
+    End Sub
+
+    Private Sub treeToolProp_SelectNone(ByVal sender As Object) Handles treeToolProp.SelectNone
+        ShowToolpathsForExec(0)
+        ResetWorkpieceFaces()
+    End Sub
+
+    Private Sub treeToolProp_ShowingTree(ByVal sender As Object) Handles treeToolProp.ShowingTree, treeFeatureProp.ShowingTree
+        ShowTabs(True, False)
+    End Sub
+
+    Private Sub treeFeatureProp_SelectFeature(ByVal sender As Object, ByVal id As Long) Handles treeFeatureProp.SelectFeature
+        RefreshWorkpiecesForFeature(id)
+        RefreshFaceForFeature(id)
+    End Sub
+
+    Private Sub treeFeatureProp_SelectCategory(ByVal sender As Object) Handles treeFeatureProp.SelectCategory
+        treeFeatureProp_SelectFeature(sender, treeFeatureProp.SelectedFeature())
+    End Sub
+
+    Private Sub treeFeatureProp_SelectTolerance(ByVal sender As Object, ByVal id As Long) Handles treeFeatureProp.SelectTolerance
+        RefreshWorkpiecesForTolerance(id)
+        RefreshFaceForTolerance(id)
+    End Sub
+
+    Private Sub treeFeatureProp_SelectTool(ByVal sender As Object, ByVal id As Long) Handles treeFeatureProp.SelectTool
+        ShowToolpathsForTool(id)
+        RefreshFaceForTool(id)
+    End Sub
+
+    Private Sub treeFeatureProp_SelectNone(ByVal sender As Object) Handles treeFeatureProp.SelectNone
+        RefreshWorkpiecesForFeature(0)
+        ResetWorkpieceFaces()
+    End Sub
+
+    Private Sub chkSim_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSim.CheckStateChanged
+        If chkSim.CheckState = CheckState.Indeterminate Then Return
+        If chkSim.Checked Then
+            ForceSimShell()
+        Else
+            ctlView.DisplayInProcessShell = False
+        End If
+        SetSimTimerFromSlider()
+    End Sub
+#End Region
 End Class

@@ -349,22 +349,22 @@ Partial Public Class Main
         ctlExplore.DoDefaultCursor()
     End Sub
 
-    Private Sub mnu_sim_transparent_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub mnu_sim_transparent_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_sim_transparent.Paint
         CType(sender, System.Windows.Forms.ToolStripMenuItem).Checked = ctlExplore.ViewCtl.TransparentInProcessShell
     End Sub
 
-    Private Sub mnu_sim_transparent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnu_sim_transparent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_sim_transparent.Click
         ctlExplore.ViewCtl.TransparentInProcessShell = Not ctlExplore.ViewCtl.TransparentInProcessShell
     End Sub
 
-    Private Sub ResetProcessVolumeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetProcessVolumeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_sim_reset_volume.Click
         ' Display is switched on before reinitialising, so the reset volume is visible even if it
         ' was hidden.
         ctlExplore.ViewCtl.DisplayInProcessShell = True
         ctlExplore.ViewCtl.InProcessInit()
     End Sub
 
-    Private Sub WriteIntersectionLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WriteIntersectionLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteIntersectionLogToolStripMenuItem.Click
         ctlExplore.ViewCtl.InProcessDump()
     End Sub
 
@@ -378,13 +378,13 @@ Partial Public Class Main
         ctlExplore.DoDefaultCursor()
     End Sub
 
-    Private Sub IntersectCurrentPathToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub IntersectCurrentPathToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_sim_isectpath.Click
         ctlExplore.DoWaitCursor()
         ctlExplore.ViewCtl.InProcessSweep()
         ctlExplore.DoDefaultCursor()
     End Sub
 
-    Private Sub SaveProcessVolumeAsAP242ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveProcessVolumeAsAP242ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_sim_save_242.Click
         Dim ofbpath As String
         ' The suggested name is the loaded file's base name plus "-ip.stp", in the same folder.
         ' For example, C:\jobs\part.stpnc suggests part-ip.stp in C:\jobs. strFileName must hold a
@@ -399,7 +399,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub SaveProcessVolumeAsSTLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveProcessVolumeAsSTLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_sim_save_stl.Click
         Dim ofbpath As String
         ofbpath = Path.GetFileNameWithoutExtension(ctlExplore.Data.strFileName) & "-ip.stl"
         ConfigSave(Me.dlgSave, "stl", "Save As")
@@ -411,7 +411,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub WriteStateFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WriteStateFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteStateFileToolStripMenuItem.Click
         Dim ofbpath As String
         ' Same naming as the other saves, but with a "_state" suffix and no extension, since
         ' ConfigSave is given an empty one.

@@ -221,12 +221,12 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub DrawBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DrawBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_view_drawback.Click
         ctlExplore.ViewCtl.DisplayBack = Not ctlExplore.ViewCtl.DisplayBack
         ctlExplore.ViewCtl.Refresh()
     End Sub
 
-    Private Sub DrawBack_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub DrawBack_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles tb_view_drawback.Paint
         Dim checkit As Boolean = ctlExplore.ViewCtl.DisplayBack
         If TypeOf sender Is ToolStripButton Then
             CType(sender, ToolStripButton).Checked = checkit
@@ -398,23 +398,23 @@ Partial Public Class Main
         If Not dlgMount.Visible Then dlgMount.Show(Me)
     End Sub
 
-    Private Sub ViewMachExtras_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ViewMachExtras_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_mtool_show_extra.Click
         Dim mnu As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
         ctlExplore.ViewCtl.MachineDrawExtra = Not ctlExplore.ViewCtl.MachineDrawExtra
     End Sub
 
-    Private Sub ViewMachExtras_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub ViewMachExtras_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles tb_mtool_show_extra.Paint
         If DesignMode Then Exit Sub
         ' The extras item is enabled only when the machine has at least one axis.
         tb_mtool_show_extra.Enabled = ctlExplore.ViewCtl.GetAxisCount() <> 0
         tb_mtool_show_extra.Checked = ctlExplore.ViewCtl.MachineDrawExtra
     End Sub
 
-    Private Sub ViewCollide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ViewCollide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_mtool_showcrash.Click
         ctlExplore.ViewCtl.InterferenceChecking = Not ctlExplore.ViewCtl.InterferenceChecking
     End Sub
 
-    Private Sub ViewCollide_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub ViewCollide_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles tb_mtool_showcrash.Paint
         If DesignMode Then Exit Sub
         Utilities.CheckToolStripObject(sender, ctlExplore.ViewCtl.InterferenceChecking)
     End Sub
@@ -596,9 +596,10 @@ Partial Public Class Main
         Next
 
         'Mark the selected ones
-        item = Me.nav_designs.DropDownItems(CInt(data.oFind.CursorDesignAt()))
         ' The current design is found by the index from CursorDesignAt, the same index space as
-        ' the list built above.
+        ' the list built above; before any design is open there is nothing to mark.
+        If data.oFind.CursorDesignAt() >= Me.nav_designs.DropDownItems.Count Then Exit Sub
+        item = Me.nav_designs.DropDownItems(CInt(data.oFind.CursorDesignAt()))
         If TypeOf (item) Is ToolStripMenuItem Then
             DirectCast(item, ToolStripMenuItem).Checked = True
         End If

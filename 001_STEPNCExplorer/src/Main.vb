@@ -233,4 +233,78 @@ Partial Public Class Main
         Dim strl As String = ctlExplore.STRLCaptureAsText()
         If strl.Length > 0 Then Clipboard.SetText(strl)
     End Sub
+
+    Private Sub ViewToolbar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_view_toolbar.Click
+        ToolStrip1.Visible = Not ToolStrip1.Visible
+    End Sub
+
+    Private Sub ViewToolbar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_view_toolbar.Paint
+        Utilities.CheckToolStripObject(sender, ToolStrip1.Visible)
+    End Sub
+
+    Private Sub ViewFileToolbar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_view_filetb.Click
+        NavStrip.Visible = Not NavStrip.Visible
+    End Sub
+
+    Private Sub ViewFileToolbar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_view_filetb.Paint
+        Utilities.CheckToolStripObject(sender, NavStrip.Visible)
+    End Sub
+
+    Private Sub ViewCNCToolbar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_view_tbcnc.Click
+        CNCStrip.Visible = Not CNCStrip.Visible
+    End Sub
+
+    Private Sub ViewCNCToolbar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_view_tbcnc.Paint
+        Utilities.CheckToolStripObject(sender, CNCStrip.Visible)
+    End Sub
+
+    Private Sub ViewStatusbar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_view_statusbar.Click
+        tb_statusbar.Visible = Not tb_statusbar.Visible
+    End Sub
+
+    Private Sub ViewStatusbar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_view_statusbar.Paint
+        Utilities.CheckToolStripObject(sender, tb_statusbar.Visible)
+    End Sub
+
+    Private Sub ViewNCFuncs_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_view_ncfuncs.Click
+        ctlExplore.ShowNCFuncs = Not ctlExplore.ShowNCFuncs
+    End Sub
+
+    Private Sub ViewNCFuncs_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_view_ncfuncs.Paint
+        Utilities.CheckToolStripObject(sender, ctlExplore.ShowNCFuncs)
+    End Sub
+
+    Private Sub ViewToolPos_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_view_toolpos.Click, tb_view_toolpos.Click
+        If PositionPalette.Visible = False Then
+            PositionPalette.ShowPalette(ctlExplore)
+        Else
+            PositionPalette.ClosePalette()
+        End If
+        RefreshToolbar()
+    End Sub
+
+    Private Sub ViewToolPos_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_view_toolpos.Paint, tb_view_toolpos.Paint
+        If DesignMode Then Return
+        Utilities.CheckToolStripObject(sender, PositionPalette.Visible)
+    End Sub
+
+    ''' <summary>
+    ''' Items that work on the design are enabled only while there is one, and the placement items
+    ''' only while the design has that part.
+    ''' </summary>
+    Private Sub NeedsData_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_probe_clear_results.Paint, mnu_probe_create.Paint, mnu_setup_sheet_save.Paint, mnu_setup_sheet_show.Paint, mnu_setup_startpoint.Paint, mnu_setup_wpprops.Paint
+        CType(sender, ToolStripItem).Enabled = ctlExplore.HasData
+    End Sub
+
+    Private Sub PlaceWP_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_setup_placement_workpiece.Paint
+        mnu_setup_placement_workpiece.Enabled = ctlExplore.HasWorkpiece
+    End Sub
+
+    Private Sub PlaceRP_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_setup_placement_rawpiece.Paint
+        mnu_setup_placement_rawpiece.Enabled = ctlExplore.HasRawpiece
+    End Sub
+
+    Private Sub PlaceFix_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles mnu_setup_placement_fixture.Paint
+        mnu_setup_placement_fixture.Enabled = ctlExplore.HasFixture
+    End Sub
 End Class
