@@ -113,7 +113,7 @@ Friend Module Store
         Dim parts = SGet(id, key).Split({","c}, StringSplitOptions.RemoveEmptyEntries)
         Dim a(Math.Max(n, parts.Length) - 1) As Double
         For i = 0 To parts.Length - 1
-            Double.TryParse(parts(i), NumberStyles.Float, Inv, a(i))
+            Double.TryParse(parts(i).Trim().TrimStart("#"c), NumberStyles.Float, Inv, a(i))
         Next
         Return a
     End Function
@@ -322,11 +322,11 @@ Friend Module Store
         Return True
     End Function
 
-    ' True when any entity outside id's own tree refers to it.
+    ' True when any entity outside id's own tree refers to it or to something in it.
     Friend Function Referenced(id As Long) As Boolean
-        Dim own = Tree(id)
+        Dim own = New HashSet(Of Long)(Tree(id))
         Return Cur.Order.Any(Function(x) Not own.Contains(x.Id) AndAlso
-            x.Vals.Keys.Any(Function(k) x.Vals(k).StartsWith("#") AndAlso Refs(x.Id, k).Contains(id)))
+            x.Vals.Keys.Any(Function(k) x.Vals(k).StartsWith("#") AndAlso Refs(x.Id, k).Any(Function(r) own.Contains(r))))
     End Function
 
     ' Workpiece that owns a face, else the main workpiece, else the project.
@@ -335,6 +335,170 @@ Friend Module Store
         If w = 0 Then w = Inherited(MainWp(), "WorkpieceToBe")
         Return If(w = 0, Proj(), w)
     End Function
+#End Region
+
+#Region "Helpers for the member bodies"
+    Friend Sub Xyz(id As Long, key As String, at As Integer, ByRef x As Double, ByRef y As Double, ByRef z As Double)
+        Dim a = Nums(id, key)
+        x = a(at) : y = a(at + 1) : z = a(at + 2)
+    End Sub
+
+    ' A placement or setup: origin, z direction, x direction.
+    Friend Sub Get9(id As Long, key As String, ByRef a0 As Double, ByRef a1 As Double, ByRef a2 As Double,
+                    ByRef a3 As Double, ByRef a4 As Double, ByRef a5 As Double, ByRef a6 As Double, ByRef a7 As Double, ByRef a8 As Double)
+        Xyz(id, key, 0, a0, a1, a2) : Xyz(id, key, 3, a3, a4, a5) : Xyz(id, key, 6, a6, a7, a8)
+    End Sub
+
+    ' Several numeric values at once, for the getters with many ByRef results.
+    Friend Function Vs(id As Long, ParamArray keys() As String) As Double()
+        Return keys.Select(Function(k) NGet(id, k)).ToArray()
+    End Function
+
+    Friend Function Collect(ids As IEnumerable(Of Long), key As String) As List(Of Long)
+        Return ids.SelectMany(Function(i) Refs(i, key)).Distinct().ToList()
+    End Function
+
+    ' A technology, or the first one of a workingstep.
+    Friend Function Tech(id As Long) As Long
+        Return If(IsKind(id, "technology"), id, Pick(Refs(id, "Technology"), 0))
+    End Function
+
+    Friend Function FeedUnit() As String
+        Return If(LenUnit() = "", "", LenUnit() & "/min")
+    End Function
+
+    ' ISO 13399 attributes are values named with a prefix: "N.name=value unit" or "S.name=value".
+    Friend Function Attrs(id As Long, prefix As String) As List(Of String)
+        If Not Known(id) Then Return New List(Of String)
+        Return E(id).Vals.Keys.Where(Function(k) k.StartsWith(prefix)).ToList()
+    End Function
+
+    Friend Function Attr(id As Long, prefix As String, i As Long, ByRef name As String, ByRef unit As String) As String
+        Dim k = Attrs(id, prefix).ElementAtOrDefault(CInt(i))
+        If k Is Nothing Then Return ""
+        Dim v = SGet(id, k).Trim()
+        name = k.Substring(prefix.Length)
+        unit = If(v.Contains(" "), v.Substring(v.IndexOf(" "c) + 1), "")
+        Return If(v.Contains(" "), v.Substring(0, v.IndexOf(" "c)), v)
+    End Function
+
+    ' Feature profile queries: true when the feature's "Profile" is the one asked about.
+    Friend Function Prof(id As Long, profile As String, ByRef nProfile As Long, ByRef depth As Double,
+                         ByRef x As Double, ByRef y As Double, ByRef z As Double) As Boolean
+        nProfile = If(Known(id), id, 0) : depth = NGet(id, "Depth")
+        Xyz(id, "Placement", 0, x, y, z)
+        Return profile Is Nothing OrElse SGet(id, "Profile").Equals(profile, StringComparison.OrdinalIgnoreCase)
+    End Function
+
+    ' A new executable in a workplan or selective, after child position idx.
+    Friend Function MakeExec(type As String, wp As Long, name As String, idx As Long) As Long
+        Return If(IsPlan(wp), Make("exec", type, wp, name, idx), 0)
+    End Function
+
+    Friend Function ToolByNumber(num As String) As Long
+        Return AllOf("tool").FirstOrDefault(Function(t) SGet(t, "Number") = num)
+    End Function
+
+    Friend Function FrameDefs() As List(Of Long)
+        Return AllOf("exec", "COMPENSATION_WORKINGSTEP").Where(Function(x) BGet(x, "IsFrameDefinition")).ToList()
+    End Function
+
+    Friend Function Setups() As List(Of Long)
+        Return AllOf("exec", "WORKPLAN").Where(Function(x) Has(x, "Setup")).ToList()
+    End Function
+
+    Friend Function MakeDatum(label As String, face As Long, modifier As String) As Long
+        Dim d = Make("datum", "DATUM_DEFINED_BY_FEATURE", OwnerWp(face), label)
+        AddRef(d, "Faces", face)
+        Put(d, "Modifier", modifier)
+        Return d
+    End Function
+
+    ' A tolerance on a face (and a second face for distances) with its value, plus/minus and the
+    ' datums named by label ("A B", "A,B").
+    Friend Function MakeTol(type As String, face As Long, value As Double, Optional datums As String = "",
+                            Optional face2 As Long = 0, Optional plus As Double = 0, Optional minus As Double = 0) As Long
+        Dim t = Make("tolerance", type, OwnerWp(face), "")
+        AddRef(t, "Faces", face) : AddRef(t, "TargetFaces", face2)
+        Put(t, "Value", value)
+        If plus <> 0 OrElse minus <> 0 Then Put(t, "Plus", plus) : Put(t, "Minus", minus)
+        PutRefs(t, "Datums", If(datums, "").Split(" ,;".ToCharArray(), StringSplitOptions.RemoveEmptyEntries).
+            Select(Function(l) AllOf("datum").FirstOrDefault(Function(d) Nm(d).Equals(l, StringComparison.OrdinalIgnoreCase))))
+        Return t
+    End Function
+
+    ' Grade of a measured tolerance: within plus/minus (or 80% of the zone) green, within the zone
+    ' yellow, outside red; not measured: unknown.
+    Friend Function Grade(t As Long) As String
+        If Not IsKind(t, "tolerance") Then Return ""
+        If Not Has(t, "MeasuredValue") Then Return "tolerance unknown"
+        Dim m = NGet(t, "MeasuredValue"), v = NGet(t, "Value")
+        If Has(t, "Plus") OrElse Has(t, "Minus") Then
+            Return If(m - v <= NGet(t, "Plus") AndAlso m - v >= -Math.Abs(NGet(t, "Minus")), "tolerance green", "tolerance red")
+        End If
+        Return If(Math.Abs(m) <= 0.8 * v, "tolerance green", If(Math.Abs(m) <= v, "tolerance yellow", "tolerance red"))
+    End Function
+
+    Friend Function Worst(grades As IEnumerable(Of String)) As String
+        For Each g In {"tolerance red", "tolerance yellow", "tolerance green", "tolerance unknown"}
+            If grades.Contains(g) Then Return g
+        Next
+        Return "none"
+    End Function
+
+    Friend Sub PutBounds(id As Long, nomKey As String, key As String, nominal As Double, lower As Double,
+                         lowerReason As String, upper As Double, upperReason As String)
+        Put(id, nomKey, nominal) : Put(id, key & "Lower", lower) : Put(id, key & "LowerReason", lowerReason)
+        Put(id, key & "Upper", upper) : Put(id, key & "UpperReason", upperReason)
+    End Sub
+
+    ' The technology to change for the steps in scope: itself when no other step uses it, else a
+    ' copy that the steps in scope are moved to.
+    Friend Function SplitTech(t As Long, scope As List(Of Long)) As Long
+        Dim usedBy = Users("Technology", t, "exec")
+        Dim mine = usedBy.Where(Function(u) scope.Contains(u)).ToList()
+        If Not IsKind(t, "technology") OrElse mine.Count = 0 Then Return 0
+        If mine.Count = usedBy.Count Then Return t
+        Dim c = Make("technology", Typ(t), Par(t), Nm(t))
+        For Each kv In E(t).Vals : Put(c, kv.Key, kv.Value) : Next
+        For Each u In mine : PutRefs(u, "Technology", Refs(u, "Technology").Select(Function(r) If(r = t, c, r))) : Next
+        Return c
+    End Function
+
+    ' Three faces in order (0 allowed), as the compensation workingsteps keep them.
+    Friend Sub PutFaces3(id As Long, key As String, f1 As Long, f2 As Long, f3 As Long)
+        Put(id, key, String.Join(",", {f1, f2, f3}.Select(Function(f) "#" & f)))
+    End Sub
+
+    Friend Function GetFaces3(id As Long, key As String, ByRef f1 As Long, ByRef f2 As Long, ByRef f3 As Long) As Long
+        Dim a = Nums(id, key)
+        f1 = CLng(a(0)) : f2 = CLng(a(1)) : f3 = CLng(a(2))
+        Return {f1, f2, f3}.Count(Function(f) f <> 0)
+    End Function
+
+    ' STRL text of a position in the current design: "<file>?wp=..&ws=..&tp=..&t=..".
+    Friend Function StrlFor(wp As Long, ws As Long, tp As Long, t As Double) As String
+        Dim f = Cur.FileName
+        Try
+            f = Path.GetFullPath(f)
+        Catch ex As Exception
+        End Try
+        Return String.Format(Inv, "{0}?wp={1}&ws={2}&tp={3}&t={4}", f, wp, ws, tp, Fmt(t))
+    End Function
+
+    ' Opens the design an STRL text names (relative to the current design's folder) and keeps the
+    ' position it carries for STRLRestore.
+    Friend Sub FollowStrl(strl As String)
+        Dim parts = strl.Trim().Split("?"c)
+        Dim f = parts(0)
+        If f.StartsWith("file://") Then f = f.Substring(7)
+        If Not Path.IsPathRooted(f) AndAlso Cur.FileName <> "" Then f = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(Cur.FileName)), f)
+        OpenDesign(f)
+        If parts.Length < 2 Then Return
+        Dim q = parts(1).Split("&"c).Where(Function(kv) kv.Contains("=")).
+            ToDictionary(Function(kv) kv.Split("="c)(0), Function(kv) Val(kv.Split("="c)(1)))
+        Cur.View = {"wp", "ws", "tp", "t"}.Select(Function(k) If(q.ContainsKey(k), q(k), 0.0)).ToArray()
+    End Sub
 #End Region
 
 #Region "Designs and files"
