@@ -362,8 +362,8 @@ Partial Public Class CtlSTEPNCExplore
 #Region " Import and Export "
     ''' <summary>
     ''' Reads a shape file into the design as the given role of an executable or a tool: "asis",
-    ''' "tobe", "delta", "fixture", "measure", "measure_raw" or "tool". A cancelled dialog leaves
-    ''' the design as it was.
+    ''' "tobe", "delta", "fixture", "measure", "measure_raw" or "tool". A cancelled dialog, or a
+    ''' file that could not be read, leaves the design as it was and unchanged.
     ''' </summary>
     Private Sub ImportShape(ByVal nId As Long, ByVal strRole As String, ByVal strTitle As String)
         If oStp Is Nothing OrElse Not oStp.HasData() OrElse nId = 0 Then Return
@@ -371,8 +371,11 @@ Partial Public Class CtlSTEPNCExplore
         If Not Utilities.GetOpenFile(filename, "step", strTitle) Then Return
         Main.Refresh()
         oStp.NotifyGeometryChanging(Me)
-        oStp.oApt.ImportWorkpiece(nId, filename, strRole)
-        oStp.NotifyCompleteReload(Me, True, True)
+        Dim bDone As Boolean = oStp.oApt.ImportWorkpiece(nId, filename, strRole) <> 0
+        If Not bDone Then
+            MessageBox.Show("Problems importing " & filename, strTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+        oStp.NotifyCompleteReload(Me, True, bDone)
     End Sub
 
     Private Sub ExportShape(ByVal nWP As Long, ByVal strTitle As String)
@@ -396,10 +399,11 @@ Partial Public Class CtlSTEPNCExplore
             Return
         End If
         oStp.NotifyGeometryChanging(Me)
-        If oStp.oApt.ImportUsingSTRL(nId, strRole) = 0 Then
+        Dim bDone As Boolean = oStp.oApt.ImportUsingSTRL(nId, strRole) <> 0
+        If Not bDone Then
             MessageBox.Show("Problems following STRL Link", "Import from STRL", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        oStp.NotifyCompleteReload(Me, True, True)
+        oStp.NotifyCompleteReload(Me, True, bDone)
     End Sub
 
     Public Sub ImportAsIsForExec(ByVal nId As Long)
@@ -433,8 +437,7 @@ Partial Public Class CtlSTEPNCExplore
     Public Sub GenerateShapeForTool(ByVal nId As Long)
         If oStp Is Nothing OrElse Not oStp.HasData() OrElse nId = 0 Then Return
         oStp.NotifyGeometryChanging(Me)
-        oStp.oApt.GenerateToolShape(nId)
-        oStp.NotifyCompleteReload(Me, True, True)
+        oStp.NotifyCompleteReload(Me, True, oStp.oApt.GenerateToolShape(nId) <> 0)
     End Sub
 
     Public Sub ExportAsIsForExec(ByVal nId As Long)
