@@ -122,6 +122,8 @@ Public Class ImportExportTests
                    UI.Click(Tree(m, "treeWorkplans", 6), "pop_get_strl_toolparams_Click")
                    Assert.Equal(10.0, d.oFind.GetToolDiameter(20, has))
                    Assert.Equal("10", d.oFind.GetToolNumber(20, has))
+                   d.oFind.GetToolTaperAngle(20, has)
+                   Assert.False(has)
                    Assert.Equal("EM10 shape", d.oFind.GetWorkpieceName(d.oFind.GetToolProductID(20)))
                    UI.Click(Tree(m, "treeWorkplans", 6), "pop_import_workstep_Click")
                    Assert.Equal("EM10 carbide", d.oFind.GetToolIdentifier(d.oFind.GetWorkingstepTool(6)))

@@ -114,6 +114,7 @@ Partial Public Class AptStepMaker
             Dim s = src.Ents(x)
             If onto.Contains(x) Then
                 For Each k In KidsOf(map(x)) : Kill(k) : Next
+                For Each k In E(map(x)).Vals.Keys.Where(Function(v) v <> "Number" AndAlso v <> "STRL").ToList() : Put(map(x), k, "") : Next
                 Retype(map(x), s.Type)
             Else
                 map(x) = Make(s.Kind, s.Type, If(map.ContainsKey(s.Parent), map(s.Parent), Proj()), s.Name)
