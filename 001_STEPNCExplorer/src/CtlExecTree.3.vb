@@ -675,6 +675,7 @@ Partial Public Class CtlExecTree
 
                 pop_base_feed.Visible = bIsWS
                 pop_delete.Enabled = Editable
+                pop_delete.Visible = True
                 pop_edit_name.Visible = True
                 pop_edit_setup.Visible = bIsWP
                 pop_edit_pathplace.Visible = bIsWS
@@ -699,6 +700,7 @@ Partial Public Class CtlExecTree
                 pop_machparams.Visible = bIsWP
                 pop_optimize_feeds.Visible = (bIsWS Or bIsWP Or bIsSelective)
                 pop_properties.Enabled = True
+                pop_properties.Visible = True
                 pop_properties.Text = IIf(bIsWS, "Feature Properties", "Properties")
                 pop_sep.Visible = True
                 pop_show_evaluated_faces.Visible = bIsMeasWS

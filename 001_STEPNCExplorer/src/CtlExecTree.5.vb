@@ -280,7 +280,7 @@ Partial Public Class CtlExecTree
                 Dim bstp As Boolean = oStp.oFind.IsProgramStructure(id)
 
                 oStp.oApt.DeleteExecutable(id)
-                treeVals.Nodes.Remove(node)
+                node.Remove()
                 ContextNode = Nothing
 
                 If bstp Then
