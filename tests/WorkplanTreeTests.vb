@@ -1,0 +1,292 @@
+''' <summary>
+''' The workplan tree (CtlExecTree) as the program holds it in the Workplans tab: its toolbar,
+''' context menu and the dialogs they open, run on a sample design the stand-in keeps.
+''' </summary>
+Public Class WorkplanTreeTests
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
+
+    ''' <summary>Opens a copy of a sample design as the program opens a file; returns its tree.</summary>
+    Private Shared Function Open(ByVal sample As String) As CtlExecTree
+        Dim m = UI.MainForm()
+        m.ctlExplore.ShowNCFuncs = False
+        Dim f = Path.Combine(Path.GetTempPath(), "wptree_" & sample)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Main).Assembly.Location), "samples", sample), f, True)
+        ' A design left changed by an earlier test asks whether to save it: No.
+        Answering(Sub(d) Press(d, "No"), Sub() m.OpenFile(f))
+        Dim t = CType(Member(m.ctlExplore, "treeWorkplans"), CtlExecTree)
+        Assert.Equal(f, m.ctlExplore.Data.strFileName)
+        ' Locked, as the program starts.
+        t.Editable = False
+        Return t
+    End Function
+
+    ''' <summary>A Protected or Private control or field of the program's forms.</summary>
+    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
+        Dim p = o.GetType().GetProperty(name, Flags)
+        If p IsNot Nothing Then Return p.GetValue(o)
+        Return o.GetType().GetField(name, Flags).GetValue(o)
+    End Function
+
+    Private Shared Function Item(ByVal t As CtlExecTree, ByVal name As String) As ToolStripItem
+        Return CType(Member(t, name), ToolStripItem)
+    End Function
+
+    Private Shared Function Tv(ByVal t As CtlExecTree) As TreeView
+        Return CType(Member(t, "treeVals"), TreeView)
+    End Function
+
+    Private Shared Function Data() As StpData
+        Return UI.MainForm().ctlExplore.Data
+    End Function
+
+    ''' <summary>Selects the node of an executable as a click on it does.</summary>
+    Private Shared Function SelectNode(ByVal t As CtlExecTree, ByVal id As Long) As TreeNode
+        t.ShowNodeForID(id)
+        Assert.Equal(id, t.SelectedExec())
+        Return t.SelectedNode()
+    End Function
+
+    ''' <summary>Ids of the executables nested in a workplan, in their order.</summary>
+    Private Shared Function Kids(ByVal wp As Long) As List(Of Long)
+        Dim f = Data().oFind
+        Return Enumerable.Range(0, CInt(f.GetNestedExecutableCount(wp))).Select(Function(i) f.GetNestedExecutableNext(wp, i)).ToList()
+    End Function
+
+    ''' <summary>The same, without the NC functions that the tree hides.</summary>
+    Private Shared Function Steps(ByVal wp As Long) As List(Of Long)
+        Return Kids(wp).Where(Function(x) Not Data().oFind.IsNcFunction(x)).ToList()
+    End Function
+
+    ''' <summary>Ids the nodes under a node stand for, in their order.</summary>
+    Private Shared Function NodeIds(ByVal n As TreeNode) As List(Of Long)
+        Return n.Nodes.Cast(Of TreeNode)().Select(Function(c) Utilities.EntityStringToNumber(c.Name)).ToList()
+    End Function
+
+    ''' <summary>The program's own modeless window of a type, opened by the last action.</summary>
+    Private Shared Function Shown(Of T As Form)() As T
+        Dim f = Application.OpenForms.OfType(Of T)().LastOrDefault()
+        Assert.NotNull(f)
+        Return f
+    End Function
+
+    ''' <summary>Clicks the button of a window that shows a text (a message box's Yes, No, OK).</summary>
+    Private Shared Sub Press(ByVal f As Form, ByVal text As String)
+        Dim b = AllControls(f).OfType(Of Button)().First(Function(x) x.Text.Replace("&", "") = text)
+        b.PerformClick()
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    ''' <summary>
+    ''' Runs work while a timer hands each modal window it opens to answer (which fills it and
+    ''' closes it through its own buttons); returns the messages or titles of the windows answered.
+    ''' </summary>
+    Private Shared Function Answering(ByVal answer As Action(Of Form), ByVal work As Action) As List(Of String)
+        Dim seen As New List(Of String), done As New HashSet(Of Form)
+        Using tm As New Timer With {.Interval = 50}
+            AddHandler tm.Tick, Sub()
+                                    For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f.Modal AndAlso f.Visible AndAlso done.Add(f) Then
+                                            ' A message box draws its text: Mono keeps it in msgbox_text.
+                                            Dim msg = f.GetType().GetField("msgbox_text", Flags)
+                                            seen.Add(If(msg IsNot Nothing, CStr(msg.GetValue(f)), f.Text))
+                                            answer(f)
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+            tm.Start()
+            work()
+            tm.Stop()
+        End Using
+        Return seen
+    End Function
+
+    ''' <summary>A face picked in the 3D view: the view's PickFace event as a click raises it.</summary>
+    Private Shared Sub PickFace(ByVal face As Long)
+        Dim v = UI.MainForm().ctlExplore.ViewCtl
+        Dim handler = CType(GetType(STEPNCLib.GeomView).GetField("PickFaceEvent", Flags).GetValue(v), [Delegate])
+        handler.DynamicInvoke(v, New STEPNCLib.GeomView.PickGeomEventArgs(face, 0, 0, 0))
+    End Sub
+
+    ''' <summary>Raises an event of the tree control as the user's mouse or key does.</summary>
+    Private Shared Sub Raise(ByVal t As CtlExecTree, ByVal onEvent As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(onEvent, Flags).Invoke(Tv(t), New Object() {e})
+    End Sub
+
+    ''' <summary>Right-clicks a node and clicks an item of the context menu that shows.</summary>
+    Private Shared Sub MenuClick(ByVal t As CtlExecTree, ByVal id As Long, ByVal itemName As String)
+        Dim b = t.FindNodeForID(id).Bounds
+        Raise(t, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, b.X + 4, b.Y + b.Height \ 2, 0))
+        Assert.True(Item(t, itemName).Available, itemName & " is shown")
+        Item(t, itemName).PerformClick()
+        CType(Member(t, "mnu_pop"), ContextMenuStrip).Close()
+    End Sub
+
+    <Fact>
+    Public Sub InsertsGoWhereTheSelectionSays()
+        UI.Run(Sub()
+                   Dim t = Open("plate.stpnc")
+                   Dim f = Data().oFind
+                   t.Editable = True
+                   ' Insert Workplan after the selected step "Face plate" (#4) of "Side 1" (#3).
+                   SelectNode(t, 4)
+                   Item(t, "tb_new_wkplan").PerformClick()
+                   Dim wp = Kids(3)(1)
+                   Assert.Equal("WORKPLAN", f.GetExecutableType(wp))
+                   Assert.Equal(Steps(3), NodeIds(t.FindNodeForID(3)))
+                   Assert.Equal(wp, t.SelectedExec())
+                   ' Insert Selective on the project: first in the main workplan.
+                   t.ShowNodeForID(0)
+                   Tv(t).SelectedNode = Tv(t).Nodes(0)
+                   Item(t, "tb_new_selective").PerformClick()
+                   Dim sel = Kids(2)(0)
+                   Assert.Equal("SELECTIVE", f.GetExecutableType(sel))
+                   Assert.Equal(Steps(2), NodeIds(t.FindNodeForID(2)))
+                   ' Insert Workingstep on a workplan: first in it.
+                   SelectNode(t, 3)
+                   Item(t, "tb_new_ws").PerformClick()
+                   Dim ws = Kids(3)(0)
+                   Assert.Equal("New Workingstep", f.GetExecutableName(ws))
+                   Assert.True(f.IsWorkingstep(ws))
+                   Assert.Equal(Steps(3), NodeIds(t.FindNodeForID(3)))
+                   ' Insert NC Function after "Mill slot" (#6), each kind: the tree then shows them.
+                   Dim kinds = {"optPPrint", "optExtFn", "optOptStop", "optProgStop", "optHome"}
+                   Dim types = {"DISPLAY_MESSAGE", "EXTENDED_NC_FUNCTION", "OPTIONAL_STOP", "PROGRAM_STOP", "RETURN_HOME"}
+                   Dim fns As New List(Of Long)
+                   For i = 0 To 4
+                       SelectNode(t, 6)
+                       Item(t, "tb_new_ncfunc").PerformClick()
+                       Dim d = Shown(Of DlgMakeNCFunc)()
+                       CType(Member(d, kinds(i)), RadioButton).Checked = True
+                       CType(Member(d, "pickInsert"), ComboBox).SelectedIndex = 1
+                       d.txtPPrint.Text = "Check the slot"
+                       d.txtExtFn.Text = "M60"
+                       d.OK_Button.PerformClick()
+                       fns.Add(t.SelectedExec())
+                       Assert.Equal(types(i), f.GetExecutableType(fns(i)))
+                       Assert.Equal(Kids(3).IndexOf(6) + 1, Kids(3).IndexOf(fns(i)))
+                   Next
+                   Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
+                   Assert.Equal({"Check the slot", "M60", "OPTIONAL_STOP"}, fns.Take(3).Select(Function(x) t.FindNodeForID(x).Text))
+                   ' No kind ticked: a message, and nothing is inserted.
+                   SelectNode(t, 6)
+                   Item(t, "tb_new_ncfunc").PerformClick()
+                   Dim none = Shown(Of DlgMakeNCFunc)()
+                   none.optHome.Checked = False
+                   Dim before = Kids(3).Count
+                   Dim msgs = Answering(Sub(d) Press(d, "OK"), Sub() none.OK_Button.PerformClick())
+                   Assert.Contains("Unknown NC Function type - could not create", msgs.Single())
+                   Assert.Equal(before, Kids(3).Count)
+                   ' Insert Frame Definition after "Face plate" (#4) from three picked faces, then a
+                   ' compensation workingstep in the setup "Side 1" (#3) that refers to it.
+                   SelectNode(t, 4)
+                   Item(t, "tb_new_frame").PerformClick()
+                   Dim c = Shown(Of DlgMakeCompWS)()
+                   PickFace(60) : PickFace(61) : PickFace(62)
+                   CType(Member(c, "OKButton"), Button).PerformClick()
+                   Dim frame = t.SelectedExec()
+                   Assert.Equal(Kids(3).IndexOf(4) + 1, Kids(3).IndexOf(frame))
+                   Dim f1, f2, f3 As Long
+                   Assert.Equal(3L, Data().oTol.CompensationWorkingstepGetMeasurementCornerNominalFaces(frame, f1, f2, f3))
+                   Assert.Equal({60L, 61L, 62L}, {f1, f2, f3})
+                   Item(t, "tb_new_compws").PerformClick()
+                   c = Shown(Of DlgMakeCompWS)()
+                   PickFace(63) : PickFace(61) : PickFace(62)
+                   CType(Member(c, "OKButton"), Button).PerformClick()
+                   Dim comp = t.SelectedExec()
+                   Assert.Equal(Kids(3).IndexOf(frame) + 1, Kids(3).IndexOf(comp))
+                   Assert.True(f.IsCompensationWorkingstep(comp))
+                   Data().oTol.CompensationWorkingstepGetMeasurementCornerFrameNominalFaces(comp, f1, f2, f3)
+                   Assert.Equal({60L, 61L, 62L}, {f1, f2, f3})
+                   Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
+               End Sub)
+    End Sub
+End Class
+Partial Public Class WorkplanTreeTests
+    <Fact>
+    Public Sub EditsReorderAndRename()
+        UI.Run(Sub()
+                   Dim t = Open("plate.stpnc")
+                   Dim f = Data().oFind
+                   ' Edit Workplan unlocks the editing buttons and dropping.
+                   Assert.False(Item(t, "tb_delete").Enabled)
+                   Item(t, "tb_editable").PerformClick()
+                   Assert.True(Item(t, "tb_delete").Enabled And Tv(t).AllowDrop)
+                   ' Rename with Enter, and with the menu.
+                   SelectNode(t, 4)
+                   Raise(t, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                   Dim edit = Tv(t).Controls.OfType(Of TextBox)().Single()
+                   edit.Text = "Face top"
+                   t.FindNodeForID(4).EndEdit(False)
+                   MenuClick(t, 6, "pop_edit_name")
+                   edit.Text = "Slot"
+                   t.FindNodeForID(6).EndEdit(False)
+                   Assert.Equal({"Face top", "Slot"}, {f.GetExecutableName(4), f.GetExecutableName(6)})
+                   Assert.Equal({"Face top", "Slot"}, NodeTexts(t, 3))
+                   ' Move Up, then Down.
+                   SelectNode(t, 6)
+                   Item(t, "tb_up").PerformClick()
+                   Assert.Equal({6L, 4L}, Kids(3))
+                   Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
+                   Item(t, "tb_down").PerformClick()
+                   Assert.Equal({4L, 6L}, Kids(3))
+                   Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
+                   ' Drag the probing step (#11) on to "Side 1" (#3): it goes first in it.
+                   Dim drag = New DataObject(t.FindNodeForID(11))
+                   Dim b = t.FindNodeForID(3).Bounds
+                   Dim at = Tv(t).PointToScreen(New Drawing.Point(b.X + 4, b.Y + b.Height \ 2))
+                   Dim e = New DragEventArgs(drag, 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.None)
+                   Raise(t, "OnDragOver", e)
+                   Assert.Equal(DragDropEffects.Move, e.Effect)
+                   Raise(t, "OnDragDrop", e)
+                   Assert.Equal({11L, 4L, 6L}, Kids(3))
+                   Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
+                   ' Enable/Disable: untick "Slot" (#6) as a click on its box does, then tick it.
+                   Item(t, "tb_enable").PerformClick()
+                   Assert.True(Tv(t).CheckBoxes)
+                   For Each enabled In {False, True}
+                       Dim n = t.FindNodeForID(6)
+                       n.Checked = enabled
+                       Dim check = GetType(CtlExecTree).GetMethod("EnableBox_AfterCheck", Flags)
+                       check.Invoke(t, {Tv(t), New TreeViewEventArgs(n, TreeViewAction.ByMouse)})
+                       Assert.Equal(enabled, Data().oApt.GetCNCexportExecIsEnabled(6))
+                   Next
+                   ' Merge Next on "spot drill A" (#9), Merge All on "Face top" (#4): the steps
+                   ' after them are taken in, with their toolpaths.
+                   SelectNode(t, 9)
+                   Item(t, "tb_merge_next").PerformClick()
+                   Assert.Equal({9L}, Kids(8))
+                   SelectNode(t, 4)
+                   Item(t, "tb_merge_all").PerformClick()
+                   Assert.Equal({11L, 4L}, Kids(3))
+                   Assert.Equal(2L, f.GetWorkingstepPathCount(4))
+                   Assert.Equal(4L, t.SelectedExec())
+                   Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
+                   ' Change to Selective, then back to Workplan, from the menu.
+                   MenuClick(t, 3, "pop_to_selective")
+                   Assert.True(f.IsSelective(3))
+                   Assert.Equal("SELECTIVE", CStr(t.SelectedNode().Tag))
+                   MenuClick(t, 3, "pop_to_workplan")
+                   Assert.True(f.IsWorkplan(3))
+                   Assert.Equal("WORKPLAN_WITH_SETUP", CStr(t.SelectedNode().Tag))
+                   ' Delete from the toolbar and from the menu, each asking first.
+                   SelectNode(t, 4)
+                   Dim asked = Answering(Sub(d) Press(d, "Yes"), Sub() Item(t, "tb_delete").PerformClick())
+                   Assert.Equal({"Delete executable 'Face top'?"}, asked)
+                   Assert.Equal({11L}, Kids(3))
+                   Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
+                   Assert.Equal(11L, t.SelectedExec())
+                   Answering(Sub(d) Press(d, "Yes"), Sub() MenuClick(t, 8, "pop_delete"))
+                   Assert.False(f.IsSelective(8))
+                   Assert.Null(t.FindNodeForID(8))
+                   Assert.Equal(Steps(2), NodeIds(t.FindNodeForID(2)))
+               End Sub)
+    End Sub
+
+    Private Shared Function NodeTexts(ByVal t As CtlExecTree, ByVal id As Long) As String()
+        Return t.FindNodeForID(id).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
+    End Function
+End Class
