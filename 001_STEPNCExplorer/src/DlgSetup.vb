@@ -159,6 +159,7 @@ Friend Class DlgSetup
         ' case.
         If bHasSetup Then
             oStp.oApt.WorkplanSetupDelete(nId)
+            oCtl.TreeExecPlacementChanged(nId)
         End If
         Return True
     End Function
