@@ -290,3 +290,69 @@ Partial Public Class WorkplanTreeTests
         Return t.FindNodeForID(id).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
     End Function
 End Class
+
+Partial Public Class WorkplanTreeTests
+    ''' <summary>Types into a box of a dialog and leaves it, so what it is bound to takes the text.</summary>
+    Private Shared Sub Type(ByVal f As Control, ByVal box As String, ByVal text As String)
+        Dim tb = CType(Member(f, box), TextBox)
+        tb.Text = text
+        For Each b As Binding In tb.DataBindings
+            b.WriteValue()
+        Next
+    End Sub
+
+    ''' <summary>The nine numbers of a placement getter: origin, Z axis, X axis.</summary>
+    Private Delegate Sub Getter9(ByVal id As Long, ByRef a0 As Double, ByRef a1 As Double, ByRef a2 As Double, ByRef a3 As Double, ByRef a4 As Double, ByRef a5 As Double, ByRef a6 As Double, ByRef a7 As Double, ByRef a8 As Double)
+
+    Private Shared Function Placement(ByVal getter As Getter9, ByVal id As Long) As Double()
+        Dim a(8) As Double
+        getter(id, a(0), a(1), a(2), a(3), a(4), a(5), a(6), a(7), a(8))
+        Return a
+    End Function
+
+    ''' <summary>Types an origin into a placement dialog (CtlPlacement) and accepts it.</summary>
+    Private Shared Sub PlaceAt(ByVal d As Form, ByVal x As String, ByVal y As String, ByVal z As String)
+        Dim c = Member(d, "ctlPlace")
+        Type(c, "txtStockLocationX", x) : Type(c, "txtStockLocationY", y) : Type(c, "txtStockLocationZ", z)
+        Type(c, "txtAxisZ", "1") : Type(c, "txtRefX", "1")
+        Press(d, "OK")
+    End Sub
+
+    <Fact>
+    Public Sub SetupToolpathAndFixturePlacements()
+        UI.Run(Sub()
+                   Dim t = Open("bracket.stpnc")
+                   Dim a = Data().oApt
+                   t.Editable = True
+                   ' Setup Placement of "Roughing" (#3): added from the menu, then modified and
+                   ' deleted from the toolbar.
+                   MenuClick(t, 3, "pop_edit_setup")
+                   Dim s = Shown(Of DlgSetup)()
+                   s.optCoords.Checked = True
+                   Type(s, "txtStockLocationX", "10")
+                   Press(s, "Add")
+                   Assert.Equal({10, 0, 0, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupGet, 3))
+                   Assert.Equal("WORKPLAN_WITH_SETUP", CStr(t.FindNodeForID(3).Tag))
+                   SelectNode(t, 3)
+                   Item(t, "tb_edit_setup").PerformClick()
+                   s = Shown(Of DlgSetup)()
+                   s.optCoords.Checked = True
+                   Type(s, "txtStockLocationY", "5")
+                   Press(s, "Modify")
+                   Assert.Equal({10, 5, 0, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupGet, 3))
+                   Item(t, "tb_edit_setup").PerformClick()
+                   Press(Shown(Of DlgSetup)(), "Delete")
+                   Assert.False(Data().oFind.IsWorkplanWithSetup(3))
+                   Assert.Equal("WORKPLAN", CStr(t.FindNodeForID(3).Tag))
+                   ' Toolpath Placement of "Face top" (#4).
+                   MenuClick(t, 4, "pop_edit_pathplace")
+                   PlaceAt(Shown(Of DlgPlacement)(), "1", "2", "3")
+                   Assert.Equal({1, 2, 3, 0, 0, 1, 1, 0, 0}, Placement(AddressOf Data().oFind.GetWorkingstepToolpathOrientation, 4))
+                   ' The fixture's machine mount and workpiece mount references of the main workplan.
+                   Answering(Sub(d) PlaceAt(d, "4", "5", "6"), Sub() MenuClick(t, 2, "pop_fixture_mountref"))
+                   Answering(Sub(d) PlaceAt(d, "7", "8", "9"), Sub() MenuClick(t, 2, "pop_fixture_wkpcref"))
+                   Assert.Equal({4, 5, 6, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupFixtureMountGet, 2))
+                   Assert.Equal({7, 8, 9, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupFixtureWorkpieceGet, 2))
+               End Sub)
+    End Sub
+End Class
