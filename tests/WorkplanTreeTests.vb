@@ -5,12 +5,11 @@
 Public Class WorkplanTreeTests
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
 
-    ''' <summary>Opens a copy of a sample design as the program opens a file; returns its tree.</summary>
+    ''' <summary>Opens a design of the tests' folder as the program opens a file; returns its tree.</summary>
     Private Shared Function Open(ByVal sample As String) As CtlExecTree
         Dim m = UI.MainForm()
         m.ctlExplore.ShowNCFuncs = False
-        Dim f = Path.Combine(Path.GetTempPath(), "wptree_" & sample)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Main).Assembly.Location), "samples", sample), f, True)
+        Dim f = Path.Combine(Folder(), sample)
         ' A design left changed by an earlier test asks whether to save it: No.
         Answering(Sub(d) Press(d, "No"), Sub() m.OpenFile(f))
         Dim t = CType(Member(m.ctlExplore, "treeWorkplans"), CtlExecTree)
@@ -18,6 +17,18 @@ Public Class WorkplanTreeTests
         ' Locked, as the program starts.
         t.Editable = False
         Return t
+    End Function
+
+    ''' <summary>
+    ''' The folder the tests' designs are opened from, with copies of the samples in it (together,
+    ''' as an STRL link names one from the other).
+    ''' </summary>
+    Private Shared Function Folder() As String
+        Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "wptree")).FullName
+        For Each s In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(GetType(Main).Assembly.Location), "samples"))
+            File.Copy(s, Path.Combine(dir, Path.GetFileName(s)), True)
+        Next
+        Return dir
     End Function
 
     ''' <summary>A Protected or Private control or field of the program's forms.</summary>
@@ -116,14 +127,33 @@ Public Class WorkplanTreeTests
         GetType(Control).GetMethod(onEvent, Flags).Invoke(Tv(t), New Object() {e})
     End Sub
 
-    ''' <summary>Right-clicks a node and clicks an item of the context menu that shows.</summary>
-    Private Shared Sub MenuClick(ByVal t As CtlExecTree, ByVal id As Long, ByVal itemName As String)
+    ''' <summary>Right-clicks a node: the context menu shows.</summary>
+    Private Shared Function RightClick(ByVal t As CtlExecTree, ByVal id As Long) As ContextMenuStrip
+        t.FindNodeForID(id).EnsureVisible()
         Dim b = t.FindNodeForID(id).Bounds
         Raise(t, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, b.X + 4, b.Y + b.Height \ 2, 0))
+        Return CType(Member(t, "mnu_pop"), ContextMenuStrip)
+    End Function
+
+    ''' <summary>Right-clicks a node and clicks an item of the context menu that shows.</summary>
+    Private Shared Sub MenuClick(ByVal t As CtlExecTree, ByVal id As Long, ByVal itemName As String)
+        Dim menu = RightClick(t, id)
         Assert.True(Item(t, itemName).Available, itemName & " is shown")
         Item(t, itemName).PerformClick()
-        CType(Member(t, "mnu_pop"), ContextMenuStrip).Close()
+        menu.Close()
     End Sub
+
+    ''' <summary>Drags a node over another and drops it there; returns what the tree said over it.</summary>
+    Private Shared Function Drop(ByVal t As CtlExecTree, ByVal id As Long, ByVal onto As Long) As DragDropEffects
+        Dim target = t.FindNodeForID(onto)
+        target.EnsureVisible()
+        Dim at = Tv(t).PointToScreen(New Drawing.Point(target.Bounds.X + 4, target.Bounds.Y + target.Bounds.Height \ 2))
+        Dim e = New DragEventArgs(New DataObject(t.FindNodeForID(id)), 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.None)
+        Raise(t, "OnDragOver", e)
+        Dim over = e.Effect
+        Raise(t, "OnDragDrop", e)
+        Return over
+    End Function
 
     <Fact>
     Public Sub InsertsGoWhereTheSelectionSays()
@@ -235,13 +265,7 @@ Partial Public Class WorkplanTreeTests
                    Assert.Equal({4L, 6L}, Kids(3))
                    Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
                    ' Drag the probing step (#11) on to "Side 1" (#3): it goes first in it.
-                   Dim drag = New DataObject(t.FindNodeForID(11))
-                   Dim b = t.FindNodeForID(3).Bounds
-                   Dim at = Tv(t).PointToScreen(New Drawing.Point(b.X + 4, b.Y + b.Height \ 2))
-                   Dim e = New DragEventArgs(drag, 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.None)
-                   Raise(t, "OnDragOver", e)
-                   Assert.Equal(DragDropEffects.Move, e.Effect)
-                   Raise(t, "OnDragDrop", e)
+                   Assert.Equal(DragDropEffects.Move, Drop(t, 11, 3))
                    Assert.Equal({11L, 4L, 6L}, Kids(3))
                    Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
                    ' Enable/Disable: untick "Slot" (#6) as a click on its box does, then tick it.
@@ -353,6 +377,196 @@ Partial Public Class WorkplanTreeTests
                    Answering(Sub(d) PlaceAt(d, "7", "8", "9"), Sub() MenuClick(t, 2, "pop_fixture_wkpcref"))
                    Assert.Equal({4, 5, 6, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupFixtureMountGet, 2))
                    Assert.Equal({7, 8, 9, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupFixtureWorkpieceGet, 2))
+               End Sub)
+    End Sub
+End Class
+
+Partial Public Class WorkplanTreeTests
+    <Fact>
+    Public Sub AssignmentsPropertiesFeedsAndStrl()
+        UI.Run(Sub()
+                   Dim t = Open("plate.stpnc")
+                   Dim f = Data().oFind
+                   ' Workpiece and tool assignments of "Face plate" (#4).
+                   MenuClick(t, 4, "pop_edit_execparts")
+                   Dim parts = Shown(Of DlgExecParts)()
+                   CType(Member(parts, "lstToBe"), CtlWorkpiecePick).SelectedWorkpiece = 42
+                   Press(parts, "OK")
+                   Assert.Equal(42L, f.GetExecutableWorkpieceToBe(4))
+                   MenuClick(t, 4, "pop_edit_exectool")
+                   Dim tool = Shown(Of DlgExecTool)()
+                   tool.chkCompat.Checked = False
+                   CType(Member(tool, "lstTool"), CtlToolPick).SelectedTool = 21
+                   Press(tool, "OK")
+                   Assert.Equal(21L, f.GetWorkingstepTool(4))
+                   ' Workpiece properties and machine parameters of "Side 1" (#3).
+                   Answering(Sub(d)
+                                 Type(CType(d, DlgPropsExecWorkpiece).rawparams, "txtMaterial", "Brass")
+                                 Press(d, "OK")
+                             End Sub, Sub() MenuClick(t, 3, "pop_workpieceprops"))
+                   Assert.Equal("Brass", f.GetMaterialName(f.GetExecutableWorkpieceAsIs(3)))
+                   Answering(Sub(d)
+                                 Type(d, "txtFeed", "250")
+                                 Press(d, "OK")
+                             End Sub, Sub() MenuClick(t, 3, "pop_machparams"))
+                   Assert.Equal(250.0, f.GetMachineParametersFeedrate(3))
+                   ' Feature Properties of a workingstep: its feature.
+                   MenuClick(t, 4, "pop_properties")
+                   Dim info = Shown(Of dlgFeatureInfo)()
+                   Assert.Equal(50L, CLng(Member(info, "nFeatureID")))
+                   info.Close()
+                   ' Optimize Feeds and Base Feed Only.
+                   Answering(Sub(d) Press(d, "OK"), Sub() MenuClick(t, 3, "pop_optimize_feeds"))
+                   Assert.True(Data().HasChanges())
+                   Dim active = Data().oApt.GetCNCexportExecSpeedprofileActive(6)
+                   MenuClick(t, 6, "pop_base_feed")
+                   Assert.NotEqual(active, Data().oApt.GetCNCexportExecSpeedprofileActive(6))
+                   ' Edit STRL: the node shows as a link; then Follow STRL Link opens what it names.
+                   Answering(Sub(d)
+                                 Type(d, "txtVal", "bracket.stpnc?wp=2&ws=13&tp=0&t=0")
+                                 Press(d, "OK")
+                             End Sub, Sub() MenuClick(t, 4, "pop_edit_strl"))
+                   Assert.Equal("bracket.stpnc?wp=2&ws=13&tp=0&t=0", Data().oApt.SetNameGetSTRL(4))
+                   Assert.Equal(Drawing.Color.Blue, t.FindNodeForID(4).ForeColor)
+                   ' Create Initial Shape of "Side 1": a block of its own.
+                   MenuClick(t, 3, "pop_raw_create")
+                   Dim raw = Shown(Of DlgCreateRawpiece)()
+                   raw.XPadMax.Text = "7"
+                   raw.OK_Button.PerformClick()
+                   Dim b(5) As Double
+                   Assert.True(f.GetWorkpieceBlock(f.GetExecutableWorkpieceAsIs(3), b(0), b(1), b(2), b(3), b(4), b(5)))
+                   Assert.Equal(7.0, b(0) + b(3))
+                   ' Show NC Functions.
+                   MenuClick(t, 3, "pop_ncfuncs")
+                   Assert.Equal(Kids(2), NodeIds(t.FindNodeForID(2)))
+                   MenuClick(t, 3, "pop_ncfuncs")
+                   Assert.Equal(Steps(2), NodeIds(t.FindNodeForID(2)))
+                   Answering(Sub(d) Press(d, "No"), Sub() MenuClick(t, 4, "pop_follow_strl"))
+                   Assert.Equal("Bracket", f.GetProjectName())
+                   Assert.Equal(13L, t.SelectedExec())
+               End Sub)
+    End Sub
+End Class
+
+Partial Public Class WorkplanTreeTests
+    <Fact>
+    Public Sub CompensationAndFaces()
+        UI.Run(Sub()
+                   ' A frame definition (#3) and a compensation workingstep (#4) measured on the
+                   ' machine: their evaluated faces come from the probe, so the design holds them.
+                   File.WriteAllLines(Path.Combine(Folder(), "comp.stpnc"), {"STEPNC-STANDIN 1",
+                       "1 | project | PROJECT | 0 | Comp | MainWorkplan=#2 | Units=mm",
+                       "2 | exec | WORKPLAN | 1 | Main Workplan | WorkpieceToBe=#40 | Setup=0,0,0,0,0,1,1,0,0",
+                       "3 | exec | COMPENSATION_WORKINGSTEP | 2 | Frame | IsFrameDefinition=1 | NominalFaces=#60,#61,#62 | EvaluatedFaces=#63,#64,#65",
+                       "4 | exec | COMPENSATION_WORKINGSTEP | 2 | Compensate | FrameDefinition=#3 | NominalFaces=#61,#62,#63 | EvaluatedFaces=#64,#65,#60",
+                       "5 | exec | MACHINING_WORKINGSTEP | 2 | Finish",
+                       "40 | workpiece | part | 1 | Part"})
+                   Dim t = Open("comp.stpnc")
+                   Dim tol = Data().oTol
+                   ' Apply Compensation, then Remove Compensation.
+                   MenuClick(t, 4, "pop_apply_comp")
+                   Assert.True(tol.CompensationWorkingstepIsApplied(4))
+                   Assert.Equal(55, t.FindNodeForID(4).ImageIndex)
+                   MenuClick(t, 4, "pop_apply_comp")
+                   Assert.False(tol.CompensationWorkingstepIsApplied(4))
+                   Assert.Equal(56, t.FindNodeForID(4).ImageIndex)
+                   ' The four Highlight items name the faces they colour.
+                   Dim status = UI.MainForm().ctlExplore.StatusLabel
+                   For Each kind In {"nominal:61 62 63", "evaluated:64 65 60", "frame_nominal:60 61 62", "frame_evaluated:63 64 65"}
+                       Dim faces = kind.Split(":"c)(1).Split(" "c)
+                       MenuClick(t, 4, "pop_show_" & kind.Split(":"c)(0) & "_faces")
+                       Assert.Equal(String.Format("Face1 = #{0}, Face2 = #{1}, Face3 = #{2}", faces), status.Text)
+                   Next
+                   ' Edit Faces of the compensation workingstep: its first corner face picked again.
+                   MenuClick(t, 4, "pop_edit_faces")
+                   Dim comp = Shown(Of DlgFaceManageComp)()
+                   PickFace(65)
+                   Press(comp, "OK")
+                   Dim f1, f2, f3 As Long
+                   tol.CompensationWorkingstepGetMeasurementCornerNominalFaces(4, f1, f2, f3)
+                   Assert.Equal({65L, 62L, 63L}, {f1, f2, f3})
+                   ' Edit Faces of a workingstep: a picked face is added to it.
+                   MenuClick(t, 5, "pop_edit_faces")
+                   Dim manage = Shown(Of DlgFaceManage)()
+                   PickFace(61)
+                   Press(manage, "Done")
+                   Assert.Equal(61L, Data().oFind.GetFeatureFaceNext(5, 0))
+               End Sub)
+    End Sub
+End Class
+
+Partial Public Class WorkplanTreeTests
+    ''' <summary>
+    ''' Where Insert NC Function puts a stop (FindInsertBefore/After/AtStart/AtEnd), by what has
+    ''' the focus: a step, a workplan, nothing, a step of a selective.
+    ''' </summary>
+    <Fact>
+    Public Sub InsertPlacesFollowTheFocus()
+        UI.Run(Sub()
+                   Dim t = Open("plate.stpnc")
+                   t.Editable = True
+                   ' focus | Before, After, at Start, at End | workplan | place: "before id", "after id", first, last
+                   For Each c In {"6|0|3|before 6", "6|1|3|after 6", "6|2|3|first", "6|3|3|last",
+                                  "3|0|2|before 3", "3|1|2|after 3", "3|2|3|first", "3|3|3|last",
+                                  "0|0|2|first", "0|1|2|last", "0|2|2|first", "0|3|2|last",
+                                  "9|0|8|before 9", "9|2|2|first"}
+                       Dim v = c.Split("|"c)
+                       If v(0) = "0" Then Tv(t).SelectedNode = Tv(t).Nodes(0) Else SelectNode(t, CLng(v(0)))
+                       Item(t, "tb_new_ncfunc").PerformClick()
+                       Dim d = Shown(Of DlgMakeNCFunc)()
+                       d.optProgStop.Checked = True
+                       CType(Member(d, "pickInsert"), ComboBox).SelectedIndex = CInt(v(1))
+                       d.OK_Button.PerformClick()
+                       Dim h = t.SelectedExec()
+                       Dim k = Kids(CLng(v(2)))
+                       Dim place = v(3).Split(" "c)
+                       Dim expect = If(place(0) = "first", 0, If(place(0) = "last", k.Count - 1, k.IndexOf(CLng(place(1))) + If(place(0) = "after", 1, -1)))
+                       Assert.True(expect = k.IndexOf(h), c)
+                   Next
+               End Sub)
+    End Sub
+End Class
+
+Partial Public Class WorkplanTreeTests
+    ''' <summary>What may move, merge or be dropped, and what stays while the plan is locked.</summary>
+    <Fact>
+    Public Sub WhatMayMoveOrMerge()
+        UI.Run(Sub()
+                   Dim t = Open("plate.stpnc")
+                   ' Locked: the editing buttons are off and Delete shows but cannot be clicked.
+                   Assert.False(Item(t, "tb_up").Enabled Or Item(t, "tb_down").Enabled Or Tv(t).AllowDrop)
+                   RightClick(t, 4).Close()
+                   Assert.True(Item(t, "pop_delete").Available And Not Item(t, "pop_delete").Enabled)
+                   t.Editable = True
+                   ' The main workplan, its first step going up and its last shown step going down stay.
+                   Dim main = Kids(2)
+                   For Each c In {"2|tb_up", "3|tb_up", "11|tb_down", "2|tb_down"}
+                       SelectNode(t, CLng(c.Split("|"c)(0)))
+                       Item(t, c.Split("|"c)(1)).PerformClick()
+                       Assert.Equal(main, Kids(2))
+                   Next
+                   ' A first step going up, and a last step going down, leave their workplan.
+                   SelectNode(t, 4)
+                   Item(t, "tb_up").PerformClick()
+                   Assert.Equal({4L, 3L}, Kids(2).Take(2))
+                   SelectNode(t, 6)
+                   Item(t, "tb_down").PerformClick()
+                   Assert.Equal({4L, 3L, 6L}, Kids(2).Take(3))
+                   Assert.Empty(Kids(3))
+                   Assert.Equal(Steps(2), NodeIds(t.FindNodeForID(2)))
+                   ' Merging starts from a workingstep only.
+                   For Each c In {"3|tb_merge_next", "2|tb_merge_all"}
+                       SelectNode(t, CLng(c.Split("|"c)(0)))
+                       Dim said = Answering(Sub(d) Press(d, "OK"), Sub() Item(t, c.Split("|"c)(1)).PerformClick())
+                       Assert.Equal({"Please select a workingstep to start the merge"}, said)
+                   Next
+                   Assert.Equal({9L, 10L}, Kids(8))
+                   ' Nothing is dropped on the project, nor into a selective.
+                   Assert.Equal(DragDropEffects.None, Drop(t, 4, 1))
+                   Drop(t, 4, 10)
+                   Assert.Equal({9L, 10L}, Kids(8))
+                   Assert.Equal(Kids(8), NodeIds(t.FindNodeForID(8)))
+                   Assert.Equal(4L, Kids(2)(0))
                End Sub)
     End Sub
 End Class
