@@ -52,7 +52,7 @@ Module ScreenCap
         Dim cap As Bitmap
         Dim g As Graphics
 
-        cap = New Bitmap(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height, PixelFormat.Format16bppRgb555)
+        cap = New Bitmap(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height, PixelFormat.Format24bppRgb)
         g = Graphics.FromImage(cap)
         g.CopyFromScreen(My.Computer.Screen.Bounds.X, My.Computer.Screen.Bounds.Y, 0, 0, Screen.PrimaryScreen.Bounds.Size, CopyPixelOperation.SourceCopy)
         g.Dispose()
@@ -177,8 +177,8 @@ Module ScreenCap
         End If
 
         ' The video stream takes its frame size from this bitmap, so the capture size is fixed
-        ' here. The 16bpp format matches GetRootImage.
-        m_capimg = New Bitmap(m_capctl.Width, m_capctl.Height, PixelFormat.Format16bppRgb555)
+        ' here. The 24bpp format matches GetRootImage.
+        m_capimg = New Bitmap(m_capctl.Width, m_capctl.Height, PixelFormat.Format24bppRgb)
 
         Try
             m_capavi.DefaultVidOpts(FPS)
