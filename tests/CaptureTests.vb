@@ -30,6 +30,42 @@ Public Class CaptureTests
     End Sub
 
     <Fact>
+    Public Sub CaptureOf3DViewPerMoveTakesAFrameEachSimulationStep()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   OnScreen(m)
+                   m.OpenFile(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CaptureTests).Assembly.Location), "samples", "bracket.stpnc"))
+                   Dim path = NewPath("moves")
+                   UI.Click(m, "CapWinGeom_Click")
+                   Answer(path, "5")
+                   UI.Click(m, "CapDoMoves_Click")
+                   Assert.True(ScreenCap.Recording)
+                   UI.Click(m.ctlExplore, "cmd_play_Click")
+                   Assert.True(m.ctlExplore.MoveSimRunning())
+                   WaitFor(Function() Not m.ctlExplore.MoveSimRunning())
+                   UI.Click(m, "CapDone_Click")
+
+                   Dim avi = New Avi(path)
+                   Assert.Equal(m.ctlExplore.ViewCtl.Size, avi.Size)
+                   ' One frame a step through the four workingsteps with tool paths; the first carries
+                   ' the title for a second (5 frames).
+                   Assert.Equal(5 + 3, avi.Frames)
+                   ' The last frame is what the screen shows where the 3D view is.
+                   Dim v = m.ctlExplore.ViewCtl
+                   Using shot As New Drawing.Bitmap(v.Width, v.Height)
+                       Using g = Drawing.Graphics.FromImage(shot)
+                           g.CopyFromScreen(v.RectangleToScreen(v.ClientRectangle).Location, Drawing.Point.Empty, v.Size)
+                       End Using
+                       For y = 0 To v.Height - 1 Step 4
+                           For x = 0 To v.Width - 1 Step 4
+                               Assert.Equal(shot.GetPixel(x, y).ToArgb(), avi.Pixel(7, x, y).ToArgb())
+                           Next
+                       Next
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PausedLiveCaptureAddsNoFramesUntilItGoesOn()
         UI.Run(Sub()
                    Dim m = UI.MainForm()
@@ -64,6 +100,7 @@ Public Class CaptureTests
                        Answer(path, "10")
                        UI.Click(m, "CapDoLive_Click")
                    End Using
+                   IO.File.Delete(path)
                    Assert.Equal("Error Opening Movie File", Shown)
                    Assert.False(m.cap_go.Visible)
                    Assert.False(m.cap_stop.Visible)
@@ -89,8 +126,7 @@ Public Class CaptureTests
     End Function
 
     Private Shared Function NewPath(ByVal name As String) As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "capture_" & name & "_" & Guid.NewGuid().ToString("N") & ".avi")
-        Return path
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "capture_" & name & "_" & Guid.NewGuid().ToString("N") & ".avi")
     End Function
 
     ''' <summary>Pumps the program's messages (its timers) until the condition holds, for 20 s at most.</summary>
@@ -148,7 +184,7 @@ Public Class CaptureTests
 
     ''' <summary>
     ''' An AVI file read back: checks that its RIFF and list sizes, header counts and index agree with
-    ''' the frame chunks it holds, and gives its size, rate and frames.
+    ''' the frame chunks it holds, and gives its size, rate and frames. The file is removed once read.
     ''' </summary>
     Private Class Avi
         Public Size As Drawing.Size
@@ -159,6 +195,7 @@ Public Class CaptureTests
 
         Public Sub New(ByVal path As String)
             data = IO.File.ReadAllBytes(path)
+            IO.File.Delete(path)
             Assert.Equal("RIFF", Cc(0))
             Assert.Equal(data.Length - 8, Int(4))
             Assert.Equal("AVI ", Cc(8))
@@ -188,6 +225,12 @@ Public Class CaptureTests
         Public Function Frame(ByVal i As Integer) As String
             Dim skip = 60 * ((Size.Width * 3 + 3) And Not 3)
             Return Convert.ToBase64String(data, starts(i) + skip, Int(starts(i) - 4) - skip)
+        End Function
+
+        ''' <summary>A pixel of a frame, from the top left (DIB rows run bottom-up).</summary>
+        Public Function Pixel(ByVal i As Integer, ByVal x As Integer, ByVal y As Integer) As Drawing.Color
+            Dim p = starts(i) + (Size.Height - 1 - y) * ((Size.Width * 3 + 3) And Not 3) + x * 3
+            Return Drawing.Color.FromArgb(data(p + 2), data(p + 1), data(p))
         End Function
 
         Private Function Cc(ByVal at As Integer) As String
