@@ -10,16 +10,22 @@ Module UI
     Private thread As Thread
 
     Public Sub Run(ByVal work As Action)
-        If thread Is Nothing Then
-            thread = New Thread(AddressOf Loop_) With {.IsBackground = True}
-            thread.SetApartmentState(ApartmentState.STA)
-            thread.Start()
-        End If
+        ' Test classes run side by side: only the first of them starts the thread.
+        SyncLock queue
+            If thread Is Nothing Then
+                thread = New Thread(AddressOf Loop_) With {.IsBackground = True}
+                thread.SetApartmentState(ApartmentState.STA)
+                thread.Start()
+                AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DisposeForms
+            End If
+        End SyncLock
         Dim failure As Exception = Nothing
         Using done As New ManualResetEventSlim()
             queue.Add(Sub()
                           Try
                               work()
+                              ' Pending paints run before the test goes on, so none is cut off at the end of the run.
+                              Application.DoEvents()
                           Catch ex As Exception
                               failure = ex
                           End Try
@@ -30,10 +36,28 @@ Module UI
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
+    ''' <summary>
+    ''' At the end of the run the windows are disposed on their own thread, so that no finalizer
+    ''' reaches them once the display has gone (Mono then crashes and the run fails).
+    ''' </summary>
+    Private Sub DisposeForms(ByVal sender As Object, ByVal e As EventArgs)
+        Using done As New ManualResetEventSlim()
+            queue.Add(Sub()
+                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                              Try
+                                  f.Dispose()
+                              Catch ex As Exception
+                              End Try
+                          Next
+                          done.Set()
+                      End Sub)
+            done.Wait(5000)
+        End Using
+    End Sub
+
     Private Sub Loop_()
         For Each a As Action In queue.GetConsumingEnumerable()
             a()
-            Application.DoEvents()
         Next
     End Sub
 
@@ -52,10 +76,96 @@ Module UI
     End Function
 
     ''' <summary>
+    ''' Runs work while a timer hands each modal dialog it opens (nested ones too) to answer,
+    ''' which fills it and closes it through its own buttons. A failed answer closes the dialog
+    ''' and is thrown after work.
+    ''' </summary>
+    Public Sub Answering(ByVal answer As Action(Of Form), ByVal work As Action)
+        Dim seen As New HashSet(Of Form), failure As Exception = Nothing
+        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   seen.RemoveWhere(Function(x) Not x.Visible)
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If Not (f.Modal AndAlso f.Visible AndAlso seen.Add(f)) Then Continue For
+                                       Try
+                                           answer(f)
+                                       Catch ex As Exception
+                                           failure = ex
+                                           f.Close()
+                                       End Try
+                                       Exit For
+                                   Next
+                               End Sub
+            t.Start()
+            work()
+            t.Stop()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>
     ''' Calls a Private handler of a form or control, as the user's click would.
     ''' </summary>
     Public Sub Click(ByVal target As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing)
         Dim mi = target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
         mi.Invoke(target, New Object() {sender, EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' A Protected or Private field, property or WithEvents control of a form or control.
+    ''' </summary>
+    Public Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim p = target.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return p.GetValue(target)
+        Return target.GetType().GetField(name, flags).GetValue(target)
+    End Function
+
+    ''' <summary>
+    ''' Answers an open or save file dialog with the given path, or a message box with the button
+    ''' of the given text.
+    ''' </summary>
+    Public Function Choosing(ByVal answer As String) As Action(Of Form)
+        Return Sub(f As Form)
+                   Dim boxes = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
+                   Dim accept As String = answer
+                   If boxes.Count > 0 Then
+                       boxes.OrderBy(Function(c) c.Top).First().Text = answer
+                       accept = If(AllControls(f).OfType(Of Button)().Any(Function(b) b.Text.Replace("&", "") = "Save"), "Save", "Open")
+                   End If
+                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = accept).PerformClick()
+               End Sub
+    End Function
+
+    Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(AllControls(k)))
+    End Function
+
+    Public Function AllNodes(ByVal tree As TreeView) As List(Of TreeNode)
+        Dim all As New List(Of TreeNode), todo As New Stack(Of TreeNode)(tree.Nodes.Cast(Of TreeNode)())
+        While todo.Count > 0
+            Dim n = todo.Pop()
+            all.Add(n)
+            For Each k As TreeNode In n.Nodes
+                todo.Push(k)
+            Next
+        End While
+        Return all
+    End Function
+
+    ''' <summary>
+    ''' The names of the executables of the open design, walked from the main workplan.
+    ''' </summary>
+    Public Function Names(ByVal data As StpData) As List(Of String)
+        Dim all As New List(Of String), todo As New Stack(Of Long)
+        todo.Push(data.oFind.GetMainWorkplan())
+        While todo.Count > 0
+            Dim id = todo.Pop()
+            all.Add(data.oFind.GetExecutableName(id))
+            For i As Long = 0 To data.oFind.GetNestedExecutableCount(id) - 1
+                todo.Push(data.oFind.GetNestedExecutableNext(id, i))
+            Next
+        End While
+        Return all
+    End Function
 End Module

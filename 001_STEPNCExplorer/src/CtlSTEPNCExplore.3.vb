@@ -487,7 +487,7 @@ Partial Public Class CtlSTEPNCExplore
     End Sub
 
     Private Function IsProbing(ByVal nId As Long) As Boolean
-        Return oStp.oFind.GetExecutableType(nId) = "WORKPIECE_PROBING"
+        Return oStp IsNot Nothing AndAlso oStp.oFind.GetExecutableType(nId) = "WORKPIECE_PROBING"
     End Function
 
     Private Sub ShowExec(ByVal nId As Long)

@@ -460,7 +460,7 @@ Partial Public Class CtlSTEPNCExplore
                 End If
                 ' Verification runs off the UI thread with the file path as its argument. The
                 ' worker is kept in WorkerThreads so a later open can reach it.
-                Dim checkit As New BackgroundWorker
+                Dim checkit As New BackgroundWorker With {.WorkerSupportsCancellation = True}
                 AddHandler checkit.DoWork, AddressOf VerifySignature_DoWork
                 AddHandler checkit.RunWorkerCompleted, AddressOf VerifySignature_RunWorkerCompleted
                 checkit.RunWorkerAsync(strFile)

@@ -28,12 +28,12 @@ Public Class AptStepMaker
 
     Public Sub DefaultToInches()
         DefaultUnits = "inch"
-        If Not Has(Proj(), "Units") Then Put(Proj(), "Units", DefaultUnits, False)
+        Put(Proj(), "Units", DefaultUnits, False)
     End Sub
 
     Public Sub DefaultToMillimeters()
         DefaultUnits = "mm"
-        If Not Has(Proj(), "Units") Then Put(Proj(), "Units", DefaultUnits, False)
+        Put(Proj(), "Units", DefaultUnits, False)
     End Sub
 
     Public Sub DeleteAllUnusedWorkpieces()

@@ -1,0 +1,108 @@
+Public Class FileTests
+    Friend Shared Function Sample(ByVal name As String) As String
+        Return Path.Combine(Path.GetDirectoryName(GetType(FileTests).Assembly.Location), "samples", name)
+    End Function
+
+    <Fact>
+    Public Sub NewMakesAnEmptyProject()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   UI.Click(m, "FileNew_Click")
+                   Assert.Equal("New Project - STEP-NC Machine", m.Text)
+                   Assert.True(m.ctlExplore.Data.IsNewProject())
+                   Assert.NotEqual(0L, m.ctlExplore.Data.oFind.GetMainWorkplan())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenShowsTheDesignInTheTrees()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   UI.Answering(UI.Choosing(Sample("bracket.stpnc")), Sub() UI.Click(m, "FileOpen_Click"))
+                   Assert.Equal("bracket - STEP-NC Machine", m.Text)
+                   Dim tree As TreeView = UI.Member(UI.Member(m.ctlExplore, "treeWorkplans"), "treeVals")
+                   Assert.Contains("Roughing", UI.AllNodes(tree).Select(Function(n) n.Text))
+                   Dim tabs As TabControl = UI.Member(m.ctlExplore, "tabsProg")
+                   tabs.SelectedTab = UI.Member(m.ctlExplore, "tabToolProp")
+                   Application.DoEvents()
+                   Dim tools As TreeView = UI.Member(UI.Member(m.ctlExplore, "treeToolProp"), "treeVals")
+                   Assert.NotEmpty(UI.AllNodes(tools))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenOfAFileThatIsNoDesignKeepsTheOldOne()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   m.OpenFile(Sample("bracket.stpnc"))
+                   Dim bad As String = Path.GetTempFileName()
+                   File.WriteAllText(bad, "not a design")
+                   Dim shown As String = Nothing
+                   UI.Answering(Sub(f)
+                                    shown = f.Text
+                                    UI.Choosing("OK")(f)
+                                End Sub, Sub() m.OpenFile(bad))
+                   Assert.Equal("Problems loading", shown)
+                   Assert.Contains("Roughing", UI.Names(m.ctlExplore.Data))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsWritesTheDesignUnderTheNewName()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   m.OpenFile(Sample("bracket.stpnc"))
+                   Dim target As String = Path.Combine(Path.GetTempPath(), "saved-bracket.stpnc")
+                   File.Delete(target)
+                   UI.Answering(UI.Choosing(target), Sub() UI.Click(m, "FileSaveAs_Click"))
+                   Assert.True(File.Exists(target))
+                   Assert.Equal("saved-bracket - STEP-NC Machine", m.Text)
+                   Assert.Equal(target, m.ctlExplore.Data.strFileName)
+                   UI.Click(m, "FileRefresh_Click")
+                   Assert.Contains("Roughing", UI.Names(m.ctlExplore.Data))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BackAndForwardFollowTheDesignsOpened()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   m.OpenFile(Sample("bracket.stpnc"))
+                   m.OpenFile(Sample("plate.stpnc"))
+                   UI.Click(m, "nav_back_Click")
+                   Assert.Equal("bracket - STEP-NC Machine", m.Text)
+                   UI.Click(m, "nav_fwd_Click")
+                   Assert.Equal("plate - STEP-NC Machine", m.Text)
+                   UI.Click(m, "NavDropDownOpening")
+                   Dim items = m.nav_designs.DropDownItems.Cast(Of ToolStripMenuItem)()
+                   Assert.Equal("plate.stpnc", items.Single(Function(i) i.Checked).Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExitAsksToSaveAChangedDesignAndCancelKeepsTheWindow()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   Dim copy As String = Path.Combine(Path.GetTempPath(), "exit-bracket.stpnc")
+                   File.Copy(Sample("bracket.stpnc"), copy, True)
+                   m.OpenFile(copy)
+                   m.ctlExplore.Data.Changed()
+                   UI.Answering(UI.Choosing("Cancel"), Sub() UI.Click(m, "FileExit_Click"))
+                   Assert.True(m.Visible)
+                   Assert.True(m.ctlExplore.Data.HasChanges())
+                   m.ctlExplore.Data.Save()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DefaultUnitsAreSetOnTheDesign()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   m.OpenFile(Sample("bracket.stpnc"))
+                   UI.Click(m, "DfltUnitInch_Click")
+                   Assert.Equal(Utilities.UnitType.UnitInch, m.ctlExplore.Data.GetActiveUnits())
+                   UI.Click(m, "DfltUnitMM_Click")
+                   Assert.Equal(Utilities.UnitType.UnitMM, m.ctlExplore.Data.GetActiveUnits())
+               End Sub)
+    End Sub
+End Class
