@@ -142,12 +142,12 @@ Module UI
     End Function
 
     Public Function AllNodes(ByVal tree As TreeView) As List(Of TreeNode)
-        Dim all As New List(Of TreeNode), todo As New Stack(Of TreeNode)(tree.Nodes.Cast(Of TreeNode)())
+        Dim all As New List(Of TreeNode), todo As New Stack(Of TreeNode)(tree.Nodes.Cast(Of TreeNode)().Reverse())
         While todo.Count > 0
             Dim n = todo.Pop()
             all.Add(n)
-            For Each k As TreeNode In n.Nodes
-                todo.Push(k)
+            For i As Integer = n.Nodes.Count - 1 To 0 Step -1
+                todo.Push(n.Nodes(i))
             Next
         End While
         Return all
