@@ -10,8 +10,7 @@ Public Class CaptureTests
                    OnScreen(m)
                    Dim path = NewPath("live")
                    UI.Click(m, "CapWinMain_Click")
-                   Answer(path, "10")
-                   UI.Click(m, "CapDoLive_Click")
+                   UI.Answering(Answer(path, "10"), Sub() UI.Click(m, "CapDoLive_Click"))
                    Assert.True(m.cap_go.Visible)
                    UI.Click(m, "CapGoPause_Click")
                    Assert.True(ScreenCap.Recording)
@@ -37,8 +36,7 @@ Public Class CaptureTests
                    m.OpenFile(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CaptureTests).Assembly.Location), "samples", "bracket.stpnc"))
                    Dim path = NewPath("moves")
                    UI.Click(m, "CapWinGeom_Click")
-                   Answer(path, "5")
-                   UI.Click(m, "CapDoMoves_Click")
+                   UI.Answering(Answer(path, "5"), Sub() UI.Click(m, "CapDoMoves_Click"))
                    Assert.True(ScreenCap.Recording)
                    UI.Click(m.ctlExplore, "cmd_play_Click")
                    Assert.True(m.ctlExplore.MoveSimRunning())
@@ -72,8 +70,7 @@ Public Class CaptureTests
                    OnScreen(m)
                    Dim path = NewPath("pause")
                    UI.Click(m, "CapWinMain_Click")
-                   Answer(path, "20")
-                   UI.Click(m, "CapDoLive_Click")
+                   UI.Answering(Answer(path, "20"), Sub() UI.Click(m, "CapDoLive_Click"))
                    UI.Click(m, "CapGoPause_Click")
                    WaitFor(Function() FramesWritten(path) >= 3)
                    UI.Click(m, "CapGoPause_Click")
@@ -95,12 +92,8 @@ Public Class CaptureTests
     Public Sub MovieFileThatCannotBeWrittenShowsTheProgramsMessage()
         UI.Run(Sub()
                    Dim m = UI.MainForm()
-                   Dim path = NewPath("locked")
-                   Using lock As New FileStream(path, FileMode.Create, FileAccess.ReadWrite, FileShare.None)
-                       Answer(path, "10")
-                       UI.Click(m, "CapDoLive_Click")
-                   End Using
-                   IO.File.Delete(path)
+                   ' No file can be made in /proc.
+                   UI.Answering(Answer("/proc/capture.avi", "10"), Sub() UI.Click(m, "CapDoLive_Click"))
                    Assert.Equal("Error Opening Movie File", Shown)
                    Assert.False(m.cap_go.Visible)
                    Assert.False(m.cap_stop.Visible)
@@ -140,47 +133,24 @@ Public Class CaptureTests
     End Sub
 
     ''' <summary>
-    ''' Answers the dialogs the next capture command opens: the save dialog gets the path, the movie
-    ''' options get the frame rate and OK; the save dialog's question to replace a file is accepted;
-    ''' the program's Retry/Cancel message is cancelled and its caption kept in Shown.
+    ''' Answers the dialogs of a capture command: the save dialog gets the path, the movie options
+    ''' get the frame rate and OK; the program's message is cancelled and its caption kept in Shown.
     ''' </summary>
-    Private Shared Sub Answer(ByVal path As String, ByVal fps As String)
+    Private Shared Function Answer(ByVal path As String, ByVal fps As String) As Action(Of Form)
         Shown = Nothing
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               Dim f = Application.OpenForms(Application.OpenForms.Count - 1)
-                               If TypeOf f Is DlgAviOpts Then
-                                   t.Stop()
-                                   Find(f, "txtFPS").Text = fps
-                                   UI.Click(f, "OK_Button_Click")
-                               ElseIf f.GetType().Name = "DialogForm" Then
-                                   Dim name = All(f).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)
-                                   name.Text = path
-                                   f.BeginInvoke(New Action(AddressOf CType(f.AcceptButton, Button).PerformClick))
-                               ElseIf f.GetType().Name = "MessageBoxForm" AndAlso Not All(f).Any(Function(c) c.Text = "Retry") Then
-                                   f.BeginInvoke(New Action(AddressOf CType(All(f).First(Function(c) c.Text = "OK"), Button).PerformClick))
-                               ElseIf f.GetType().Name = "MessageBoxForm" Then
-                                   t.Stop()
-                                   Shown = f.Text
-                                   CType(All(f).First(Function(c) c.Text = "Cancel"), Button).PerformClick()
-                               End If
-                           End Sub
-        t.Start()
-    End Sub
+        Return Sub(f As Form)
+                   If TypeOf f Is DlgAviOpts Then
+                       UI.AllControls(f).First(Function(c) c.Name = "txtFPS").Text = fps
+                       UI.Click(f, "OK_Button_Click")
+                   ElseIf f.GetType().Name = "MessageBoxForm" Then
+                       Shown = f.Text
+                       UI.Choosing("Cancel")(f)
+                   Else
+                       UI.Choosing(path)(f)
+                   End If
+               End Sub
+    End Function
     Private Shared Shown As String
-
-    Private Shared Function Find(ByVal f As Control, ByVal name As String) As Control
-        Return All(f).First(Function(c) c.Name = name)
-    End Function
-
-    Private Shared Iterator Function All(ByVal c As Control) As IEnumerable(Of Control)
-        For Each k As Control In c.Controls
-            Yield k
-            For Each j In All(k)
-                Yield j
-            Next
-        Next
-    End Function
 
     ''' <summary>
     ''' An AVI file read back: checks that its RIFF and list sizes, header counts and index agree with
