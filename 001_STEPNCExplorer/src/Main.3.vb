@@ -134,7 +134,7 @@ Partial Public Class Main
         NavStrip.Refresh()
     End Sub
 
-    Private Sub TestingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TestingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestingToolStripMenuItem.Click
         If LorvelioPalette.Visible = False Then
             LorvelioPalette.ShowPalette(ctlExplore)
         Else
@@ -142,7 +142,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub CNCPluginToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CNCPluginToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CNCTrackingPluginToolStripMenuItem.Click
         If CNCPluginPalette.Visible = False Then
             CNCPluginPalette.ShowPalette(ctlExplore)
         Else

@@ -698,18 +698,18 @@ Partial Public Class Main
         tbcnc_alreadyFocused = False
     End Sub
 
-    Private Sub CNCURLItem_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CNCURLItem_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbcnc_url.Leave
         CNCURL_Set(tbcnc_url.Text)
     End Sub
 
-    Private Sub CNCURL_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CNCURL_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbcnc_url.GotFocus
         ' Select all the text if focus was from the keyboard
         If System.Windows.Forms.Control.MouseButtons = Windows.Forms.MouseButtons.None Then
             tbcnc_url.SelectAll()
             tbcnc_alreadyFocused = True
         End If
     End Sub
-    Private Sub CNCURL_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CNCURL_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tbcnc_url.MouseUp
         ' Select all the text if the text box is already focused and the user isn't selecting specific text
         If Not tbcnc_alreadyFocused And tbcnc_url.SelectionLength = 0 Then
             tbcnc_url.SelectAll()
@@ -717,7 +717,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub CNCURL_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CNCURL_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tbcnc_url.KeyPress
 
         If e.KeyChar = ControlChars.Cr Then
             CNCURL_Set(tbcnc_url.Text)
@@ -725,7 +725,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub tbcnc_track_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbcnc_track_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbcnc_track.Click
 
         tbcnc_remote.Track = Not tbcnc_remote.Track
         CNCTrackStatus(tbcnc_remote)
@@ -738,11 +738,11 @@ Partial Public Class Main
 
     End Sub
 
-    Private Sub tbcnc_sim_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbcnc_sim_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbcnc_sim.Click
         tbcnc_remote.SimRemove = Not tbcnc_remote.SimRemove
     End Sub
 
-    Private Sub tbcnc_sim_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub tbcnc_sim_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles tbcnc_sim.Paint
         tbcnc_sim.Checked = tbcnc_remote.SimRemove
     End Sub
 
@@ -756,7 +756,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub tbcnc_info_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbcnc_info_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbcnc_info.Click
         ' A modeless dialog the user closed is disposed, so a new one is made before it can be
         ' shown again.
         If tbcnc_dlginfo Is Nothing OrElse tbcnc_dlginfo.IsDisposed Then
