@@ -68,8 +68,8 @@ Friend Class DlgExportLorvelio
         commentOptions.Add(New KeyValuePair(Of Integer, String)(1, "basic comments"))
         commentOptions.Add(New KeyValuePair(Of Integer, String)(2, "each workingstep"))
         commentOptions.Add(New KeyValuePair(Of Integer, String)(3, "each toolpath"))
-        commentOptions.Add(New KeyValuePair(Of Integer, String)(3, "each movement point"))
-        commentOptions.Add(New KeyValuePair(Of Integer, String)(3, "maximum comments"))
+        commentOptions.Add(New KeyValuePair(Of Integer, String)(4, "each movement point"))
+        commentOptions.Add(New KeyValuePair(Of Integer, String)(5, "maximum comments"))
         pickComments.DataSource = commentOptions
         pickComments.DisplayMember = "Value"
         pickComments.ValueMember = "Key"
