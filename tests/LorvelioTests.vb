@@ -1,0 +1,84 @@
+''' <summary>
+''' The Lorvelio palette (View > Lorvelio Tracking): its controller is not on this machine, so the
+''' code's own checks report it as not connected; its Configure dialog and Load still run.
+''' </summary>
+Public Class LorvelioTests
+    Private Const Section As String = "Lorvelio Export"
+
+    ''' <summary>The palette shown through the View menu item, as the user opens it.</summary>
+    Private Shared Function OpenPalette(ByVal m As Main) As PalLorvelio
+        If Not m.LorvelioPalette.Visible Then m.TestingToolStripMenuItem.PerformClick()
+        Return m.LorvelioPalette
+    End Function
+
+    ''' <summary>Runs fill on the modal dialog that the next call opens.</summary>
+    Private Shared Sub OnDialog(ByVal fill As Action(Of Form))
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DlgExportLorvelio")
+                               If dlg Is Nothing OrElse Not dlg.Visible Then Return
+                               t.Stop()
+                               fill(dlg)
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal dlg As Form, ByVal name As String) As T
+        Return CType(dlg.Controls.Find(name, True).Single(), T)
+    End Function
+
+    <Fact>
+    Public Sub ViewMenuTogglesPaletteNotConnected()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   Dim pal = OpenPalette(m)
+                   Assert.True(pal.Visible)
+                   Assert.False(ConnectLorvelio.IsConnected())
+                   Assert.Equal(UserSettings.QueryString(Section & " Offset B", "Name", "Offset B"), pal.rbOfsB.Text)
+                   m.TestingToolStripMenuItem.PerformClick()
+                   Assert.False(pal.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConfigureSavesAndReadsBack()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   Dim pal = OpenPalette(m)
+                   Dim blknums = Not UserSettings.QueryBoolean(Section, "Use Block Numbers")
+                   OnDialog(Sub(dlg)
+                                Find(Of ComboBox)(dlg, "pickComments").SelectedIndex = 4
+                                Find(Of CheckBox)(dlg, "chkBlknums").Checked = blknums
+                                dlg.ValidateChildren()
+                                Find(Of Button)(dlg, "OKButton").PerformClick()
+                            End Sub)
+                   pal.bnConfig.PerformClick()
+                   Assert.Equal(CInt(CNCExport.CodeComment.EachPoint), UserSettings.QueryDword(Section, "Comments"))
+                   Assert.Equal(blknums, UserSettings.QueryBoolean(Section, "Use Block Numbers"))
+                   Dim shown As Object() = Nothing
+                   OnDialog(Sub(dlg)
+                                shown = {Find(Of ComboBox)(dlg, "pickComments").Text, Find(Of CheckBox)(dlg, "chkBlknums").Checked}
+                                Find(Of Button)(dlg, "btnCancel").PerformClick()
+                            End Sub)
+                   pal.bnConfig.PerformClick()
+                   Assert.Equal(New Object() {"each movement point", blknums}, shown)
+                   pal.ClosePalette()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoadExportsWithThePresetBeforeAskingTheController()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   Dim prog = Path.Combine(Path.GetTempPath(), "lorvelio-load-test.min")
+                   UserSettings.SaveString(Section & " Offset B", "File", prog)
+                   UserSettings.SaveBoolean(Section, "Program Load", True)
+                   Dim pal = OpenPalette(m)
+                   pal.rbOfsB.Checked = True
+                   pal.bnLoad.PerformClick()
+                   Assert.Equal("Loaded lorvelio-load-test.min", pal.txtStatus.Text)
+                   Assert.Equal(Drawing.Color.Lime, pal.rbOfsB.BackColor)
+                   pal.ClosePalette()
+               End Sub)
+    End Sub
+End Class
