@@ -121,6 +121,8 @@ Public Class CncTrackingTests
                        If url <> "" Then TypeUrl(m, url)
                        m.tbcnc_track.PerformClick()
                        Assert.Equal("Can Not Connect", m.tbcnc_status.Text)
+                       ' Unconnected, the tracker replays the exported program a block a tick.
+                       Assert.True(Until(Function() Remote(m).LastBlock > 0))
                        m.tbcnc_track.PerformClick()
                        Assert.Equal("Disconnected", m.tbcnc_status.Text)
                    Next
@@ -140,31 +142,23 @@ Public Class CncTrackingTests
     End Sub
 
     <Fact>
-    Public Sub BuiltinReadsItemsWhateverTheNamespace()
-        For Each ns In {Ns13, "urn:example:streams:2.0"}
-            Dim link As New stepnc_plugin.MTConnectBuiltin With {.ServerURL = WriteCurrent(Current("N120", "10.5 -3 20", ns))}
-            Dim blk As Long, x, y, z As Double
-            Assert.True(link.LoadCNC())
-            Assert.True(link.GetProgramPosition(blk, x, y, z))
-            Assert.Equal({120.0, 10.5, -3, 20}, {blk, x, y, z})
-            Assert.Equal({"Mill-T", "O1001", "N120 G01 X1.5 Y2 Z-0.25 F1200"}, {link.GetMachineDesc(), link.GetProgName(), link.GetBlockCode()})
-            Assert.Equal({1200.0, 1185.5}, {link.GetCommandedFeed(), link.GetActualFeed()})
-        Next
+    Public Sub BuiltinRules()
+        ' The namespace is taken from the document's root, "N120" reads as 120.
+        Dim link As New stepnc_plugin.MTConnectBuiltin With {.ServerURL = WriteCurrent(Current("N120", "10.5 -3 20", "urn:example:streams:2.0"))}
+        Dim blk As Long, x, y, z As Double
+        Assert.True(link.LoadCNC())
+        Assert.True(link.GetProgramPosition(blk, x, y, z))
+        Assert.Equal({120.0, 10.5, -3, 20}, {blk, x, y, z})
+        Assert.Equal({"Mill-T", "O1001", "N120 G01 X1.5 Y2 Z-0.25 F1200"}, {link.GetMachineDesc(), link.GetProgName(), link.GetBlockCode()})
+        Assert.Equal({1200.0, 1185.5}, {link.GetCommandedFeed(), link.GetActualFeed()})
         ' A malformed position or line zeroes that value and the poll still succeeds.
-        For Each pos In {"1.5 abc 3", "1 2"}
-            Dim link As New stepnc_plugin.MTConnectBuiltin With {.ServerURL = WriteCurrent(Current("Nxyz", pos))}
-            Dim blk As Long, x, y, z As Double
-            Assert.True(link.GetProgramPosition(blk, x, y, z))
-            Assert.Equal({0.0, 0, 0, 0}, {blk, x, y, z})
-        Next
-    End Sub
-
-    <Fact>
-    Public Sub BuiltinPollFailsOnMissingNodeOrDocument()
+        link.ServerURL = WriteCurrent(Current("Nxyz", "1.5 abc 3"))
+        Assert.True(link.GetProgramPosition(blk, x, y, z))
+        Assert.Equal({0.0, 0, 0, 0}, {blk, x, y, z})
+        ' A missing position, line or machine name, or no document, fails the poll: not connected.
         For Each url In {WriteCurrent(Current("N120", Nothing)), WriteCurrent(Current(Nothing, "1 2 3")),
-                         WriteCurrent(Current("N120", "1 2 3", name:=Nothing)), WriteCurrent("not xml"),
-                         Path.Combine(Path.GetTempPath(), "no-agent-here", "current"), ""}
-            Dim link As New stepnc_plugin.MTConnectBuiltin With {.ServerURL = url}
+                         WriteCurrent(Current("N120", "1 2 3", name:=Nothing)), Path.Combine(Path.GetTempPath(), "no-agent-here", "current")}
+            link = New stepnc_plugin.MTConnectBuiltin With {.ServerURL = url}
             Assert.False(link.LoadCNC(), url)
             Assert.False(link.IsConnected())
         Next

@@ -8,13 +8,17 @@ Imports System.Threading
 Module UI
     Private ReadOnly queue As New BlockingCollection(Of Action)
     Private thread As Thread
+    Private ReadOnly starting As New Object
 
     Public Sub Run(ByVal work As Action)
-        If thread Is Nothing Then
-            thread = New Thread(AddressOf Loop_) With {.IsBackground = True}
-            thread.SetApartmentState(ApartmentState.STA)
-            thread.Start()
-        End If
+        ' Test classes run in parallel: only the first caller starts the thread.
+        SyncLock starting
+            If thread Is Nothing Then
+                thread = New Thread(AddressOf Loop_) With {.IsBackground = True}
+                thread.SetApartmentState(ApartmentState.STA)
+                thread.Start()
+            End If
+        End SyncLock
         Dim failure As Exception = Nothing
         Using done As New ManualResetEventSlim()
             queue.Add(Sub()
