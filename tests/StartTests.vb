@@ -5,8 +5,9 @@ Public Class StartTests
                    Dim m = UI.MainForm()
                    Assert.NotNull(m.ctlExplore.Data)
                    Assert.NotNull(m.ctlExplore.Data.oFind)
-                   Assert.False(m.ctlExplore.HasData)
-                   Assert.Equal("STEP-NC Machine", m.Text)
+                   ' Other test classes may already have opened a design: no design, no file name.
+                   Assert.Equal(m.ctlExplore.HasData, m.ctlExplore.Data.strFileName <> "")
+                   Assert.EndsWith("STEP-NC Machine", m.Text)
                    Assert.Equal("status", m.ctlExplore.StatusLabel.Name)
                End Sub)
     End Sub
