@@ -17,6 +17,7 @@ Module UI
                 thread = New Thread(AddressOf Loop_) With {.IsBackground = True}
                 thread.SetApartmentState(ApartmentState.STA)
                 thread.Start()
+                AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DisposeForms
             End If
         End SyncLock
         Dim failure As Exception = Nothing
@@ -32,6 +33,23 @@ Module UI
             done.Wait()
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>
+    ''' At the end of the run, disposes the forms on the UI thread while the display is still there:
+    ''' left to Mono's finalizers at shutdown, their tool strip text boxes lay out after the display
+    ''' has gone and the process crashes after the tests have passed.
+    ''' </summary>
+    Private Sub DisposeForms(ByVal sender As Object, ByVal e As EventArgs)
+        Using done As New ManualResetEventSlim()
+            queue.Add(Sub()
+                          For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                              f.Dispose()
+                          Next
+                          done.Set()
+                      End Sub)
+            done.Wait(10000)
+        End Using
     End Sub
 
     Private Sub Loop_()
