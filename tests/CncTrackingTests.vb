@@ -28,7 +28,7 @@ Public Class CncTrackingTests
 
     ''' <summary>The tracker as Main holds it (its Private WithEvents tbcnc_remote).</summary>
     Private Shared Function Remote(ByVal m As Main) As TrackMTRemote
-        Return CType(GetType(Main).GetProperty("tbcnc_remote", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(m), TrackMTRemote)
+        Return CType(UI.Member(m, "tbcnc_remote"), TrackMTRemote)
     End Function
 
     ''' <summary>Raises an event on the URL box's text box, as the user's key or focus change would.</summary>

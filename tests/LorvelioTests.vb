@@ -11,18 +11,6 @@ Public Class LorvelioTests
         Return m.LorvelioPalette
     End Function
 
-    ''' <summary>Runs fill on the modal dialog that the next call opens.</summary>
-    Private Shared Sub OnDialog(ByVal fill As Action(Of Form))
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DlgExportLorvelio")
-                               If dlg Is Nothing OrElse Not dlg.Visible Then Return
-                               t.Stop()
-                               fill(dlg)
-                           End Sub
-        t.Start()
-    End Sub
-
     Private Shared Function Find(Of T As Control)(ByVal dlg As Form, ByVal name As String) As T
         Return CType(dlg.Controls.Find(name, True).Single(), T)
     End Function
@@ -46,21 +34,19 @@ Public Class LorvelioTests
                    Dim m = UI.MainForm()
                    Dim pal = OpenPalette(m)
                    Dim blknums = Not UserSettings.QueryBoolean(Section, "Use Block Numbers")
-                   OnDialog(Sub(dlg)
-                                Find(Of ComboBox)(dlg, "pickComments").SelectedIndex = 4
-                                Find(Of CheckBox)(dlg, "chkBlknums").Checked = blknums
-                                dlg.ValidateChildren()
-                                Find(Of Button)(dlg, "OKButton").PerformClick()
-                            End Sub)
-                   pal.bnConfig.PerformClick()
+                   UI.Answering(Sub(dlg)
+                                    Find(Of ComboBox)(dlg, "pickComments").SelectedIndex = 4
+                                    Find(Of CheckBox)(dlg, "chkBlknums").Checked = blknums
+                                    dlg.ValidateChildren()
+                                    Find(Of Button)(dlg, "OKButton").PerformClick()
+                                End Sub, Sub() pal.bnConfig.PerformClick())
                    Assert.Equal(CInt(CNCExport.CodeComment.EachPoint), UserSettings.QueryDword(Section, "Comments"))
                    Assert.Equal(blknums, UserSettings.QueryBoolean(Section, "Use Block Numbers"))
                    Dim shown As Object() = Nothing
-                   OnDialog(Sub(dlg)
-                                shown = {Find(Of ComboBox)(dlg, "pickComments").Text, Find(Of CheckBox)(dlg, "chkBlknums").Checked}
-                                Find(Of Button)(dlg, "btnCancel").PerformClick()
-                            End Sub)
-                   pal.bnConfig.PerformClick()
+                   UI.Answering(Sub(dlg)
+                                    shown = {Find(Of ComboBox)(dlg, "pickComments").Text, Find(Of CheckBox)(dlg, "chkBlknums").Checked}
+                                    Find(Of Button)(dlg, "btnCancel").PerformClick()
+                                End Sub, Sub() pal.bnConfig.PerformClick())
                    Assert.Equal(New Object() {"each movement point", blknums}, shown)
                    pal.ClosePalette()
                End Sub)
