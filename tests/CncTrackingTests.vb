@@ -70,7 +70,10 @@ Public Class CncTrackingTests
     Public Sub TrackFollowsTheDocumentUntilStopped()
         UI.Run(Sub()
                    Dim m = UI.MainForm()
-                   m.OpenFile(Path.Combine(Path.GetDirectoryName(GetType(Main).Assembly.Location), "samples", "plate.stpnc"))
+                   ' A copy of the plate sample, so the designs other test classes open keep their order.
+                   Dim plate = Path.Combine(Path.GetTempPath(), "track-plate.stpnc")
+                   File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Main).Assembly.Location), "samples", "plate.stpnc"), plate, True)
+                   m.OpenFile(plate)
                    ' Tracking exports the plate with block numbers: N3 is "Face plate", N4 "Mill slot".
                    Dim url = WriteCurrent(Current("N3", "1.5 2 -0.25"))
                    TypeUrl(m, url)
