@@ -67,8 +67,12 @@ Public Class FileTests
     Public Sub BackAndForwardFollowTheDesignsOpened()
         UI.Run(Sub()
                    Dim m = UI.MainForm()
-                   m.OpenFile(Sample("bracket.stpnc"))
-                   m.OpenFile(Sample("plate.stpnc"))
+                   ' Fresh copies: a design opened again keeps its place among those other tests opened.
+                   Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
+                   For Each f In {"bracket.stpnc", "plate.stpnc"}
+                       File.Copy(Sample(f), Path.Combine(dir, f))
+                       m.OpenFile(Path.Combine(dir, f))
+                   Next
                    UI.Click(m, "nav_back_Click")
                    Assert.Equal("bracket - STEP-NC Machine", m.Text)
                    UI.Click(m, "nav_fwd_Click")
