@@ -11,13 +11,28 @@ Public Class WorkplanTreeTests
         m.ctlExplore.ShowNCFuncs = False
         Dim f = Path.Combine(Folder(), sample)
         ' A design left changed by an earlier test asks whether to save it: No.
-        Answering(Sub(d) Press(d, "No"), Sub() m.OpenFile(f))
-        Dim t = CType(Member(m.ctlExplore, "treeWorkplans"), CtlExecTree)
+        UI.Answering(Sub(d) Press(d, "No"), Sub() m.OpenFile(f))
+        Dim t = CType(UI.Member(m.ctlExplore, "treeWorkplans"), CtlExecTree)
         Assert.Equal(f, m.ctlExplore.Data.strFileName)
         ' Locked, as the program starts.
         t.Editable = False
         Return t
     End Function
+
+    ''' <summary>
+    ''' Runs a test on the UI thread on a fresh copy of a design; the copy is saved at the end, so
+    ''' that the next test to open a design is not asked whether to save this one.
+    ''' </summary>
+    Private Shared Sub OnDesign(ByVal name As String, ByVal work As Action(Of CtlExecTree))
+        UI.Run(Sub()
+                   Try
+                       work(Open(name))
+                   Finally
+                       UI.MainForm().ctlExplore.ShowNCFuncs = False
+                       Data().Save()
+                   End Try
+               End Sub)
+    End Sub
 
     ''' <summary>
     ''' The folder the tests' designs are opened from, with copies of the samples in it (together,
@@ -31,19 +46,12 @@ Public Class WorkplanTreeTests
         Return dir
     End Function
 
-    ''' <summary>A Protected or Private control or field of the program's forms.</summary>
-    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
-        Dim p = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
     Private Shared Function Item(ByVal t As CtlExecTree, ByVal name As String) As ToolStripItem
-        Return CType(Member(t, name), ToolStripItem)
+        Return CType(UI.Member(t, name), ToolStripItem)
     End Function
 
     Private Shared Function Tv(ByVal t As CtlExecTree) As TreeView
-        Return CType(Member(t, "treeVals"), TreeView)
+        Return CType(UI.Member(t, "treeVals"), TreeView)
     End Function
 
     Private Shared Function Data() As StpData
@@ -82,36 +90,19 @@ Public Class WorkplanTreeTests
 
     ''' <summary>Clicks the button of a window that shows a text (a message box's Yes, No, OK).</summary>
     Private Shared Sub Press(ByVal f As Form, ByVal text As String)
-        Dim b = AllControls(f).OfType(Of Button)().First(Function(x) x.Text.Replace("&", "") = text)
+        Dim b = UI.AllControls(f).OfType(Of Button)().First(Function(x) x.Text.Replace("&", "") = text)
         b.PerformClick()
     End Sub
 
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
-    ''' <summary>
-    ''' Runs work while a timer hands each modal window it opens to answer (which fills it and
-    ''' closes it through its own buttons); returns the messages or titles of the windows answered.
-    ''' </summary>
-    Private Shared Function Answering(ByVal answer As Action(Of Form), ByVal work As Action) As List(Of String)
-        Dim seen As New List(Of String), done As New HashSet(Of Form)
-        Using tm As New Timer With {.Interval = 50}
-            AddHandler tm.Tick, Sub()
-                                    For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                                        If f.Modal AndAlso f.Visible AndAlso done.Add(f) Then
-                                            ' A message box draws its text: Mono keeps it in msgbox_text.
-                                            Dim msg = f.GetType().GetField("msgbox_text", Flags)
-                                            seen.Add(If(msg IsNot Nothing, CStr(msg.GetValue(f)), f.Text))
-                                            answer(f)
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-            tm.Start()
-            work()
-            tm.Stop()
-        End Using
+    ''' <summary>Runs work answering its modal windows; returns the messages (or titles) they showed.</summary>
+    Private Shared Function Said(ByVal answer As Action(Of Form), ByVal work As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        UI.Answering(Sub(f)
+                         ' A message box draws its text: Mono keeps it in msgbox_text.
+                         Dim msg = f.GetType().GetField("msgbox_text", Flags)
+                         seen.Add(If(msg IsNot Nothing, CStr(msg.GetValue(f)), f.Text))
+                         answer(f)
+                     End Sub, work)
         Return seen
     End Function
 
@@ -132,7 +123,7 @@ Public Class WorkplanTreeTests
         t.FindNodeForID(id).EnsureVisible()
         Dim b = t.FindNodeForID(id).Bounds
         Raise(t, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, b.X + 4, b.Y + b.Height \ 2, 0))
-        Return CType(Member(t, "mnu_pop"), ContextMenuStrip)
+        Return CType(UI.Member(t, "mnu_pop"), ContextMenuStrip)
     End Function
 
     ''' <summary>Right-clicks a node and clicks an item of the context menu that shows.</summary>
@@ -157,8 +148,7 @@ Public Class WorkplanTreeTests
 
     <Fact>
     Public Sub InsertsGoWhereTheSelectionSays()
-        UI.Run(Sub()
-                   Dim t = Open("plate.stpnc")
+        OnDesign("plate.stpnc", Sub(t)
                    Dim f = Data().oFind
                    t.Editable = True
                    ' Insert Workplan after the selected step "Face plate" (#4) of "Side 1" (#3).
@@ -169,7 +159,6 @@ Public Class WorkplanTreeTests
                    Assert.Equal(Steps(3), NodeIds(t.FindNodeForID(3)))
                    Assert.Equal(wp, t.SelectedExec())
                    ' Insert Selective on the project: first in the main workplan.
-                   t.ShowNodeForID(0)
                    Tv(t).SelectedNode = Tv(t).Nodes(0)
                    Item(t, "tb_new_selective").PerformClick()
                    Dim sel = Kids(2)(0)
@@ -190,8 +179,8 @@ Public Class WorkplanTreeTests
                        SelectNode(t, 6)
                        Item(t, "tb_new_ncfunc").PerformClick()
                        Dim d = Shown(Of DlgMakeNCFunc)()
-                       CType(Member(d, kinds(i)), RadioButton).Checked = True
-                       CType(Member(d, "pickInsert"), ComboBox).SelectedIndex = 1
+                       CType(UI.Member(d, kinds(i)), RadioButton).Checked = True
+                       CType(UI.Member(d, "pickInsert"), ComboBox).SelectedIndex = 1
                        d.txtPPrint.Text = "Check the slot"
                        d.txtExtFn.Text = "M60"
                        d.OK_Button.PerformClick()
@@ -207,7 +196,7 @@ Public Class WorkplanTreeTests
                    Dim none = Shown(Of DlgMakeNCFunc)()
                    none.optHome.Checked = False
                    Dim before = Kids(3).Count
-                   Dim msgs = Answering(Sub(d) Press(d, "OK"), Sub() none.OK_Button.PerformClick())
+                   Dim msgs = Said(Sub(d) Press(d, "OK"), Sub() none.OK_Button.PerformClick())
                    Assert.Contains("Unknown NC Function type - could not create", msgs.Single())
                    Assert.Equal(before, Kids(3).Count)
                    ' Insert Frame Definition after "Face plate" (#4) from three picked faces, then a
@@ -216,7 +205,7 @@ Public Class WorkplanTreeTests
                    Item(t, "tb_new_frame").PerformClick()
                    Dim c = Shown(Of DlgMakeCompWS)()
                    PickFace(60) : PickFace(61) : PickFace(62)
-                   CType(Member(c, "OKButton"), Button).PerformClick()
+                   CType(UI.Member(c, "OKButton"), Button).PerformClick()
                    Dim frame = t.SelectedExec()
                    Assert.Equal(Kids(3).IndexOf(4) + 1, Kids(3).IndexOf(frame))
                    Dim f1, f2, f3 As Long
@@ -225,7 +214,7 @@ Public Class WorkplanTreeTests
                    Item(t, "tb_new_compws").PerformClick()
                    c = Shown(Of DlgMakeCompWS)()
                    PickFace(63) : PickFace(61) : PickFace(62)
-                   CType(Member(c, "OKButton"), Button).PerformClick()
+                   CType(UI.Member(c, "OKButton"), Button).PerformClick()
                    Dim comp = t.SelectedExec()
                    Assert.Equal(Kids(3).IndexOf(frame) + 1, Kids(3).IndexOf(comp))
                    Assert.True(f.IsCompensationWorkingstep(comp))
@@ -234,12 +223,9 @@ Public Class WorkplanTreeTests
                    Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
                End Sub)
     End Sub
-End Class
-Partial Public Class WorkplanTreeTests
     <Fact>
     Public Sub EditsReorderAndRename()
-        UI.Run(Sub()
-                   Dim t = Open("plate.stpnc")
+        OnDesign("plate.stpnc", Sub(t)
                    Dim f = Data().oFind
                    ' Edit Workplan unlocks the editing buttons and dropping.
                    Assert.False(Item(t, "tb_delete").Enabled)
@@ -298,12 +284,12 @@ Partial Public Class WorkplanTreeTests
                    Assert.Equal("WORKPLAN_WITH_SETUP", CStr(t.SelectedNode().Tag))
                    ' Delete from the toolbar and from the menu, each asking first.
                    SelectNode(t, 4)
-                   Dim asked = Answering(Sub(d) Press(d, "Yes"), Sub() Item(t, "tb_delete").PerformClick())
+                   Dim asked = Said(Sub(d) Press(d, "Yes"), Sub() Item(t, "tb_delete").PerformClick())
                    Assert.Equal({"Delete executable 'Face top'?"}, asked)
                    Assert.Equal({11L}, Kids(3))
                    Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
                    Assert.Equal(11L, t.SelectedExec())
-                   Answering(Sub(d) Press(d, "Yes"), Sub() MenuClick(t, 8, "pop_delete"))
+                   UI.Answering(Sub(d) Press(d, "Yes"), Sub() MenuClick(t, 8, "pop_delete"))
                    Assert.False(f.IsSelective(8))
                    Assert.Null(t.FindNodeForID(8))
                    Assert.Equal(Steps(2), NodeIds(t.FindNodeForID(2)))
@@ -313,12 +299,9 @@ Partial Public Class WorkplanTreeTests
     Private Shared Function NodeTexts(ByVal t As CtlExecTree, ByVal id As Long) As String()
         Return t.FindNodeForID(id).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
     End Function
-End Class
-
-Partial Public Class WorkplanTreeTests
     ''' <summary>Types into a box of a dialog and leaves it, so what it is bound to takes the text.</summary>
     Private Shared Sub Type(ByVal f As Control, ByVal box As String, ByVal text As String)
-        Dim tb = CType(Member(f, box), TextBox)
+        Dim tb = CType(UI.Member(f, box), TextBox)
         tb.Text = text
         For Each b As Binding In tb.DataBindings
             b.WriteValue()
@@ -336,7 +319,7 @@ Partial Public Class WorkplanTreeTests
 
     ''' <summary>Types an origin into a placement dialog (CtlPlacement) and accepts it.</summary>
     Private Shared Sub PlaceAt(ByVal d As Form, ByVal x As String, ByVal y As String, ByVal z As String)
-        Dim c = Member(d, "ctlPlace")
+        Dim c = UI.Member(d, "ctlPlace")
         Type(c, "txtStockLocationX", x) : Type(c, "txtStockLocationY", y) : Type(c, "txtStockLocationZ", z)
         Type(c, "txtAxisZ", "1") : Type(c, "txtRefX", "1")
         Press(d, "OK")
@@ -344,8 +327,7 @@ Partial Public Class WorkplanTreeTests
 
     <Fact>
     Public Sub SetupToolpathAndFixturePlacements()
-        UI.Run(Sub()
-                   Dim t = Open("bracket.stpnc")
+        OnDesign("bracket.stpnc", Sub(t)
                    Dim a = Data().oApt
                    t.Editable = True
                    ' Setup Placement of "Roughing" (#3): added from the menu, then modified and
@@ -373,39 +355,35 @@ Partial Public Class WorkplanTreeTests
                    PlaceAt(Shown(Of DlgPlacement)(), "1", "2", "3")
                    Assert.Equal({1, 2, 3, 0, 0, 1, 1, 0, 0}, Placement(AddressOf Data().oFind.GetWorkingstepToolpathOrientation, 4))
                    ' The fixture's machine mount and workpiece mount references of the main workplan.
-                   Answering(Sub(d) PlaceAt(d, "4", "5", "6"), Sub() MenuClick(t, 2, "pop_fixture_mountref"))
-                   Answering(Sub(d) PlaceAt(d, "7", "8", "9"), Sub() MenuClick(t, 2, "pop_fixture_wkpcref"))
+                   UI.Answering(Sub(d) PlaceAt(d, "4", "5", "6"), Sub() MenuClick(t, 2, "pop_fixture_mountref"))
+                   UI.Answering(Sub(d) PlaceAt(d, "7", "8", "9"), Sub() MenuClick(t, 2, "pop_fixture_wkpcref"))
                    Assert.Equal({4, 5, 6, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupFixtureMountGet, 2))
                    Assert.Equal({7, 8, 9, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupFixtureWorkpieceGet, 2))
                End Sub)
     End Sub
-End Class
-
-Partial Public Class WorkplanTreeTests
     <Fact>
     Public Sub AssignmentsPropertiesFeedsAndStrl()
-        UI.Run(Sub()
-                   Dim t = Open("plate.stpnc")
+        OnDesign("plate.stpnc", Sub(t)
                    Dim f = Data().oFind
                    ' Workpiece and tool assignments of "Face plate" (#4).
                    MenuClick(t, 4, "pop_edit_execparts")
                    Dim parts = Shown(Of DlgExecParts)()
-                   CType(Member(parts, "lstToBe"), CtlWorkpiecePick).SelectedWorkpiece = 42
+                   CType(UI.Member(parts, "lstToBe"), CtlWorkpiecePick).SelectedWorkpiece = 42
                    Press(parts, "OK")
                    Assert.Equal(42L, f.GetExecutableWorkpieceToBe(4))
                    MenuClick(t, 4, "pop_edit_exectool")
                    Dim tool = Shown(Of DlgExecTool)()
                    tool.chkCompat.Checked = False
-                   CType(Member(tool, "lstTool"), CtlToolPick).SelectedTool = 21
+                   CType(UI.Member(tool, "lstTool"), CtlToolPick).SelectedTool = 21
                    Press(tool, "OK")
                    Assert.Equal(21L, f.GetWorkingstepTool(4))
                    ' Workpiece properties and machine parameters of "Side 1" (#3).
-                   Answering(Sub(d)
+                   UI.Answering(Sub(d)
                                  Type(CType(d, DlgPropsExecWorkpiece).rawparams, "txtMaterial", "Brass")
                                  Press(d, "OK")
                              End Sub, Sub() MenuClick(t, 3, "pop_workpieceprops"))
                    Assert.Equal("Brass", f.GetMaterialName(f.GetExecutableWorkpieceAsIs(3)))
-                   Answering(Sub(d)
+                   UI.Answering(Sub(d)
                                  Type(d, "txtFeed", "250")
                                  Press(d, "OK")
                              End Sub, Sub() MenuClick(t, 3, "pop_machparams"))
@@ -413,16 +391,16 @@ Partial Public Class WorkplanTreeTests
                    ' Feature Properties of a workingstep: its feature.
                    MenuClick(t, 4, "pop_properties")
                    Dim info = Shown(Of dlgFeatureInfo)()
-                   Assert.Equal(50L, CLng(Member(info, "nFeatureID")))
+                   Assert.Equal(50L, CLng(UI.Member(info, "nFeatureID")))
                    info.Close()
                    ' Optimize Feeds and Base Feed Only.
-                   Answering(Sub(d) Press(d, "OK"), Sub() MenuClick(t, 3, "pop_optimize_feeds"))
+                   UI.Answering(Sub(d) Press(d, "OK"), Sub() MenuClick(t, 3, "pop_optimize_feeds"))
                    Assert.True(Data().HasChanges())
                    Dim active = Data().oApt.GetCNCexportExecSpeedprofileActive(6)
                    MenuClick(t, 6, "pop_base_feed")
                    Assert.NotEqual(active, Data().oApt.GetCNCexportExecSpeedprofileActive(6))
                    ' Edit STRL: the node shows as a link; then Follow STRL Link opens what it names.
-                   Answering(Sub(d)
+                   UI.Answering(Sub(d)
                                  Type(d, "txtVal", "bracket.stpnc?wp=2&ws=13&tp=0&t=0")
                                  Press(d, "OK")
                              End Sub, Sub() MenuClick(t, 4, "pop_edit_strl"))
@@ -441,27 +419,23 @@ Partial Public Class WorkplanTreeTests
                    Assert.Equal(Kids(2), NodeIds(t.FindNodeForID(2)))
                    MenuClick(t, 3, "pop_ncfuncs")
                    Assert.Equal(Steps(2), NodeIds(t.FindNodeForID(2)))
-                   Answering(Sub(d) Press(d, "No"), Sub() MenuClick(t, 4, "pop_follow_strl"))
+                   UI.Answering(Sub(d) Press(d, "No"), Sub() MenuClick(t, 4, "pop_follow_strl"))
                    Assert.Equal("Bracket", f.GetProjectName())
                    Assert.Equal(13L, t.SelectedExec())
                End Sub)
     End Sub
-End Class
-
-Partial Public Class WorkplanTreeTests
     <Fact>
     Public Sub CompensationAndFaces()
-        UI.Run(Sub()
-                   ' A frame definition (#3) and a compensation workingstep (#4) measured on the
-                   ' machine: their evaluated faces come from the probe, so the design holds them.
-                   File.WriteAllLines(Path.Combine(Folder(), "comp.stpnc"), {"STEPNC-STANDIN 1",
-                       "1 | project | PROJECT | 0 | Comp | MainWorkplan=#2 | Units=mm",
-                       "2 | exec | WORKPLAN | 1 | Main Workplan | WorkpieceToBe=#40 | Setup=0,0,0,0,0,1,1,0,0",
-                       "3 | exec | COMPENSATION_WORKINGSTEP | 2 | Frame | IsFrameDefinition=1 | NominalFaces=#60,#61,#62 | EvaluatedFaces=#63,#64,#65",
-                       "4 | exec | COMPENSATION_WORKINGSTEP | 2 | Compensate | FrameDefinition=#3 | NominalFaces=#61,#62,#63 | EvaluatedFaces=#64,#65,#60",
-                       "5 | exec | MACHINING_WORKINGSTEP | 2 | Finish",
-                       "40 | workpiece | part | 1 | Part"})
-                   Dim t = Open("comp.stpnc")
+        ' A frame definition (#3) and a compensation workingstep (#4) measured on the machine:
+        ' their evaluated faces come from the probe, so the design holds them.
+        File.WriteAllLines(Path.Combine(Folder(), "comp.stpnc"), {"STEPNC-STANDIN 1",
+            "1 | project | PROJECT | 0 | Comp | MainWorkplan=#2 | Units=mm",
+            "2 | exec | WORKPLAN | 1 | Main Workplan | WorkpieceToBe=#40 | Setup=0,0,0,0,0,1,1,0,0",
+            "3 | exec | COMPENSATION_WORKINGSTEP | 2 | Frame | IsFrameDefinition=1 | NominalFaces=#60,#61,#62 | EvaluatedFaces=#63,#64,#65",
+            "4 | exec | COMPENSATION_WORKINGSTEP | 2 | Compensate | FrameDefinition=#3 | NominalFaces=#61,#62,#63 | EvaluatedFaces=#64,#65,#60",
+            "5 | exec | MACHINING_WORKINGSTEP | 2 | Finish",
+            "40 | workpiece | part | 1 | Part"})
+        OnDesign("comp.stpnc", Sub(t)
                    Dim tol = Data().oTol
                    ' Apply Compensation, then Remove Compensation.
                    MenuClick(t, 4, "pop_apply_comp")
@@ -493,17 +467,13 @@ Partial Public Class WorkplanTreeTests
                    Assert.Equal(61L, Data().oFind.GetFeatureFaceNext(5, 0))
                End Sub)
     End Sub
-End Class
-
-Partial Public Class WorkplanTreeTests
     ''' <summary>
     ''' Where Insert NC Function puts a stop (FindInsertBefore/After/AtStart/AtEnd), by what has
     ''' the focus: a step, a workplan, nothing, a step of a selective.
     ''' </summary>
     <Fact>
     Public Sub InsertPlacesFollowTheFocus()
-        UI.Run(Sub()
-                   Dim t = Open("plate.stpnc")
+        OnDesign("plate.stpnc", Sub(t)
                    t.Editable = True
                    ' focus | Before, After, at Start, at End | workplan | place: "before id", "after id", first, last
                    For Each c In {"6|0|3|before 6", "6|1|3|after 6", "6|2|3|first", "6|3|3|last",
@@ -515,7 +485,7 @@ Partial Public Class WorkplanTreeTests
                        Item(t, "tb_new_ncfunc").PerformClick()
                        Dim d = Shown(Of DlgMakeNCFunc)()
                        d.optProgStop.Checked = True
-                       CType(Member(d, "pickInsert"), ComboBox).SelectedIndex = CInt(v(1))
+                       CType(UI.Member(d, "pickInsert"), ComboBox).SelectedIndex = CInt(v(1))
                        d.OK_Button.PerformClick()
                        Dim h = t.SelectedExec()
                        Dim k = Kids(CLng(v(2)))
@@ -525,14 +495,10 @@ Partial Public Class WorkplanTreeTests
                    Next
                End Sub)
     End Sub
-End Class
-
-Partial Public Class WorkplanTreeTests
     ''' <summary>What may move, merge or be dropped, and what stays while the plan is locked.</summary>
     <Fact>
     Public Sub WhatMayMoveOrMerge()
-        UI.Run(Sub()
-                   Dim t = Open("plate.stpnc")
+        OnDesign("plate.stpnc", Sub(t)
                    ' Locked: the editing buttons are off and Delete shows but cannot be clicked.
                    Assert.False(Item(t, "tb_up").Enabled Or Item(t, "tb_down").Enabled Or Tv(t).AllowDrop)
                    RightClick(t, 4).Close()
@@ -557,8 +523,8 @@ Partial Public Class WorkplanTreeTests
                    ' Merging starts from a workingstep only.
                    For Each c In {"3|tb_merge_next", "2|tb_merge_all"}
                        SelectNode(t, CLng(c.Split("|"c)(0)))
-                       Dim said = Answering(Sub(d) Press(d, "OK"), Sub() Item(t, c.Split("|"c)(1)).PerformClick())
-                       Assert.Equal({"Please select a workingstep to start the merge"}, said)
+                       Dim told = Said(Sub(d) Press(d, "OK"), Sub() Item(t, c.Split("|"c)(1)).PerformClick())
+                       Assert.Equal({"Please select a workingstep to start the merge"}, told)
                    Next
                    Assert.Equal({9L, 10L}, Kids(8))
                    ' Nothing is dropped on the project, nor into a selective.
