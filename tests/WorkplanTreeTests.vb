@@ -146,6 +146,32 @@ Public Class WorkplanTreeTests
         Return over
     End Function
 
+    ''' <summary>Types into a box of a dialog and leaves it, so what it is bound to takes the text.</summary>
+    Private Shared Sub Type(ByVal f As Control, ByVal box As String, ByVal text As String)
+        Dim tb = CType(UI.Member(f, box), TextBox)
+        tb.Text = text
+        For Each b As Binding In tb.DataBindings
+            b.WriteValue()
+        Next
+    End Sub
+
+    ''' <summary>The nine numbers of a placement getter: origin, Z axis, X axis.</summary>
+    Private Delegate Sub Getter9(ByVal id As Long, ByRef a0 As Double, ByRef a1 As Double, ByRef a2 As Double, ByRef a3 As Double, ByRef a4 As Double, ByRef a5 As Double, ByRef a6 As Double, ByRef a7 As Double, ByRef a8 As Double)
+
+    Private Shared Function Placement(ByVal getter As Getter9, ByVal id As Long) As Double()
+        Dim a(8) As Double
+        getter(id, a(0), a(1), a(2), a(3), a(4), a(5), a(6), a(7), a(8))
+        Return a
+    End Function
+
+    ''' <summary>Types an origin into a placement dialog (CtlPlacement) and accepts it.</summary>
+    Private Shared Sub PlaceAt(ByVal d As Form, ByVal x As String, ByVal y As String, ByVal z As String)
+        Dim c = UI.Member(d, "ctlPlace")
+        Type(c, "txtStockLocationX", x) : Type(c, "txtStockLocationY", y) : Type(c, "txtStockLocationZ", z)
+        Type(c, "txtAxisZ", "1") : Type(c, "txtRefX", "1")
+        Press(d, "OK")
+    End Sub
+
     <Fact>
     Public Sub InsertsGoWhereTheSelectionSays()
         OnDesign("plate.stpnc", Sub(t)
@@ -223,6 +249,7 @@ Public Class WorkplanTreeTests
                    Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
                End Sub)
     End Sub
+
     <Fact>
     Public Sub EditsReorderAndRename()
         OnDesign("plate.stpnc", Sub(t)
@@ -241,7 +268,7 @@ Public Class WorkplanTreeTests
                    edit.Text = "Slot"
                    t.FindNodeForID(6).EndEdit(False)
                    Assert.Equal({"Face top", "Slot"}, {f.GetExecutableName(4), f.GetExecutableName(6)})
-                   Assert.Equal({"Face top", "Slot"}, NodeTexts(t, 3))
+                   Assert.Equal({"Face top", "Slot"}, t.FindNodeForID(3).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
                    ' Move Up, then Down.
                    SelectNode(t, 6)
                    Item(t, "tb_up").PerformClick()
@@ -296,35 +323,6 @@ Public Class WorkplanTreeTests
                End Sub)
     End Sub
 
-    Private Shared Function NodeTexts(ByVal t As CtlExecTree, ByVal id As Long) As String()
-        Return t.FindNodeForID(id).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
-    End Function
-    ''' <summary>Types into a box of a dialog and leaves it, so what it is bound to takes the text.</summary>
-    Private Shared Sub Type(ByVal f As Control, ByVal box As String, ByVal text As String)
-        Dim tb = CType(UI.Member(f, box), TextBox)
-        tb.Text = text
-        For Each b As Binding In tb.DataBindings
-            b.WriteValue()
-        Next
-    End Sub
-
-    ''' <summary>The nine numbers of a placement getter: origin, Z axis, X axis.</summary>
-    Private Delegate Sub Getter9(ByVal id As Long, ByRef a0 As Double, ByRef a1 As Double, ByRef a2 As Double, ByRef a3 As Double, ByRef a4 As Double, ByRef a5 As Double, ByRef a6 As Double, ByRef a7 As Double, ByRef a8 As Double)
-
-    Private Shared Function Placement(ByVal getter As Getter9, ByVal id As Long) As Double()
-        Dim a(8) As Double
-        getter(id, a(0), a(1), a(2), a(3), a(4), a(5), a(6), a(7), a(8))
-        Return a
-    End Function
-
-    ''' <summary>Types an origin into a placement dialog (CtlPlacement) and accepts it.</summary>
-    Private Shared Sub PlaceAt(ByVal d As Form, ByVal x As String, ByVal y As String, ByVal z As String)
-        Dim c = UI.Member(d, "ctlPlace")
-        Type(c, "txtStockLocationX", x) : Type(c, "txtStockLocationY", y) : Type(c, "txtStockLocationZ", z)
-        Type(c, "txtAxisZ", "1") : Type(c, "txtRefX", "1")
-        Press(d, "OK")
-    End Sub
-
     <Fact>
     Public Sub SetupToolpathAndFixturePlacements()
         OnDesign("bracket.stpnc", Sub(t)
@@ -361,6 +359,7 @@ Public Class WorkplanTreeTests
                    Assert.Equal({7, 8, 9, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupFixtureWorkpieceGet, 2))
                End Sub)
     End Sub
+
     <Fact>
     Public Sub AssignmentsPropertiesFeedsAndStrl()
         OnDesign("plate.stpnc", Sub(t)
@@ -424,6 +423,7 @@ Public Class WorkplanTreeTests
                    Assert.Equal(13L, t.SelectedExec())
                End Sub)
     End Sub
+
     <Fact>
     Public Sub CompensationAndFaces()
         ' A frame definition (#3) and a compensation workingstep (#4) measured on the machine:
@@ -467,6 +467,7 @@ Public Class WorkplanTreeTests
                    Assert.Equal(61L, Data().oFind.GetFeatureFaceNext(5, 0))
                End Sub)
     End Sub
+
     ''' <summary>
     ''' Where Insert NC Function puts a stop (FindInsertBefore/After/AtStart/AtEnd), by what has
     ''' the focus: a step, a workplan, nothing, a step of a selective.
@@ -495,6 +496,7 @@ Public Class WorkplanTreeTests
                    Next
                End Sub)
     End Sub
+
     ''' <summary>What may move, merge or be dropped, and what stays while the plan is locked.</summary>
     <Fact>
     Public Sub WhatMayMoveOrMerge()
