@@ -159,7 +159,14 @@ Public Class AptStepMaker
     End Function
 
     Public Function GetExecutableIsReachable(ByVal nId As Long) As Boolean
-        Return IsKind(nId, "exec") AndAlso Not BGet(nId, "Unreachable")
+        ' A disabled executable, or one under a disabled workplan, is not reached either.
+        If Not IsKind(nId, "exec") OrElse BGet(nId, "Unreachable") Then Return False
+        Dim p As Long = nId
+        While p <> 0
+            If BGet(p, "ExportDisabled") Then Return False
+            p = Par(p)
+        End While
+        Return True
     End Function
 
     Public Function GetExecutableWorkpieceFixture(ByVal nExec As Long) As Long
