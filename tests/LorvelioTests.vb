@@ -1,0 +1,75 @@
+''' <summary>
+''' The Lorvelio palette (View > Lorvelio Tracking): its controller is not on this machine, so the
+''' code's own checks report it as not connected; its Configure dialog and Load still run.
+''' </summary>
+Public Class LorvelioTests
+    Private Const Section As String = "Lorvelio Export"
+
+    ''' <summary>The palette shown through the View menu item, as the user opens it.</summary>
+    Private Shared Function OpenPalette(ByVal m As Main) As PalLorvelio
+        If Not m.LorvelioPalette.Visible Then m.TestingToolStripMenuItem.PerformClick()
+        Return m.LorvelioPalette
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal dlg As Form, ByVal name As String) As T
+        Return CType(dlg.Controls.Find(name, True).Single(), T)
+    End Function
+
+    <Fact>
+    Public Sub ViewMenuTogglesPaletteNotConnected()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   Dim pal = OpenPalette(m)
+                   Assert.True(pal.Visible)
+                   Assert.False(ConnectLorvelio.IsConnected())
+                   Assert.Equal(UserSettings.QueryString(Section & " Offset B", "Name", "Offset B"), pal.rbOfsB.Text)
+                   m.TestingToolStripMenuItem.PerformClick()
+                   Assert.False(pal.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConfigureSavesAndReadsBack()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   Dim pal = OpenPalette(m)
+                   Dim blknums = Not UserSettings.QueryBoolean(Section, "Use Block Numbers")
+                   UI.Answering(Sub(dlg)
+                                    Find(Of ComboBox)(dlg, "pickComments").SelectedIndex = 4
+                                    Find(Of CheckBox)(dlg, "chkBlknums").Checked = blknums
+                                    dlg.ValidateChildren()
+                                    Find(Of Button)(dlg, "OKButton").PerformClick()
+                                End Sub, Sub() pal.bnConfig.PerformClick())
+                   Assert.Equal(CInt(CNCExport.CodeComment.EachPoint), UserSettings.QueryDword(Section, "Comments"))
+                   Assert.Equal(blknums, UserSettings.QueryBoolean(Section, "Use Block Numbers"))
+                   Dim shown As Object() = Nothing
+                   UI.Answering(Sub(dlg)
+                                    shown = {Find(Of ComboBox)(dlg, "pickComments").Text, Find(Of CheckBox)(dlg, "chkBlknums").Checked}
+                                    Find(Of Button)(dlg, "btnCancel").PerformClick()
+                                End Sub, Sub() pal.bnConfig.PerformClick())
+                   Assert.Equal(New Object() {"each movement point", blknums}, shown)
+                   pal.ClosePalette()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoadExportsWithThePresetBeforeAskingTheController()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   Dim prog = Path.Combine(Path.GetTempPath(), "lorvelio-load-test.min")
+                   File.Delete(prog)
+                   UserSettings.SaveString(Section & " Offset B", "File", prog)
+                   UserSettings.SaveDword(Section & " Offset B", "Work Offset", 2)
+                   UserSettings.SaveBoolean(Section, "Program Load", True)
+                   Dim pal = OpenPalette(m)
+                   pal.rbOfsB.Checked = True
+                   pal.bnLoad.PerformClick()
+                   Assert.Equal("Loaded lorvelio-load-test.min", pal.txtStatus.Text)
+                   Dim code = File.ReadAllText(prog)
+                   Assert.Contains("style lorvelio", code)
+                   Assert.Contains("Workoffset=2", code)
+                   Assert.Equal(Drawing.Color.Lime, pal.rbOfsB.BackColor)
+                   pal.ClosePalette()
+               End Sub)
+    End Sub
+End Class
