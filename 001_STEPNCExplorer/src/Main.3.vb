@@ -142,7 +142,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub CNCPluginToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CNCPluginToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CNCTrackingPluginToolStripMenuItem.Click
         If CNCPluginPalette.Visible = False Then
             CNCPluginPalette.ShowPalette(ctlExplore)
         Else
@@ -447,6 +447,21 @@ Partial Public Class Main
         mnu_export_iso13399.Enabled = hasdata
         mnu_export_using_script.Enabled = hasdata
         mnu_export_ap238cc1.Enabled = hasdata
+    End Sub
+
+    ''' <summary>
+    ''' Fills the Export code submenu at start: the quick export, one item a known style (Text the
+    ''' display name, Tag the style key), the full options dialog for another style, and the settings.
+    ''' </summary>
+    Private Sub BuildExportMenu()
+        mnu_export.DropDownItems.Add(New ToolStripMenuItem("Quick Export", Nothing, AddressOf ExportCNCQuick_Click))
+        mnu_export.DropDownItems.Add(New ToolStripSeparator())
+        For Each kvp In CNCExport.KnownStyles
+            mnu_export.DropDownItems.Add(New ToolStripMenuItem(kvp.Value, Nothing, AddressOf ExportCNC_Click) With {.Tag = kvp.Key})
+        Next
+        mnu_export.DropDownItems.Add(New ToolStripMenuItem("Other Style ...", Nothing, Sub(s, a) ctlExplore.ExportCode(Nothing)))
+        mnu_export.DropDownItems.Add(New ToolStripSeparator())
+        mnu_export.DropDownItems.Add(New ToolStripMenuItem("Settings ...", Nothing, AddressOf ExportCNCSettings_Click))
     End Sub
 
     Private Sub ExportCNCSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

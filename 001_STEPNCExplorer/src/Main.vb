@@ -151,6 +151,7 @@ Partial Public Class Main
             ScreenCap.TargetControl(Me)
         End If
         tbcnc_initialize()
+        BuildExportMenu()
         If FeedPalette.WasVisible(False) Then FeedPalette.ShowPalette(ctlExplore)
         If PositionPalette.WasVisible(False) Then PositionPalette.ShowPalette(ctlExplore)
         If CrossSectionPalette.WasVisible(False) Then CrossSectionPalette.ShowPalette(ctlExplore)

@@ -29,7 +29,9 @@ Public Class PalCNCPlugin
         Dim newFont As Font
         oStp = ctl.Data
         oCtl = ctl
-        Call LoadCNC()
+        ' The plug-in chosen in the settings dialog is created and connected (InitPlugin calls LoadCNC).
+        Call LoadReg()
+        Call InitPlugin()
         oStp.oApt.SetCNCexportIsTracking(True)
         simblock = 0
         simtime = New Timer()
