@@ -176,7 +176,7 @@ Public Module CNCExport
             If Not [Enum].IsDefined(GetType(CodeComment), cmt) Then cmt = 0 'unknown comment level
             Me.UseComments = CType(cmt, CodeComment)
             Dim un As Integer = UserSettings.QueryDword(regsection, "Units", CodeUnit.AsIsFile)
-            If Not [Enum].IsDefined(GetType(CodeComment), un) Then un = 1 'invalid unit setting
+            If Not [Enum].IsDefined(GetType(CodeUnit), un) Then un = 1 'invalid unit setting
             Me.UseUnits = CType(un, CodeUnit)
             Me.UseOptStop = UserSettings.QueryBoolean(regsection, "Use Optional Stop", False)
             Me.UseBlkNums = UserSettings.QueryBoolean(regsection, "Use Block Numbers", False)
