@@ -10,16 +10,22 @@ Module UI
     Private thread As Thread
 
     Public Sub Run(ByVal work As Action)
-        If thread Is Nothing Then
-            thread = New Thread(AddressOf Loop_) With {.IsBackground = True}
-            thread.SetApartmentState(ApartmentState.STA)
-            thread.Start()
-        End If
+        ' Test classes run side by side: only the first of them starts the thread.
+        SyncLock queue
+            If thread Is Nothing Then
+                thread = New Thread(AddressOf Loop_) With {.IsBackground = True}
+                thread.SetApartmentState(ApartmentState.STA)
+                thread.Start()
+                AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf DisposeForms
+            End If
+        End SyncLock
         Dim failure As Exception = Nothing
         Using done As New ManualResetEventSlim()
             queue.Add(Sub()
                           Try
                               work()
+                              ' Pending paints run before the test goes on, so none is cut off at the end of the run.
+                              Application.DoEvents()
                           Catch ex As Exception
                               failure = ex
                           End Try
@@ -30,10 +36,28 @@ Module UI
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
+    ''' <summary>
+    ''' At the end of the run the windows are disposed on their own thread, so that no finalizer
+    ''' reaches them once the display has gone (Mono then crashes and the run fails).
+    ''' </summary>
+    Private Sub DisposeForms(ByVal sender As Object, ByVal e As EventArgs)
+        Using done As New ManualResetEventSlim()
+            queue.Add(Sub()
+                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                              Try
+                                  f.Dispose()
+                              Catch ex As Exception
+                              End Try
+                          Next
+                          done.Set()
+                      End Sub)
+            done.Wait(5000)
+        End Using
+    End Sub
+
     Private Sub Loop_()
         For Each a As Action In queue.GetConsumingEnumerable()
             a()
-            Application.DoEvents()
         Next
     End Sub
 
@@ -50,6 +74,34 @@ Module UI
         End If
         Return m
     End Function
+
+    ''' <summary>
+    ''' Runs work while a timer hands each modal dialog it opens (nested ones too) to answer,
+    ''' which fills it and closes it through its own buttons. A failed answer closes the dialog
+    ''' and is thrown after work.
+    ''' </summary>
+    Public Sub Answering(ByVal answer As Action(Of Form), ByVal work As Action)
+        Dim seen As New HashSet(Of Form), failure As Exception = Nothing
+        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   seen.RemoveWhere(Function(x) Not x.Visible)
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If Not (f.Modal AndAlso f.Visible AndAlso seen.Add(f)) Then Continue For
+                                       Try
+                                           answer(f)
+                                       Catch ex As Exception
+                                           failure = ex
+                                           f.Close()
+                                       End Try
+                                       Exit For
+                                   Next
+                               End Sub
+            t.Start()
+            work()
+            t.Stop()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
 
     ''' <summary>
     ''' Calls a Private handler of a form or control, as the user's click would.
