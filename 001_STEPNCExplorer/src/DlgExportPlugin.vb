@@ -102,11 +102,10 @@ Public Class DlgExportPlugin
         cb = New System.Windows.Forms.ComboBox
         cb.Anchor = CType((System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         cb.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        ' Each picker gets its own BindingSource, so choosing an offset on one tab leaves the
-        ' others where they are.
-        Dim bdn As New BindingSource()
-        bdn.DataSource = AvailableOffsets
-        cb.DataSource = bdn
+        ' Each picker gets its own BindingContext, so choosing an offset on one tab leaves the
+        ' others where they are, and the list is there before the picker is on the form.
+        cb.BindingContext = New BindingContext()
+        cb.DataSource = AvailableOffsets
         cb.DisplayMember = "OfsName"
         cb.ValueMember = "OfsNum"
         Return cb
@@ -128,11 +127,6 @@ Public Class DlgExportPlugin
         txFile.Anchor = CType((AnchorStyles.Left Or AnchorStyles.Right), AnchorStyles)
         txName.Anchor = CType((AnchorStyles.Left Or AnchorStyles.Right), AnchorStyles)
 
-        txFile.DataBindings.Add(New Binding("Text", cfg, "File", False, DataSourceUpdateMode.OnPropertyChanged))
-        txName.DataBindings.Add(New Binding("Text", cfg, "Name", False, DataSourceUpdateMode.OnPropertyChanged))
-        ' The saved Wkofs is matched against OfsNum to select the entry.
-        pickOfs.DataBindings.Add(New Binding("SelectedValue", cfg, "Wkofs", True, DataSourceUpdateMode.OnPropertyChanged))
-
         tlp.ColumnCount = 2
         tlp.ColumnStyles.Add(New ColumnStyle())
         tlp.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, 100))
@@ -145,6 +139,11 @@ Public Class DlgExportPlugin
         tlp.Dock = DockStyle.Fill
         alltabs.Controls.Add(tabByO)
         tabByO.Controls.Add(tlp)
+        ' Bound once on the form, so that the bindings take hold.
+        txFile.DataBindings.Add(New Binding("Text", cfg, "File", False, DataSourceUpdateMode.OnPropertyChanged))
+        txName.DataBindings.Add(New Binding("Text", cfg, "Name", False, DataSourceUpdateMode.OnPropertyChanged))
+        ' The saved Wkofs is matched against OfsNum to select the entry.
+        pickOfs.DataBindings.Add(New Binding("SelectedValue", cfg, "Wkofs", True, DataSourceUpdateMode.OnPropertyChanged))
         Return pickOfs
     End Function
 
