@@ -117,7 +117,9 @@ Friend Class DlgExportCode
         pickComments.Items.Add("maximum comments")
 		
 		'get settings from file
-		ctl = ctnUnit.GetControlFromPosition(0, UserSettings.QueryDword("CNC Export", "Units", 0))
+		' Units are saved as a CNCExport.CodeUnit, which the quick export reads too; the rows are
+		' file units (also for machine units), mm and inch.
+		ctl = ctnUnit.GetControlFromPosition(0, Math.Max(UserSettings.QueryDword("CNC Export", "Units", CodeUnit.AsIsFile) - 1, 0))
 		If Not ctl Is Nothing Then CType(ctl, RadioButton).Checked = True
 		
 		chkOffset.Checked = UserSettings.QueryBoolean("CNC Export", "Use Work Offset", False)
@@ -199,13 +201,13 @@ Friend Class DlgExportCode
 		'save unit changes
 		If optUnit_0.Checked Then
 			oStp.oApt.SetCNCexportUnits("asis")
-			UserSettings.SaveDword("CNC Export", "Units", 0)
+			UserSettings.SaveDword("CNC Export", "Units", CodeUnit.AsIsFile)
 		ElseIf optUnit_1.Checked Then 
 			oStp.oApt.SetCNCexportUnits("millimeter")
-			UserSettings.SaveDword("CNC Export", "Units", 1)
+			UserSettings.SaveDword("CNC Export", "Units", CodeUnit.AlwaysMM)
 		ElseIf optUnit_2.Checked Then 
 			oStp.oApt.SetCNCexportUnits("inch")
-			UserSettings.SaveDword("CNC Export", "Units", 2)
+			UserSettings.SaveDword("CNC Export", "Units", CodeUnit.AlwaysInch)
 		End If
 		
 		'save precision digit changes
