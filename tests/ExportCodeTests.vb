@@ -15,6 +15,228 @@ Public Class ExportCodeTests
         Directory.CreateDirectory(dir)
     End Sub
 
+    ''' <summary>
+    ''' Opens the plate sample as File > Open Sample Files does, with the reminder turned off.
+    ''' </summary>
+    Private Shared Function OpenPlate() As Main
+        UserSettings.SaveBoolean("CNC Export", "Show Verify Reminder", False)
+        Dim m = UI.MainForm()
+        m.OpenFile(Path.Combine(Path.GetDirectoryName(GetType(ExportCodeTests).Assembly.Location), "samples", "plate.stpnc"))
+        Return m
+    End Function
+
+    ''' <summary>
+    ''' File > Export code, opened so that its items are enabled as the user sees them.
+    ''' </summary>
+    Private Shared Function ExportMenu(ByVal m As Main) As ToolStripMenuItem
+        Dim menu = DirectCast(m.Controls.Find("MenuStrip1", True)(0), MenuStrip)
+        Dim item = DirectCast(DirectCast(menu.Items("mnu_file"), ToolStripMenuItem).DropDownItems("mnu_export"), ToolStripMenuItem)
+        UI.Click(m, "mnu_export_DropDownOpening", item)
+        Return item
+    End Function
+
+    Private Shared Function Item(ByVal m As Main, ByVal text As String) As ToolStripItem
+        Return ExportMenu(m).DropDownItems.Cast(Of ToolStripItem)().First(Function(i) i.Text = text)
+    End Function
+
+    ''' <summary>
+    ''' Checks that a written program holds each workingstep of the design, as the Finder names
+    ''' them, and returns its text.
+    ''' </summary>
+    Private Shared Function HoldsWorkingsteps(ByVal file As String, ByVal m As Main) As String
+        Dim text = IO.File.ReadAllText(file)
+        Dim find = m.ctlExplore.Data.oFind, todo As New Stack(Of Long)({find.GetMainWorkplan()}), n = 0
+        While todo.Count > 0
+            Dim id = todo.Pop()
+            For i = 0L To find.GetNestedExecutableCount(id) - 1
+                todo.Push(find.GetNestedExecutableNext(id, i))
+            Next
+            If find.IsWorkingstep(id) Then
+                Assert.Contains("| " & find.GetExecutableName(id) & " |", text)
+                n += 1
+            End If
+        End While
+        Assert.True(n > 0)
+        Return text
+    End Function
+
+    <Fact>
+    Public Sub EachStyleItemExportsTheDesign()
+        ClearExportSettings()
+        UI.Run(Sub()
+                   Dim m = OpenPlate()
+                   Dim styles = ExportMenu(m).DropDownItems.Cast(Of ToolStripItem)().Where(Function(i) i.Tag IsNot Nothing).ToList()
+                   ' One item a known style at start: Text the display name, Tag the key.
+                   Assert.Equal(CNCExport.KnownStyles.Take(15).Select(Function(k) k.Key & "=" & k.Value), styles.Select(Function(i) CStr(i.Tag) & "=" & i.Text))
+                   For Each itm In styles
+                       Dim file = Path.Combine(dir, "style." & CStr(itm.Tag))
+                       UserSettings.SaveString("CNC Export Default Work Offset", "File", file)
+                       itm.PerformClick()
+                       Assert.Equal("Wrote " & Path.GetFileName(file), m.ctlExplore.StatusLabel.Text)
+                       Assert.StartsWith("// STEPNC-STANDIN NC code, style " & CStr(itm.Tag) & ";", HoldsWorkingsteps(file, m))
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub QuickExportUsesTheSavedSettingsAndACancelledSaveWritesNothing()
+        ClearExportSettings()
+        Dim cfg As New CNCExport.ExportConfig()
+        cfg.GetReg()
+        cfg.ProgDir = dir
+        cfg.ProgStyle = "heidenhain"
+        cfg.UseUnits = CNCExport.CodeUnit.AlwaysMM
+        cfg.UseDigits = True
+        cfg.NumDigits = 4
+        cfg.UseOptStop = True
+        cfg.DfltOfs.File = "quick.i"
+        cfg.DfltOfs.Wkofs = 2
+        cfg.SaveReg()
+        UI.Run(Sub()
+                   Dim m = OpenPlate()
+                   Item(m, "Quick Export").PerformClick()
+                   Dim text = HoldsWorkingsteps(Path.Combine(dir, "quick.i"), m)
+                   For Each opt In {"style heidenhain;", "Units=millimeter", "NumberOfDigits=4", "Workoffset=2", "InsertStopAfterWorkingstep=1"}
+                       Assert.Contains(opt, text)
+                   Next
+
+                   ' With no file in the settings the save dialog asks; cancelled, nothing is written.
+                   UserSettings.SaveString("CNC Export Default Work Offset", "File", "")
+                   m.ctlExplore.StatusLabel.Text = ""
+                   Dim before = Directory.GetFiles(dir).Length, title As String = Nothing
+                   UI.Answering(Sub(f)
+                                    title = f.Text
+                                    f.Close()
+                                End Sub, Sub() Item(m, "Quick Export").PerformClick())
+                   Assert.Equal("Export Code As", title)
+                   Assert.Equal(before, Directory.GetFiles(dir).Length)
+                   Assert.Equal("", m.ctlExplore.StatusLabel.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FullOptionsDialogExportsAnotherStyleWithItsOptions()
+        ClearExportSettings()
+        UI.Run(Sub()
+                   Dim m = OpenPlate()
+                   Dim file = Path.Combine(dir, "full.txt")
+                   UI.Answering(Sub(f)
+                                    Dim ctl = Function(name As String) f.Controls.Find(name, True)(0)
+                                    Assert.Equal("Specify Export Style", ctl("lblStyle").Text)
+                                    ctl("lblStyle").Text = "mill5"
+                                    ctl("txtPath").Text = file
+                                    DirectCast(ctl("optUnit_2"), RadioButton).Checked = True
+                                    DirectCast(ctl("OKButton"), Button).PerformClick()
+                                End Sub, Sub() Item(m, "Other Style ...").PerformClick())
+                   Dim text = HoldsWorkingsteps(file, m)
+                   Assert.StartsWith("// STEPNC-STANDIN NC code, style mill5;", text)
+                   Assert.Contains("Units=inch", text)
+                   Assert.Equal("mill5", UserSettings.QueryString("CNC Export", "Custom Style"))
+                   ' The units chosen there are the ones the quick export reads back.
+                   Dim cfg As New CNCExport.ExportConfig()
+                   cfg.GetReg()
+                   Assert.Equal(CNCExport.CodeUnit.AlwaysInch, cfg.UseUnits)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReminderShowsBeforeEachExportUntilTurnedOff()
+        ClearExportSettings()
+        UserSettings.SaveString("CNC Export Default Work Offset", "File", Path.Combine(dir, "remind.fanuc"))
+        UI.Run(Sub()
+                   Dim m = OpenPlate()
+                   UserSettings.SaveBoolean("CNC Export", "Show Verify Reminder", True)
+                   Dim shown = 0
+                   UI.Answering(Sub(f)
+                                    Dim w = DirectCast(f, DlgWarnCode)
+                                    shown += 1
+                                    Assert.True(w.chk_show_at_startup.Checked)
+                                    ' kept the first time, turned off the second
+                                    w.chk_show_at_startup.Checked = (shown = 1)
+                                    w.OKButton.PerformClick()
+                                End Sub, Sub()
+                                             For i = 1 To 3
+                                                 Item(m, "FANUC").PerformClick()
+                                             Next
+                                         End Sub)
+                   Assert.Equal(2, shown)
+                   Assert.False(STEPNCExplorer.My.MyProject.Forms.DlgWarnCode.ShowAtStartup())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CustomToolFlutesReachTheExport()
+        ClearExportSettings()
+        UserSettings.SaveString("CNC Export Default Work Offset", "File", Path.Combine(dir, "tools.fanuc"))
+        UI.Run(Sub()
+                   Dim m = OpenPlate()
+                   Dim tool = m.ctlExplore.Data.oFind.GetToolAllNext(0)
+                   UI.Answering(Sub(f)
+                                    If TypeOf f Is DlgCustomTools Then
+                                        Dim rows = DirectCast(f, DlgCustomTools).toolprops.Rows
+                                        ' FM2 plans 5 flutes; the actual count starts from it
+                                        Assert.Equal(5, CInt(rows(0).Cells("act_flutes").Value))
+                                        rows(0).Cells("act_flutes").Value = 4
+                                        DirectCast(f.Controls.Find("OKButton", True)(0), Button).PerformClick()
+                                    Else
+                                        Dim d = DirectCast(f, DlgExportPlugin)
+                                        d.chkToolFeeds.Checked = True
+                                        d.cmdToolSettings.PerformClick()
+                                        d.OKButton.PerformClick()
+                                    End If
+                                End Sub, Sub() Item(m, "Settings ...").PerformClick())
+                   Assert.Equal(4L, m.ctlExplore.Data.oApt.GetCNCexportActualFlutes(tool))
+                   Item(m, "Quick Export").PerformClick()
+                   Assert.Contains("ToolOpts=1", HoldsWorkingsteps(Path.Combine(dir, "tools.fanuc"), m))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PaletteLoadsEachPresetAndTracks()
+        ClearExportSettings()
+        Dim cfg As New CNCExport.ExportConfig()
+        cfg.GetReg()
+        cfg.ProgDir = dir
+        For i = 0 To 2
+            cfg.Presets(i).File = "preset" & i & ".nc"
+            cfg.Presets(i).Wkofs = i + 1
+        Next
+        cfg.SaveReg()
+        UI.Run(Sub()
+                   ' the plug-in found beside the program, as the settings dialog saves it
+                   ConnectCNCPlugin.ActivePlugin = ConnectCNCPlugin.ScanPlugins()(0)
+                   ConnectCNCPlugin.SaveReg()
+                   Dim m = OpenPlate()
+                   m.CNCTrackingPluginToolStripMenuItem.PerformClick()
+                   Dim pal = m.CNCPluginPalette
+                   Assert.False(pal.cbSimulate.Enabled)
+                   For Each rb In {pal.rbOfsA, pal.rbOfsB, pal.rbOfsC}
+                       rb.Checked = True
+                       pal.bnLoad.PerformClick()
+                       Dim n = pal.ActivePresetIndex()
+                       Dim text = HoldsWorkingsteps(Path.Combine(dir, "preset" & n & ".nc"), m)
+                       ' the preset's offset; block numbers, since the plug-in reports N labels
+                       Assert.Contains("Workoffset=" & (n + 1), text)
+                       Assert.Contains("UsingBlocknumbers=1", text)
+                       Assert.Equal("Exported preset" & n & ".nc", pal.txtStatus.Text)
+                       Assert.Equal(System.Drawing.Color.Lime, rb.BackColor)
+                   Next
+
+                   ' Offline, tracking steps through the program's blocks and focuses each one
+                   ' with a toolpath, the last being "Mill slot".
+                   pal.btTrack.PerformClick()
+                   Assert.Equal("Stop Tracking", pal.btTrack.Text)
+                   Dim till = Date.Now.AddSeconds(5)
+                   While m.ctlExplore.Data.oFind.GetExecutableName(m.ctlExplore.Data.FocusExec) <> "Mill slot" AndAlso Date.Now < till
+                       Application.DoEvents()
+                   End While
+                   Assert.Equal("Mill slot", m.ctlExplore.Data.oFind.GetExecutableName(m.ctlExplore.Data.FocusExec))
+                   pal.btTrack.PerformClick()
+                   Assert.Equal("Start Tracking", pal.btTrack.Text)
+                   pal.ClosePalette()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub SettingsDialogIsSavedAndReadBackByThePalette()
         ClearExportSettings()

@@ -76,23 +76,27 @@ Module UI
     End Function
 
     ''' <summary>
-    ''' Runs work while a timer hands each modal dialog it opens (nested ones too) to answer,
-    ''' which fills it and closes it through its own buttons. A failed answer closes the dialog
-    ''' and is thrown after work.
+    ''' Runs work while a timer hands each modal dialog it opens (nested ones too, and the same
+    ''' one each time it opens) to answer, which fills it and closes it through its own buttons. A
+    ''' failed answer closes the dialog and is thrown after work.
     ''' </summary>
     Public Sub Answering(ByVal answer As Action(Of Form), ByVal work As Action)
-        Dim seen As New HashSet(Of Form), failure As Exception = Nothing
+        Dim busy As New HashSet(Of Form), failure As Exception = Nothing
         Using t As New System.Windows.Forms.Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
-                                   seen.RemoveWhere(Function(x) Not x.Visible)
                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If Not (f.Modal AndAlso f.Visible AndAlso seen.Add(f)) Then Continue For
-                                       Try
-                                           answer(f)
-                                       Catch ex As Exception
-                                           failure = ex
-                                           f.Close()
-                                       End Try
+                                       If Not (f.Modal AndAlso f.Visible AndAlso busy.Add(f)) Then Continue For
+                                       ' Answered from the message loop, not inside the tick, so that the
+                                       ' timer goes on to answer a dialog that the answer opens in turn.
+                                       f.BeginInvoke(Sub()
+                                                         Try
+                                                             answer(f)
+                                                         Catch ex As Exception
+                                                             failure = ex
+                                                             f.Close()
+                                                         End Try
+                                                         busy.Remove(f)
+                                                     End Sub)
                                        Exit For
                                    Next
                                End Sub
