@@ -114,4 +114,62 @@ Module UI
         Dim mi = target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
         mi.Invoke(target, New Object() {sender, EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' A Protected or Private field, property or WithEvents control of a form or control.
+    ''' </summary>
+    Public Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim p = target.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return p.GetValue(target)
+        Return target.GetType().GetField(name, flags).GetValue(target)
+    End Function
+
+    ''' <summary>
+    ''' Answers an open or save file dialog with the given path, or a message box with the button
+    ''' of the given text.
+    ''' </summary>
+    Public Function Choosing(ByVal answer As String) As Action(Of Form)
+        Return Sub(f As Form)
+                   Dim boxes = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
+                   Dim accept As String = answer
+                   If boxes.Count > 0 Then
+                       boxes.OrderBy(Function(c) c.Top).First().Text = answer
+                       accept = If(AllControls(f).OfType(Of Button)().Any(Function(b) b.Text.Replace("&", "") = "Save"), "Save", "Open")
+                   End If
+                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = accept).PerformClick()
+               End Sub
+    End Function
+
+    Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(AllControls(k)))
+    End Function
+
+    Public Function AllNodes(ByVal tree As TreeView) As List(Of TreeNode)
+        Dim all As New List(Of TreeNode), todo As New Stack(Of TreeNode)(tree.Nodes.Cast(Of TreeNode)().Reverse())
+        While todo.Count > 0
+            Dim n = todo.Pop()
+            all.Add(n)
+            For i As Integer = n.Nodes.Count - 1 To 0 Step -1
+                todo.Push(n.Nodes(i))
+            Next
+        End While
+        Return all
+    End Function
+
+    ''' <summary>
+    ''' The names of the executables of the open design, walked from the main workplan.
+    ''' </summary>
+    Public Function Names(ByVal data As StpData) As List(Of String)
+        Dim all As New List(Of String), todo As New Stack(Of Long)
+        todo.Push(data.oFind.GetMainWorkplan())
+        While todo.Count > 0
+            Dim id = todo.Pop()
+            all.Add(data.oFind.GetExecutableName(id))
+            For i As Long = 0 To data.oFind.GetNestedExecutableCount(id) - 1
+                todo.Push(data.oFind.GetNestedExecutableNext(id, i))
+            Next
+        End While
+        Return all
+    End Function
 End Module
