@@ -136,6 +136,11 @@ Public Class DlgExportPlugin
         tlp.Controls.Add(txFile, 1, 1)
         tlp.Controls.Add(New Label With {.Text = "Offset", .Anchor = AnchorStyles.Left}, 0, 2)
         tlp.Controls.Add(pickOfs, 1, 2)
+        tlp.RowCount = 4
+        tlp.RowStyles.Add(New RowStyle())
+        tlp.RowStyles.Add(New RowStyle())
+        tlp.RowStyles.Add(New RowStyle())
+        tlp.RowStyles.Add(New RowStyle(SizeType.Percent, 100))
         tlp.Dock = DockStyle.Fill
         alltabs.Controls.Add(tabByO)
         tabByO.Controls.Add(tlp)
