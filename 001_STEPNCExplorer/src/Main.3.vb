@@ -134,7 +134,7 @@ Partial Public Class Main
         NavStrip.Refresh()
     End Sub
 
-    Private Sub TestingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TestingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestingToolStripMenuItem.Click
         If LorvelioPalette.Visible = False Then
             LorvelioPalette.ShowPalette(ctlExplore)
         Else
