@@ -84,23 +84,20 @@ Public Class ImportExportTests
     End Sub
 
     <Fact>
-    Public Sub ShapeImportCancelledOrOfAFileNotThereLeavesTheDesign()
+    Public Sub ShapeImportCancelledOrOfAFileGoneLeavesTheDesign()
         OnDesign("bracket.stpnc", Sub(m, dir)
                                       Dim d = m.ctlExplore.Data
                                       Dim cancel = Sub(f As Form) UI.AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
                                       UI.Answering(cancel, Sub() MenuClick(m, "treeWorkplans", 2, "pop_fixture_shape"))
-                                      ' A file that is not there is refused by the dialog, which is then cancelled.
-                                      Dim dialogs As New List(Of Form)
+                                      ' A file no longer there once chosen is not read, and the program says so.
+                                      Dim gone = Path.Combine(dir, "gone.stp"), shown As New List(Of String)
+                                      File.WriteAllText(gone, "")
                                       UI.Answering(Sub(f)
-                                                       dialogs.Add(f)
-                                                       If dialogs.Count = 1 Then
-                                                           f.BeginInvoke(New Action(Sub() UI.Choosing(Path.Combine(dir, "gone.stp"))(f)))
-                                                       Else
-                                                           UI.Choosing("OK")(f)
-                                                           dialogs(0).BeginInvoke(New Action(Sub() cancel(dialogs(0))))
-                                                       End If
+                                                       shown.Add(f.Text)
+                                                       UI.Choosing(If(shown.Count = 1, gone, "OK"))(f)
+                                                       File.Delete(gone)
                                                    End Sub, Sub() MenuClick(m, "treeWorkplans", 2, "pop_fixture_shape"))
-                                      Assert.Equal({"Import Fixture", "Open"}, dialogs.Select(Function(f) f.Text))
+                                      Assert.Equal({"Import Fixture", "Import Fixture"}, shown)
                                       Assert.Equal("Vise jaws", d.oFind.GetWorkpieceName(d.oApt.GetExecutableWorkpieceFixture(2)))
                                       Assert.False(d.HasChanges())
                                   End Sub)
