@@ -39,16 +39,16 @@ Public Class CtlWorkpieceParams
 
         ' check for block workpiece...
         If nWP <> 0 AndAlso oStp.oFind.GetWorkpieceBlock(nWP, d, w, h, x, y, z) Then
-            txtX.Text = String.Format("Length (x) = {0:0.0#####} {1}", z, s)
-            txtY.Text = String.Format("Width (y) = {0:0.0#####} {1}", w, s)
-            txtZ.Text = String.Format("Height (z) = {0:0.0#####} {1}", h, s)
+            txtX.Text = String.Format("Length (x) = {0:0.0#####} {1}", x, s)
+            txtY.Text = String.Format("Width (y) = {0:0.0#####} {1}", y, s)
+            txtZ.Text = String.Format("Height (z) = {0:0.0#####} {1}", z, s)
 
             txtShape.Text = "Parametric Block Shape"
             picWP.Image = imgList.Images(ICON_BLOCK)
 
             ' check for cylindrical workpiece
         ElseIf nWP <> 0 AndAlso oStp.oFind.GetWorkpieceCylinder(nWP, d, w, h, x, z) Then
-            txtX.Text = String.Format("Length = {0:0.0#####} {1}", h, s)
+            txtX.Text = String.Format("Length = {0:0.0#####} {1}", x, s)
             txtY.Text = String.Format("Diameter = {0:0.0#####} {1}", z, s)
             ' A cylinder fills only two lines, so the third is cleared to drop text left by an
             ' earlier call.
@@ -59,9 +59,9 @@ Public Class CtlWorkpieceParams
 
             ' check for explicit geometry related to workpiece
         ElseIf nWP <> 0 AndAlso oStp.oFind.GetWorkpieceShape(nWP, d, w, h, x, y, z) Then
-            txtX.Text = String.Format("Length (x) = {0:0.0#####} {1}", z, s)
+            txtX.Text = String.Format("Length (x) = {0:0.0#####} {1}", x, s)
             txtY.Text = String.Format("Width (y) = {0:0.0#####} {1}", y, s)
-            txtZ.Text = String.Format("Height (z) = {0:0.0#####} {1}", h, s)
+            txtZ.Text = String.Format("Height (z) = {0:0.0#####} {1}", z, s)
 
             txtShape.Text = "Explicit Geometric Shape"
             picWP.Image = imgList.Images(ICON_EXPLICIT)
