@@ -104,6 +104,27 @@ Module UI
     End Sub
 
     ''' <summary>
+    ''' Runs a test on the UI thread on a fresh copy of a sample design, opened as the program
+    ''' opens a file (a design left changed before is not saved); the copy is saved at the end,
+    ''' so that no later test is asked whether to save it.
+    ''' </summary>
+    Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main))
+        Run(Sub()
+                Dim m = MainForm()
+                Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "sample-copies")).FullName
+                Dim f = Path.Combine(dir, name)
+                File.Copy(Path.Combine(Path.GetDirectoryName(GetType(STEPNCExplorer.Main).Assembly.Location), "samples", name), f, True)
+                Answering(Choosing("No"), Sub() m.OpenFile(f))
+                Assert.Equal(f, m.ctlExplore.Data.strFileName)
+                Try
+                    work(m)
+                Finally
+                    m.ctlExplore.Data.Save()
+                End Try
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Calls a Private handler of a form or control, as the user's click would.
     ''' </summary>
     Public Sub Click(ByVal target As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing)
@@ -136,6 +157,40 @@ Module UI
                    AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = accept).PerformClick()
                End Sub
     End Function
+
+    ''' <summary>
+    ''' Runs work answering its modal windows; returns the messages (or titles) they showed.
+    ''' </summary>
+    Public Function Said(ByVal answer As Action(Of Form), ByVal work As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Answering(Sub(f)
+                      ' A message box draws its text: Mono keeps it in msgbox_text.
+                      Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                      seen.Add(If(msg IsNot Nothing, CStr(msg.GetValue(f)), f.Text))
+                      answer(f)
+                  End Sub, work)
+        Return seen
+    End Function
+
+    ''' <summary>
+    ''' Types into a box of a dialog and leaves it, so what it is bound to takes the text.
+    ''' </summary>
+    Public Sub Type(ByVal f As Control, ByVal box As String, ByVal text As String)
+        Dim tb = CType(Member(f, box), Control)
+        tb.Text = text
+        For Each b As Binding In tb.DataBindings
+            b.WriteValue()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A face picked in the 3D view: the view raises its PickFace event, as a click does.
+    ''' </summary>
+    Public Sub PickFace(ByVal face As Long)
+        Dim v = MainForm().ctlExplore.ViewCtl
+        Dim handler = CType(GetType(STEPNCLib.GeomView).GetField("PickFaceEvent", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(v), [Delegate])
+        handler.DynamicInvoke(v, New STEPNCLib.GeomView.PickGeomEventArgs(face, 0, 0, 0))
+    End Sub
 
     Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(k) {k}.Concat(AllControls(k)))
