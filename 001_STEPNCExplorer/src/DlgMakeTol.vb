@@ -83,7 +83,7 @@ Friend Class DlgMakeTol
         Me.oTols.Add(New TolType(7, "Position Tolerance", 34, TolDatums.AnyDatums))
         Me.oTols.Add(New TolType(8, "Roundness Tolerance", 35, TolDatums.NoDatums))
         Me.oTols.Add(New TolType(9, "Straightness Tolerance", 36, TolDatums.NoDatums))
-        Me.oTols.Add(New TolType(10, "Surface Profile Tolerance", 37, TolDatums.NoDatums))
+        Me.oTols.Add(New TolType(10, "Surface Profile Tolerance", 37, TolDatums.AnyDatums))
         Me.oTols.Add(New TolType(11, "Symmetry Tolerance", 38, TolDatums.AnyDatums))
         Me.oTols.Add(New TolType(12, "Diameter Size", 40, TolDatums.NoDatums, True))
         Me.oTols.Add(New TolType(13, "Radial Size", 50, TolDatums.NoDatums, True))
@@ -253,7 +253,7 @@ Friend Class DlgMakeTol
 
         ' TryParse reads the number using the current culture's decimal separator.
         If Me.txtValue.Text.Trim = "" OrElse Not Double.TryParse(Me.txtValue.Text, d) Then
-            MessageBox.Show("Please specify a numeric value for the surface texture", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("Please specify a numeric value for the tolerance", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.txtValue.Focus()
             Return
         End If
