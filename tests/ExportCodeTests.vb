@@ -62,8 +62,8 @@ Public Class ExportCodeTests
 
     <Fact>
     Public Sub EachStyleItemExportsTheDesign()
-        ClearExportSettings()
         UI.Run(Sub()
+                   ClearExportSettings()
                    Dim m = OpenPlate()
                    Dim styles = ExportMenu(m).DropDownItems.Cast(Of ToolStripItem)().Where(Function(i) i.Tag IsNot Nothing).ToList()
                    ' One item a known style at start: Text the display name, Tag the key.
@@ -116,8 +116,8 @@ Public Class ExportCodeTests
 
     <Fact>
     Public Sub FullOptionsDialogExportsAnotherStyleWithItsOptions()
-        ClearExportSettings()
         UI.Run(Sub()
+                   ClearExportSettings()
                    Dim m = OpenPlate()
                    Dim file = Path.Combine(dir, "full.txt")
                    UI.Answering(Sub(f)
@@ -239,8 +239,8 @@ Public Class ExportCodeTests
 
     <Fact>
     Public Sub SettingsDialogIsSavedAndReadBackByThePalette()
-        ClearExportSettings()
         UI.Run(Sub()
+                   ClearExportSettings()
                    Dim m = UI.MainForm()
                    UI.Answering(Sub(f)
                                     Dim d = DirectCast(f, DlgExportPlugin)

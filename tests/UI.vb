@@ -1,5 +1,5 @@
-Imports System.Collections.Concurrent
-Imports System.Threading
+' Test classes share the program's one main window and its settings: they run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Runs test code on one UI thread for the whole run, as the program runs on its own: the
