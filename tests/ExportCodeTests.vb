@@ -188,6 +188,7 @@ Public Class ExportCodeTests
                    Assert.Equal(4L, m.ctlExplore.Data.oApt.GetCNCexportActualFlutes(tool))
                    Item(m, "Quick Export").PerformClick()
                    Assert.Contains("ToolOpts=1", HoldsWorkingsteps(Path.Combine(dir, "tools.fanuc"), m))
+                   Assert.Contains("ActualFlutes=4", File.ReadAllText(Path.Combine(dir, "tools.fanuc")))
                End Sub)
     End Sub
 

@@ -98,10 +98,12 @@ Public Class AptStepMaker
 
     Public Sub ExportCNC(ByVal prgpath As String, ByVal strCodeStyle As String)
         ' No NC code is computed: block n is the n-th enabled executable under the main workplan,
-        ' written as its design line, and GetCNCexportExecForBlock answers from the same list.
+        ' written as its design line, and GetCNCexportExecForBlock answers from the same list. The
+        ' tools follow, with their custom settings such as the actual flute count.
         Cur.Blocks = Execs(MainWp()).Where(Function(x) GetCNCexportExecIsEnabled(x)).ToList()
         WriteLines(prgpath, "// STEPNC-STANDIN NC code, style " & strCodeStyle & "; " &
             String.Join("; ", Opt.Select(Function(kv) kv.Key & "=" & kv.Value)), Cur.Blocks, Function(n) "N" & n & " ")
+        IO.File.AppendAllLines(prgpath, AllOf("tool").Select(Function(t) "T " & LineOf(t)))
     End Sub
 
     Public Sub ExportWorkpiece(ByVal nWP As Long, ByVal p2 As String)
