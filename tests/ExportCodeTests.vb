@@ -62,8 +62,8 @@ Public Class ExportCodeTests
 
     <Fact>
     Public Sub EachStyleItemExportsTheDesign()
-        ClearExportSettings()
         UI.Run(Sub()
+                   ClearExportSettings()
                    Dim m = OpenPlate()
                    Dim styles = ExportMenu(m).DropDownItems.Cast(Of ToolStripItem)().Where(Function(i) i.Tag IsNot Nothing).ToList()
                    ' One item a known style at start: Text the display name, Tag the key.
@@ -116,8 +116,8 @@ Public Class ExportCodeTests
 
     <Fact>
     Public Sub FullOptionsDialogExportsAnotherStyleWithItsOptions()
-        ClearExportSettings()
         UI.Run(Sub()
+                   ClearExportSettings()
                    Dim m = OpenPlate()
                    Dim file = Path.Combine(dir, "full.txt")
                    UI.Answering(Sub(f)
@@ -188,6 +188,7 @@ Public Class ExportCodeTests
                    Assert.Equal(4L, m.ctlExplore.Data.oApt.GetCNCexportActualFlutes(tool))
                    Item(m, "Quick Export").PerformClick()
                    Assert.Contains("ToolOpts=1", HoldsWorkingsteps(Path.Combine(dir, "tools.fanuc"), m))
+                   Assert.Contains("ActualFlutes=4", File.ReadAllText(Path.Combine(dir, "tools.fanuc")))
                End Sub)
     End Sub
 
@@ -239,8 +240,8 @@ Public Class ExportCodeTests
 
     <Fact>
     Public Sub SettingsDialogIsSavedAndReadBackByThePalette()
-        ClearExportSettings()
         UI.Run(Sub()
+                   ClearExportSettings()
                    Dim m = UI.MainForm()
                    UI.Answering(Sub(f)
                                     Dim d = DirectCast(f, DlgExportPlugin)
