@@ -94,25 +94,6 @@ Public Class WorkplanTreeTests
         b.PerformClick()
     End Sub
 
-    ''' <summary>Runs work answering its modal windows; returns the messages (or titles) they showed.</summary>
-    Private Shared Function Said(ByVal answer As Action(Of Form), ByVal work As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        UI.Answering(Sub(f)
-                         ' A message box draws its text: Mono keeps it in msgbox_text.
-                         Dim msg = f.GetType().GetField("msgbox_text", Flags)
-                         seen.Add(If(msg IsNot Nothing, CStr(msg.GetValue(f)), f.Text))
-                         answer(f)
-                     End Sub, work)
-        Return seen
-    End Function
-
-    ''' <summary>A face picked in the 3D view: the view's PickFace event as a click raises it.</summary>
-    Private Shared Sub PickFace(ByVal face As Long)
-        Dim v = UI.MainForm().ctlExplore.ViewCtl
-        Dim handler = CType(GetType(STEPNCLib.GeomView).GetField("PickFaceEvent", Flags).GetValue(v), [Delegate])
-        handler.DynamicInvoke(v, New STEPNCLib.GeomView.PickGeomEventArgs(face, 0, 0, 0))
-    End Sub
-
     ''' <summary>Raises an event of the tree control as the user's mouse or key does.</summary>
     Private Shared Sub Raise(ByVal t As CtlExecTree, ByVal onEvent As String, ByVal e As EventArgs)
         GetType(Control).GetMethod(onEvent, Flags).Invoke(Tv(t), New Object() {e})
@@ -146,15 +127,6 @@ Public Class WorkplanTreeTests
         Return over
     End Function
 
-    ''' <summary>Types into a box of a dialog and leaves it, so what it is bound to takes the text.</summary>
-    Private Shared Sub Type(ByVal f As Control, ByVal box As String, ByVal text As String)
-        Dim tb = CType(UI.Member(f, box), TextBox)
-        tb.Text = text
-        For Each b As Binding In tb.DataBindings
-            b.WriteValue()
-        Next
-    End Sub
-
     ''' <summary>The nine numbers of a placement getter: origin, Z axis, X axis.</summary>
     Private Delegate Sub Getter9(ByVal id As Long, ByRef a0 As Double, ByRef a1 As Double, ByRef a2 As Double, ByRef a3 As Double, ByRef a4 As Double, ByRef a5 As Double, ByRef a6 As Double, ByRef a7 As Double, ByRef a8 As Double)
 
@@ -167,8 +139,8 @@ Public Class WorkplanTreeTests
     ''' <summary>Types an origin into a placement dialog (CtlPlacement) and accepts it.</summary>
     Private Shared Sub PlaceAt(ByVal d As Form, ByVal x As String, ByVal y As String, ByVal z As String)
         Dim c = UI.Member(d, "ctlPlace")
-        Type(c, "txtStockLocationX", x) : Type(c, "txtStockLocationY", y) : Type(c, "txtStockLocationZ", z)
-        Type(c, "txtAxisZ", "1") : Type(c, "txtRefX", "1")
+        UI.Type(c, "txtStockLocationX", x) : UI.Type(c, "txtStockLocationY", y) : UI.Type(c, "txtStockLocationZ", z)
+        UI.Type(c, "txtAxisZ", "1") : UI.Type(c, "txtRefX", "1")
         Press(d, "OK")
     End Sub
 
@@ -222,7 +194,7 @@ Public Class WorkplanTreeTests
                    Dim none = Shown(Of DlgMakeNCFunc)()
                    none.optHome.Checked = False
                    Dim before = Kids(3).Count
-                   Dim msgs = Said(Sub(d) Press(d, "OK"), Sub() none.OK_Button.PerformClick())
+                   Dim msgs = UI.Said(Sub(d) Press(d, "OK"), Sub() none.OK_Button.PerformClick())
                    Assert.Contains("Unknown NC Function type - could not create", msgs.Single())
                    Assert.Equal(before, Kids(3).Count)
                    ' Insert Frame Definition after "Face plate" (#4) from three picked faces, then a
@@ -230,7 +202,7 @@ Public Class WorkplanTreeTests
                    SelectNode(t, 4)
                    Item(t, "tb_new_frame").PerformClick()
                    Dim c = Shown(Of DlgMakeCompWS)()
-                   PickFace(60) : PickFace(61) : PickFace(62)
+                   UI.PickFace(60) : UI.PickFace(61) : UI.PickFace(62)
                    CType(UI.Member(c, "OKButton"), Button).PerformClick()
                    Dim frame = t.SelectedExec()
                    Assert.Equal(Kids(3).IndexOf(4) + 1, Kids(3).IndexOf(frame))
@@ -239,7 +211,7 @@ Public Class WorkplanTreeTests
                    Assert.Equal({60L, 61L, 62L}, {f1, f2, f3})
                    Item(t, "tb_new_compws").PerformClick()
                    c = Shown(Of DlgMakeCompWS)()
-                   PickFace(63) : PickFace(61) : PickFace(62)
+                   UI.PickFace(63) : UI.PickFace(61) : UI.PickFace(62)
                    CType(UI.Member(c, "OKButton"), Button).PerformClick()
                    Dim comp = t.SelectedExec()
                    Assert.Equal(Kids(3).IndexOf(frame) + 1, Kids(3).IndexOf(comp))
@@ -311,7 +283,7 @@ Public Class WorkplanTreeTests
                    Assert.Equal("WORKPLAN_WITH_SETUP", CStr(t.SelectedNode().Tag))
                    ' Delete from the toolbar and from the menu, each asking first.
                    SelectNode(t, 4)
-                   Dim asked = Said(Sub(d) Press(d, "Yes"), Sub() Item(t, "tb_delete").PerformClick())
+                   Dim asked = UI.Said(Sub(d) Press(d, "Yes"), Sub() Item(t, "tb_delete").PerformClick())
                    Assert.Equal({"Delete executable 'Face top'?"}, asked)
                    Assert.Equal({11L}, Kids(3))
                    Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
@@ -333,7 +305,7 @@ Public Class WorkplanTreeTests
                    MenuClick(t, 3, "pop_edit_setup")
                    Dim s = Shown(Of DlgSetup)()
                    s.optCoords.Checked = True
-                   Type(s, "txtStockLocationX", "10")
+                   UI.Type(s, "txtStockLocationX", "10")
                    Press(s, "Add")
                    Assert.Equal({10, 0, 0, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupGet, 3))
                    Assert.Equal("WORKPLAN_WITH_SETUP", CStr(t.FindNodeForID(3).Tag))
@@ -341,7 +313,7 @@ Public Class WorkplanTreeTests
                    Item(t, "tb_edit_setup").PerformClick()
                    s = Shown(Of DlgSetup)()
                    s.optCoords.Checked = True
-                   Type(s, "txtStockLocationY", "5")
+                   UI.Type(s, "txtStockLocationY", "5")
                    Press(s, "Modify")
                    Assert.Equal({10, 5, 0, 0, 0, 1, 1, 0, 0}, Placement(AddressOf a.WorkplanSetupGet, 3))
                    Item(t, "tb_edit_setup").PerformClick()
@@ -378,12 +350,12 @@ Public Class WorkplanTreeTests
                    Assert.Equal(21L, f.GetWorkingstepTool(4))
                    ' Workpiece properties and machine parameters of "Side 1" (#3).
                    UI.Answering(Sub(d)
-                                 Type(CType(d, DlgPropsExecWorkpiece).rawparams, "txtMaterial", "Brass")
+                                 UI.Type(CType(d, DlgPropsExecWorkpiece).rawparams, "txtMaterial", "Brass")
                                  Press(d, "OK")
                              End Sub, Sub() MenuClick(t, 3, "pop_workpieceprops"))
                    Assert.Equal("Brass", f.GetMaterialName(f.GetExecutableWorkpieceAsIs(3)))
                    UI.Answering(Sub(d)
-                                 Type(d, "txtFeed", "250")
+                                 UI.Type(d, "txtFeed", "250")
                                  Press(d, "OK")
                              End Sub, Sub() MenuClick(t, 3, "pop_machparams"))
                    Assert.Equal(250.0, f.GetMachineParametersFeedrate(3))
@@ -400,7 +372,7 @@ Public Class WorkplanTreeTests
                    Assert.NotEqual(active, Data().oApt.GetCNCexportExecSpeedprofileActive(6))
                    ' Edit STRL: the node shows as a link; then Follow STRL Link opens what it names.
                    UI.Answering(Sub(d)
-                                 Type(d, "txtVal", "bracket.stpnc?wp=2&ws=13&tp=0&t=0")
+                                 UI.Type(d, "txtVal", "bracket.stpnc?wp=2&ws=13&tp=0&t=0")
                                  Press(d, "OK")
                              End Sub, Sub() MenuClick(t, 4, "pop_edit_strl"))
                    Assert.Equal("bracket.stpnc?wp=2&ws=13&tp=0&t=0", Data().oApt.SetNameGetSTRL(4))
@@ -454,7 +426,7 @@ Public Class WorkplanTreeTests
                    ' Edit Faces of the compensation workingstep: its first corner face picked again.
                    MenuClick(t, 4, "pop_edit_faces")
                    Dim comp = Shown(Of DlgFaceManageComp)()
-                   PickFace(65)
+                   UI.PickFace(65)
                    Press(comp, "OK")
                    Dim f1, f2, f3 As Long
                    tol.CompensationWorkingstepGetMeasurementCornerNominalFaces(4, f1, f2, f3)
@@ -462,7 +434,7 @@ Public Class WorkplanTreeTests
                    ' Edit Faces of a workingstep: a picked face is added to it.
                    MenuClick(t, 5, "pop_edit_faces")
                    Dim manage = Shown(Of DlgFaceManage)()
-                   PickFace(61)
+                   UI.PickFace(61)
                    Press(manage, "Done")
                    Assert.Equal(61L, Data().oFind.GetFeatureFaceNext(5, 0))
                End Sub)
@@ -525,7 +497,7 @@ Public Class WorkplanTreeTests
                    ' Merging starts from a workingstep only.
                    For Each c In {"3|tb_merge_next", "2|tb_merge_all"}
                        SelectNode(t, CLng(c.Split("|"c)(0)))
-                       Dim told = Said(Sub(d) Press(d, "OK"), Sub() Item(t, c.Split("|"c)(1)).PerformClick())
+                       Dim told = UI.Said(Sub(d) Press(d, "OK"), Sub() Item(t, c.Split("|"c)(1)).PerformClick())
                        Assert.Equal({"Please select a workingstep to start the merge"}, told)
                    Next
                    Assert.Equal({9L, 10L}, Kids(8))
