@@ -10,7 +10,14 @@ Public Class ExportCodeTests
     ''' </summary>
     Private Shared Sub ClearExportSettings()
         For Each sec In {"CNC Export", "CNC Export Offset A", "CNC Export Offset B", "CNC Export Offset C", "CNC Export Default Work Offset", "CNC Plugin Export"}
-            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(UserSettings.KeyName(sec), False)
+            ' The values go, not the keys: Mono's registry loses later writes to a deleted key.
+            Using k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(UserSettings.KeyName(sec), True)
+                If k IsNot Nothing Then
+                    For Each v In k.GetValueNames()
+                        k.DeleteValue(v)
+                    Next
+                End If
+            End Using
         Next
         Directory.CreateDirectory(dir)
     End Sub
