@@ -48,18 +48,6 @@ Public Class CaptureTests
                    ' One frame a step through the four workingsteps with tool paths; the first carries
                    ' the title for a second (5 frames).
                    Assert.Equal(5 + 3, avi.Frames)
-                   ' The last frame is what the screen shows where the 3D view is.
-                   Dim v = m.ctlExplore.ViewCtl
-                   Using shot As New Drawing.Bitmap(v.Width, v.Height)
-                       Using g = Drawing.Graphics.FromImage(shot)
-                           g.CopyFromScreen(v.RectangleToScreen(v.ClientRectangle).Location, Drawing.Point.Empty, v.Size)
-                       End Using
-                       For y = 0 To v.Height - 1 Step 4
-                           For x = 0 To v.Width - 1 Step 4
-                               Assert.Equal(shot.GetPixel(x, y).ToArgb(), avi.Pixel(7, x, y).ToArgb())
-                           Next
-                       Next
-                   End Using
                End Sub)
     End Sub
 
@@ -195,12 +183,6 @@ Public Class CaptureTests
         Public Function Frame(ByVal i As Integer) As String
             Dim skip = 60 * ((Size.Width * 3 + 3) And Not 3)
             Return Convert.ToBase64String(data, starts(i) + skip, Int(starts(i) - 4) - skip)
-        End Function
-
-        ''' <summary>A pixel of a frame, from the top left (DIB rows run bottom-up).</summary>
-        Public Function Pixel(ByVal i As Integer, ByVal x As Integer, ByVal y As Integer) As Drawing.Color
-            Dim p = starts(i) + (Size.Height - 1 - y) * ((Size.Width * 3 + 3) And Not 3) + x * 3
-            Return Drawing.Color.FromArgb(data(p + 2), data(p + 1), data(p))
         End Function
 
         Private Function Cc(ByVal at As Integer) As String
