@@ -561,7 +561,7 @@ Public Class StpData
     End Enum
 
     ''' <summary>
-    ''' This raises FocusOn with FocusOnType.Executable.
+    ''' This raises FocusOn with FocusOnType.Feature.
     ''' </summary>
     Public Shadows Sub NotifyFocusOnFeature(ByVal sender As Object, ByVal id As Long)
 
@@ -570,7 +570,7 @@ Public Class StpData
         If FocusFeature = id Then Exit Sub
 
         FocusFeature = id
-        RaiseEvent FocusOn(sender, New FocusOnEventArgs(FocusOnType.Executable, id))
+        RaiseEvent FocusOn(sender, New FocusOnEventArgs(FocusOnType.Feature, id))
     End Sub
 
 
