@@ -427,8 +427,9 @@ done:
             ContextNode = treeVals.GetNodeAt(e.Location)
             If ContextNode Is Nothing Then Exit Sub
             Select Case CStr(ContextNode.Tag)
-                Case "TOLERANCE", "PROP-DIAMETER", "PROP-LENGTH", "PROP-RADIUS"
+                Case "TOLERANCE", "PROP-DIAMETER", "PROP-LENGTH", "PROP-RADIUS", "FEATURE"
                     treeVals.SelectedNode = ContextNode
+                    pop_edit.Visible = CStr(ContextNode.Tag) <> "FEATURE"
                     mnu_pop.Show(Me, e.Location)
             End Select
         End If
@@ -531,10 +532,10 @@ done:
         ' An id of 0 skips the workingstep lookup.
         bIsExec = ((cId <> 0) AndAlso (oStp.oFind.IsWorkingstep(cId)))
 
-        If bIsExec Then
+        If bIsExec Or CStr(ContextNode.Tag) = "FEATURE" Then
             Dim oDlg As New DlgFeatureInfo
             oDlg.Initialize(Main.ctlExplore)
-            oDlg.ManageFeature(oStp.oFind.GetWorkingstepProcessFeature(cId))
+            oDlg.ManageFeature(If(bIsExec, oStp.oFind.GetWorkingstepProcessFeature(cId), cId))
             oDlg.Show(Me.FindForm)
         Else
             MessageBox.Show("Properties only for workpieces at the moment")
