@@ -1329,6 +1329,7 @@ NoSelection:
                         bValid = ToolProperty.AssignSTRL(oStp, nId, propId, strValue)
 
                 End Select
+                If Not bValid Then Main.DoStatus("Problems setting value")
 
         End Select
 
