@@ -67,8 +67,13 @@ Public Class FileTests
     Public Sub BackAndForwardFollowTheDesignsOpened()
         UI.Run(Sub()
                    Dim m = UI.MainForm()
-                   m.OpenFile(Sample("bracket.stpnc"))
-                   m.OpenFile(Sample("plate.stpnc"))
+                   ' Copies never opened before: a design opened again keeps its first place in the history.
+                   Dim dir = Path.Combine(Path.GetTempPath(), "history-" & Guid.NewGuid().ToString("N"))
+                   Directory.CreateDirectory(dir)
+                   For Each name In {"bracket.stpnc", "plate.stpnc"}
+                       File.Copy(Sample(name), Path.Combine(dir, name))
+                       m.OpenFile(Path.Combine(dir, name))
+                   Next
                    UI.Click(m, "nav_back_Click")
                    Assert.Equal("bracket - STEP-NC Machine", m.Text)
                    UI.Click(m, "nav_fwd_Click")
