@@ -168,4 +168,91 @@ Module UI
         End While
         Return all
     End Function
+
+    ''' <summary>
+    ''' Runs work on the UI thread with a copy of a sample design opened as File > Open opens it
+    ''' (a design left changed before is not saved). Lines given in extra are added to the copy
+    ''' first. Afterwards the windows work left open are closed and the copy is saved, so that the
+    ''' next open asks nothing.
+    ''' </summary>
+    Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main), Optional ByVal extra As String = "")
+        Run(Sub()
+                Dim file = Path.Combine(Path.GetTempPath(), "stepnc-tests", name)
+                Directory.CreateDirectory(Path.GetDirectoryName(file))
+                IO.File.Copy(Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), "samples", name), file, True)
+                IO.File.AppendAllText(file, extra)
+                Dim m = MainForm()
+                Answering(Choosing("No"), Sub() m.OpenFile(file))
+                Try
+                    work(m)
+                Finally
+                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot m).ToList()
+                        f.Close()
+                    Next
+                    m.ctlExplore.Data.Save()
+                End Try
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the tab that holds the named control of the explore view (treePartProp, lstFeats, ...)
+    ''' and returns the control.
+    ''' </summary>
+    Public Function ShowTab(ByVal m As STEPNCExplorer.Main, ByVal name As String) As Control
+        Dim c As Control = Member(m.ctlExplore, name)
+        DirectCast(c.Parent.Parent, TabControl).SelectedTab = DirectCast(c.Parent, TabPage)
+        Application.DoEvents()
+        Return c
+    End Function
+
+    ''' <summary>
+    ''' The first node of a tree control with the given key (an entity's is "#" and its id).
+    ''' </summary>
+    Public Function Node(ByVal tree As Control, ByVal key As String) As TreeNode
+        Return DirectCast(Member(tree, "treeVals"), TreeView).Nodes.Find(key, True)(0)
+    End Function
+
+    ''' <summary>
+    ''' Calls a private method of a form or control with the given arguments (a pick handler, ...).
+    ''' </summary>
+    Public Sub Invoke(ByVal target As Object, ByVal method As String, ParamArray args() As Object)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
+    End Sub
+
+    ''' <summary>
+    ''' Right-clicks a node where it shows; the tree's own handler opens its context menu.
+    ''' </summary>
+    Public Sub RightClick(ByVal node As TreeNode)
+        node.EnsureVisible()
+        Dim at As New Drawing.Point(node.Bounds.X + 4, node.Bounds.Y + 4)
+        Assert.Same(node, node.TreeView.GetNodeAt(at))
+        Invoke(node.TreeView, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, at.X, at.Y, 0))
+    End Sub
+
+    ''' <summary>
+    ''' Right-clicks a node of a tree control and clicks the named item of the menu it offers.
+    ''' </summary>
+    Public Sub PopClick(ByVal tree As Control, ByVal node As TreeNode, ByVal item As String)
+        RightClick(node)
+        Dim it As ToolStripItem = Member(tree, item)
+        Assert.True(it.Visible, item & " is not offered")
+        DirectCast(Member(tree, "mnu_pop"), ContextMenuStrip).Close()
+        it.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Presses a key in a control (Enter is ChrW(13)).
+    ''' </summary>
+    Public Sub Key(ByVal c As Control, ByVal ch As Char)
+        Invoke(c, "OnKeyPress", New KeyPressEventArgs(ch))
+    End Sub
+
+    ''' <summary>
+    ''' Types text into the edit box of a node being edited and ends the edit as Enter does.
+    ''' </summary>
+    Public Sub TypeLabel(ByVal node As TreeNode, ByVal text As String)
+        Assert.True(node.IsEditing, "no edit started on " & node.Text)
+        node.TreeView.Controls.OfType(Of TextBox)().First().Text = text
+        node.EndEdit(False)
+    End Sub
 End Module
