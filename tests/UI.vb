@@ -172,8 +172,8 @@ Module UI
     ''' <summary>
     ''' Runs work on the UI thread with a copy of a sample design opened as File > Open opens it
     ''' (a design left changed before is not saved). Lines given in extra are added to the copy
-    ''' first. Afterwards the windows work left open are closed and the copy is saved, so that the
-    ''' next open asks nothing.
+    ''' first. Afterwards the windows work opened are closed and the copy is saved, so that the next
+    ''' open asks nothing.
     ''' </summary>
     Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main), Optional ByVal extra As String = "")
         Run(Sub()
@@ -183,10 +183,11 @@ Module UI
                 IO.File.AppendAllText(file, extra)
                 Dim m = MainForm()
                 Answering(Choosing("No"), Sub() m.OpenFile(file))
+                Dim before = Application.OpenForms.Cast(Of Form)().ToList()
                 Try
                     work(m)
                 Finally
-                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot m).ToList()
+                    For Each f In Application.OpenForms.Cast(Of Form)().Except(before).ToList()
                         f.Close()
                     Next
                     m.ctlExplore.Data.Save()
