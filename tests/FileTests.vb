@@ -67,12 +67,11 @@ Public Class FileTests
     Public Sub BackAndForwardFollowTheDesignsOpened()
         UI.Run(Sub()
                    Dim m = UI.MainForm()
-                   ' Copies never opened before: a design opened again keeps its first place in the history.
-                   Dim dir = Path.Combine(Path.GetTempPath(), "history-" & Guid.NewGuid().ToString("N"))
-                   Directory.CreateDirectory(dir)
-                   For Each name In {"bracket.stpnc", "plate.stpnc"}
-                       File.Copy(Sample(name), Path.Combine(dir, name))
-                       m.OpenFile(Path.Combine(dir, name))
+                   ' Fresh copies: a design opened again keeps its place among those other tests opened.
+                   Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
+                   For Each f In {"bracket.stpnc", "plate.stpnc"}
+                       File.Copy(Sample(f), Path.Combine(dir, f))
+                       m.OpenFile(Path.Combine(dir, f))
                    Next
                    UI.Click(m, "nav_back_Click")
                    Assert.Equal("bracket - STEP-NC Machine", m.Text)
