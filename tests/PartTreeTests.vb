@@ -14,21 +14,21 @@ Public Class PartTreeTests
         UI.OnSample("bracket.stpnc", Sub(m)
                                          Dim tree = UI.ShowTab(m, "treePartProp")
                                          Dim tv As TreeView = UI.Member(tree, "treeVals")
-                                         Dim part = UI.Node(tree, "#40")
+                                         Dim part = UI.NodeOf(tree, "#40")
                                          tv.SelectedNode = part
-                                         UI.Key(tv, ChrW(13))
+                                         UI.PressKey(tv, ChrW(13))
                                          UI.TypeLabel(part, "Bracket B")
                                          Assert.Equal("Bracket B", m.ctlExplore.Data.oFind.GetWorkpieceName(40))
                                          Assert.Equal("Bracket B", part.Text)
 
                                          ' Enter on a tolerance, then the menu's Edit Current Value.
-                                         Dim pos = UI.Node(tree, "#73")
+                                         Dim pos = UI.NodeOf(tree, "#73")
                                          tv.SelectedNode = pos
-                                         UI.Key(tv, ChrW(13))
+                                         UI.PressKey(tv, ChrW(13))
                                          UI.TypeLabel(pos, "0.08")
                                          Assert.Equal(0.08, Measured(m, 73))
                                          Assert.EndsWith("(0.08)", pos.Text)
-                                         Dim flat = UI.Node(tree, "#72")
+                                         Dim flat = UI.NodeOf(tree, "#72")
                                          UI.PopClick(tree, flat, "pop_edit_val")
                                          UI.TypeLabel(flat, "0.04")
                                          Assert.Equal(0.04, Measured(m, 72))
@@ -50,7 +50,7 @@ Public Class PartTreeTests
                                                           UI.Member(UI.Member(f, "ctlPlace"), "txtStockLocationZ").Text = "5"
                                                           f.ValidateChildren()
                                                           UI.Member(f, "cmdOK").PerformClick()
-                                                      End Sub, Sub() UI.PopClick(tree, UI.Node(tree, "#40"), "pop_edit_place"))
+                                                      End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#40"), "pop_edit_place"))
                                          Dim p(8) As Double
                                          d.oApt.GetWorkpiecePlacement(40, p(0), p(1), p(2), p(3), p(4), p(5), p(6), p(7), p(8))
                                          Assert.Equal(New Double() {10, 0, 5, 0, 0, 1, 1, 0, 0}, p)
@@ -59,7 +59,7 @@ Public Class PartTreeTests
                                                           Assert.Equal("Bracket", UI.Member(UI.Member(f, "wpparams"), "txtName").Text)
                                                           UI.Member(UI.Member(f, "wpparams"), "txtMaterial").Text = "Titanium"
                                                           UI.Member(f, "cmdOK").PerformClick()
-                                                      End Sub, Sub() UI.PopClick(tree, UI.Node(tree, "#40"), "pop_workpieceprops"))
+                                                      End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#40"), "pop_workpieceprops"))
                                          Assert.Equal("Titanium", d.oFind.GetMaterialName(40))
                                      End Sub)
     End Sub
@@ -67,7 +67,7 @@ Public Class PartTreeTests
     <Fact>
     Public Sub VoxelTestShellAndShapeExport()
         UI.OnSample("bracket.stpnc", Sub(m)
-                                         Dim tree = UI.ShowTab(m, "treePartProp"), part = UI.Node(tree, "#40")
+                                         Dim tree = UI.ShowTab(m, "treePartProp"), part = UI.NodeOf(tree, "#40")
                                          UI.PopClick(tree, part, "pop_show_voxel")
                                          Assert.Equal(40L, UI.Member(tree, "VoxelShowing"))
                                          UI.Answering(Sub(f)
@@ -105,7 +105,7 @@ Public Class PartTreeTests
                                                               Assert.True(dlg.Visible)
                                                           Next
                                                           dlg.Cancel_Button.PerformClick()
-                                                      End Sub, Sub() UI.PopClick(tree, UI.Node(tree, "#40"), "pop_voxel_tol"))
+                                                      End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#40"), "pop_voxel_tol"))
                                          Assert.Equal(Enumerable.Repeat("Voxel Resolution", 4), refused)
                                          Assert.Equal(1.0, UI.Member(tree, "VoxelRes"))
                                      End Sub)
@@ -115,22 +115,22 @@ Public Class PartTreeTests
     Public Sub EditsFacesByPickingAndEstimatesDepth()
         UI.OnSample("bracket.stpnc", Sub(m)
                                          Dim tree = UI.ShowTab(m, "treePartProp"), tol = m.ctlExplore.Data.oTol
-                                         UI.PopClick(tree, UI.Node(tree, "#75"), "pop_edit_faces")
+                                         UI.PopClick(tree, UI.NodeOf(tree, "#75"), "pop_edit_faces")
                                          Dim dlg = Application.OpenForms.OfType(Of DlgFaceManage)().Single()
-                                         UI.Invoke(dlg, "ViewPickFace", m.ctlExplore.ViewCtl, New STEPNCLib.GeomView.PickGeomEventArgs(62, 1, 2, 3))
+                                         UI.CallPrivate(dlg, "ViewPickFace", m.ctlExplore.ViewCtl, New STEPNCLib.GeomView.PickGeomEventArgs(62, 1, 2, 3))
                                          Assert.Equal(2L, tol.GetToleranceFaceCount(75))
                                          Assert.Equal({61L, 62L}, {tol.GetToleranceFaceNext(75, 0), tol.GetToleranceFaceNext(75, 1)})
                                          dlg.Close()
 
-                                         UI.PopClick(tree, UI.Node(tree, "#40"), "pop_depth")
+                                         UI.PopClick(tree, UI.NodeOf(tree, "#40"), "pop_depth")
                                          Dim depth = Application.OpenForms.OfType(Of DlgFaceDepth)().Single()
                                          Dim rows = DirectCast(UI.Member(depth, "lstFaces"), ListView).Items.Cast(Of ListViewItem)()
                                          Assert.Equal({"Top", "Bottom", "Front", "Back", "Left", "Right"}, rows.Select(Function(r) r.Text.Split(" "c)(0)))
                                          depth.Close()
 
                                          ' A face picked in the view bolds the tolerances on it (face 63: #73 and #74).
-                                         UI.Invoke(m.ctlExplore, "ctlView_PickFace", m.ctlExplore.ViewCtl, New STEPNCLib.GeomView.PickGeomEventArgs(63, 1, 2, 3))
-                                         Dim bold = Function(key As String) UI.Node(tree, key).NodeFont IsNot Nothing AndAlso UI.Node(tree, key).NodeFont.Bold
+                                         UI.CallPrivate(m.ctlExplore, "ctlView_PickFace", m.ctlExplore.ViewCtl, New STEPNCLib.GeomView.PickGeomEventArgs(63, 1, 2, 3))
+                                         Dim bold = Function(key As String) UI.NodeOf(tree, key).NodeFont IsNot Nothing AndAlso UI.NodeOf(tree, key).NodeFont.Bold
                                          Assert.Equal({False, True, True, False}, {bold("#72"), bold("#73"), bold("#74"), bold("#75")})
                                      End Sub)
     End Sub
@@ -140,16 +140,16 @@ Public Class PartTreeTests
         UI.OnSample("bracket.stpnc", Sub(m)
                                          Dim tree = UI.ShowTab(m, "treePartProp"), d = m.ctlExplore.Data
                                          Dim has = Function(key As String) UI.AllNodes(UI.Member(tree, "treeVals")).Any(Function(n) n.Name = key)
-                                         UI.PopClick(tree, UI.Node(tree, "#75"), "pop_delete")
+                                         UI.PopClick(tree, UI.NodeOf(tree, "#75"), "pop_delete")
                                          Assert.Equal("", d.oTol.GetToleranceType(75))
                                          Assert.False(has("#75"))
 
-                                         UI.PopClick(tree, UI.Node(tree, "#42"), "pop_delete")
+                                         UI.PopClick(tree, UI.NodeOf(tree, "#42"), "pop_delete")
                                          Assert.Equal("", d.oFind.GetWorkpieceType(42))
                                          Assert.False(has("#42"))
 
                                          ' Only the spare blank is used by nothing.
-                                         UI.PopClick(tree, UI.Node(tree, "other-wp"), "pop_delete_unused")
+                                         UI.PopClick(tree, UI.NodeOf(tree, "other-wp"), "pop_delete_unused")
                                          Assert.Equal({"part", "part", "tool", ""}, {40L, 41L, 43L, 44L}.Select(Function(w) d.oFind.GetWorkpieceType(w)))
                                          Assert.False(has("#44"))
                                      End Sub, "44 | workpiece | part | 1 | Spare blank" & vbLf)

@@ -19,7 +19,7 @@ Public Class ToolTreeTests
     Public Sub EditsCurrentAndNominalValuesNameAndStrl()
         UI.OnSample("plate.stpnc", Sub(m)
                                        Dim tree = UI.ShowTab(m, "treeToolProp"), tv As TreeView = UI.Member(tree, "treeVals"), find = m.ctlExplore.Data.oFind
-                                       Dim tool = UI.Node(tree, "#20"), dia = tool.Nodes("PROP-DIAMETER"), isSet As Boolean, nominal As Double
+                                       Dim tool = UI.NodeOf(tree, "#20"), dia = tool.Nodes("PROP-DIAMETER"), isSet As Boolean, nominal As Double
                                        UI.PopClick(tree, dia, "pop_editcur")
                                        Assert.Equal("1.98", dia.Text)
                                        UI.TypeLabel(dia, "1.97")
@@ -33,7 +33,7 @@ Public Class ToolTreeTests
                                        ' Enter edits the current value.
                                        Dim len = tool.Nodes("PROP-LENGTH")
                                        tv.SelectedNode = len
-                                       UI.Key(tv, ChrW(13))
+                                       UI.PressKey(tv, ChrW(13))
                                        UI.TypeLabel(len, "3.45")
                                        Assert.Equal(3.45, find.GetToolCurrentLength(20, isSet, isSet, nominal))
 
@@ -66,18 +66,18 @@ Public Class ToolTreeTests
         UI.OnSample("plate.stpnc", Sub(m)
                                        Dim tree = UI.ShowTab(m, "treeToolProp"), tv As TreeView = UI.Member(tree, "treeVals")
                                        Dim menu As ToolStripMenuItem = UI.Member(tree, "pop_addprop_menu")
-                                       UI.RightClick(UI.Node(tree, "#21"))
+                                       UI.RightClick(UI.NodeOf(tree, "#21"))
                                        UI.Member(tree, "mnu_pop").Close()
                                        Assert.Equal(typed.Keys, menu.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) CStr(i.Tag)))
                                        For Each kv In typed
-                                           AddParameter(tree, UI.Node(tree, "#21"), kv.Key)
+                                           AddParameter(tree, UI.NodeOf(tree, "#21"), kv.Key)
                                            ' A property the tool has opens for editing; a new one is added empty and edited from its menu.
                                            Dim prop = tv.SelectedNode
                                            If Not prop.IsEditing Then UI.PopClick(tree, prop, "pop_editnom")
                                            UI.TypeLabel(prop, kv.Value)
                                        Next
                                        DirectCast(tree, CtlToolTree).Reload()
-                                       Dim texts = UI.Node(tree, "#21").Nodes.Cast(Of TreeNode)().Where(Function(n) CStr(n.Tag).StartsWith("PROP-")).ToDictionary(Function(n) CStr(n.Tag), Function(n) n.Text)
+                                       Dim texts = UI.NodeOf(tree, "#21").Nodes.Cast(Of TreeNode)().Where(Function(n) CStr(n.Tag).StartsWith("PROP-")).ToDictionary(Function(n) CStr(n.Tag), Function(n) n.Text)
                                        For Each kv In typed
                                            Dim expect = ToolProperty.PropertyName(ToolProperty.ToPropType(kv.Key)) & " = " & If(kv.Key = "PROP-HAND", "left", If(kv.Key = "PROP-THROUGHCOOLANT", "True", kv.Value))
                                            Assert.StartsWith(expect, texts(kv.Key))
@@ -89,7 +89,7 @@ Public Class ToolTreeTests
     Public Sub RefusedValuesShowTheMessageAndChangeNothing()
         UI.OnSample("plate.stpnc", Sub(m)
                                        Dim tree = UI.ShowTab(m, "treeToolProp"), find = m.ctlExplore.Data.oFind
-                                       Dim tool = UI.Node(tree, "#20"), isSet, hasNominal As Boolean, nominal As Double
+                                       Dim tool = UI.NodeOf(tree, "#20"), isSet, hasNominal As Boolean, nominal As Double
                                        AddParameter(tree, tool, "PROP-HAND")
                                        For Each edit In {Tuple.Create("PROP-FLUTES", "pop_editnom", "99999999999"), Tuple.Create("PROP-FLUTES", "pop_editnom", "4.5"),
                                                          Tuple.Create("PROP-DIAMETER", "pop_editcur", "abc"), Tuple.Create("PROP-HAND", "pop_editnom", "up")}
@@ -121,13 +121,13 @@ Public Class ToolTreeTests
                                                         UI.Member(f, "txtUpper").Text = "2.05"
                                                         UI.Member(f, "lstUpperReasons").Text = "regrind limit"
                                                         UI.Member(f, "OKButton").PerformClick()
-                                                    End Sub, Sub() UI.PopClick(tree, UI.Node(tree, "#20").Nodes("PROP-DIAMETER"), "pop_edituplow"))
+                                                    End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#20").Nodes("PROP-DIAMETER"), "pop_edituplow"))
                                        Assert.Equal({"1.95", "required by customer", "2.05", "regrind limit"},
                                                     {CStr(find.GetToolDiameterLower(20, isSet)), find.GetToolDiameterLowerReason(20, isSet), CStr(find.GetToolDiameterUpper(20, isSet)), find.GetToolDiameterUpperReason(20, isSet)})
 
                                        ' Change Tool Assignment: one workingstep, then all of a tool's workingsteps.
                                        For Each pick In {"#4", "dependent-ws"}
-                                           UI.PopClick(tree, UI.Node(tree, "#20").Nodes.Find(pick, True)(0), "pop_change_tool")
+                                           UI.PopClick(tree, UI.NodeOf(tree, "#20").Nodes.Find(pick, True)(0), "pop_change_tool")
                                            Dim dlg = Application.OpenForms.OfType(Of DlgExecTool)().Single()
                                            dlg.chkCompat.Checked = False
                                            UI.Member(dlg, "lstTool").SelectedTool = 21
@@ -139,14 +139,14 @@ Public Class ToolTreeTests
                                        UI.Answering(Sub(f)
                                                         Assert.False(UI.Member(f, "OKButton").Enabled)
                                                         UI.Member(f, "txtNominal").Text = "3.25"
-                                                        UI.Key(UI.Member(f, "txtNominal"), ChrW(13))
-                                                    End Sub, Sub() UI.PopClick(tree, UI.Node(tree, "#20"), "pop_assemble"))
+                                                        UI.PressKey(UI.Member(f, "txtNominal"), ChrW(13))
+                                                    End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#20"), "pop_assemble"))
                                        Assert.Equal(3.25, find.GetToolLength(20, isSet))
 
-                                       UI.PopClick(tree, UI.Node(tree, "#21"), "pop_deletetool")
+                                       UI.PopClick(tree, UI.NodeOf(tree, "#21"), "pop_deletetool")
                                        find.GetToolDiameter(21, isSet)
                                        Assert.False(isSet)
-                                       Assert.Equal("Diameter = <none>", UI.Node(tree, "#21").Nodes("PROP-DIAMETER").Text)
+                                       Assert.Equal("Diameter = <none>", UI.NodeOf(tree, "#21").Nodes("PROP-DIAMETER").Text)
                                    End Sub)
     End Sub
 

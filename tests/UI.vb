@@ -209,14 +209,14 @@ Module UI
     ''' <summary>
     ''' The first node of a tree control with the given key (an entity's is "#" and its id).
     ''' </summary>
-    Public Function Node(ByVal tree As Control, ByVal key As String) As TreeNode
+    Public Function NodeOf(ByVal tree As Control, ByVal key As String) As TreeNode
         Return DirectCast(Member(tree, "treeVals"), TreeView).Nodes.Find(key, True)(0)
     End Function
 
     ''' <summary>
     ''' Calls a private method of a form or control with the given arguments (a pick handler, ...).
     ''' </summary>
-    Public Sub Invoke(ByVal target As Object, ByVal method As String, ParamArray args() As Object)
+    Public Sub CallPrivate(ByVal target As Object, ByVal method As String, ParamArray args() As Object)
         target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
     End Sub
 
@@ -227,7 +227,7 @@ Module UI
         node.EnsureVisible()
         Dim at As New Drawing.Point(node.Bounds.X + 4, node.Bounds.Y + 4)
         Assert.Same(node, node.TreeView.GetNodeAt(at))
-        Invoke(node.TreeView, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, at.X, at.Y, 0))
+        CallPrivate(node.TreeView, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, at.X, at.Y, 0))
     End Sub
 
     ''' <summary>
@@ -244,8 +244,8 @@ Module UI
     ''' <summary>
     ''' Presses a key in a control (Enter is ChrW(13)).
     ''' </summary>
-    Public Sub Key(ByVal c As Control, ByVal ch As Char)
-        Invoke(c, "OnKeyPress", New KeyPressEventArgs(ch))
+    Public Sub PressKey(ByVal c As Control, ByVal ch As Char)
+        CallPrivate(c, "OnKeyPress", New KeyPressEventArgs(ch))
     End Sub
 
     ''' <summary>
