@@ -172,8 +172,8 @@ Module UI
     ''' <summary>
     ''' Runs work on the UI thread with a copy of a sample design opened as File > Open opens it
     ''' (a design left changed before is not saved). Lines given in extra are added to the copy
-    ''' first. Afterwards the windows work opened are closed and the copy is saved, so that the next
-    ''' open asks nothing.
+    ''' first. Afterwards the windows work opened are closed, the tabs it showed are put back and
+    ''' the copy is saved, so that the next open asks nothing.
     ''' </summary>
     Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main), Optional ByVal extra As String = "")
         Run(Sub()
@@ -184,11 +184,16 @@ Module UI
                 Dim m = MainForm()
                 Answering(Choosing("No"), Sub() m.OpenFile(file))
                 Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+                Dim tabs = {"tabsMain", "tabsProg"}.Select(Function(t) CType(Member(m.ctlExplore, t), TabControl)).ToList()
+                Dim shown = tabs.Select(Function(t) t.SelectedTab).ToList()
                 Try
                     work(m)
                 Finally
                     For Each f In Application.OpenForms.Cast(Of Form)().Except(before).ToList()
                         f.Close()
+                    Next
+                    For i = 0 To tabs.Count - 1
+                        If tabs(i).TabPages.Contains(shown(i)) Then tabs(i).SelectedTab = shown(i)
                     Next
                     m.ctlExplore.Data.Save()
                 End Try
