@@ -94,14 +94,15 @@ Public Class PartTreeTests
         UI.OnSample("bracket.stpnc", Sub(m)
                                          Dim tree = UI.ShowTab(m, "treePartProp"), refused As New List(Of String)
                                          UI.Answering(Sub(f)
+                                                          If TypeOf f IsNot DlgVoxelRes Then
+                                                              refused.Add(f.Text)
+                                                              UI.Choosing("OK")(f)
+                                                              Return
+                                                          End If
                                                           Dim dlg = DirectCast(f, DlgVoxelRes)
                                                           For Each typed In {"0", "-0.5", "abc", ""}
                                                               dlg.txtRes.Text = typed
-                                                              UI.Answering(Sub(msg)
-                                                                               If msg Is dlg Then Return
-                                                                               refused.Add(msg.Text)
-                                                                               UI.Choosing("OK")(msg)
-                                                                           End Sub, Sub() dlg.OK_Button.PerformClick())
+                                                              dlg.OK_Button.PerformClick()
                                                               Assert.True(dlg.Visible)
                                                           Next
                                                           dlg.Cancel_Button.PerformClick()
