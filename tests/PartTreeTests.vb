@@ -46,9 +46,8 @@ Public Class PartTreeTests
         UI.OnSample("bracket.stpnc", Sub(m)
                                          Dim tree = UI.ShowTab(m, "treePartProp"), d = m.ctlExplore.Data
                                          UI.Answering(Sub(f)
-                                                          UI.Member(UI.Member(f, "ctlPlace"), "txtStockLocationX").Text = "10"
-                                                          UI.Member(UI.Member(f, "ctlPlace"), "txtStockLocationZ").Text = "5"
-                                                          f.ValidateChildren()
+                                                          UI.Type(UI.Member(f, "ctlPlace"), "txtStockLocationX", "10")
+                                                          UI.Type(UI.Member(f, "ctlPlace"), "txtStockLocationZ", "5")
                                                           UI.Member(f, "cmdOK").PerformClick()
                                                       End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#40"), "pop_edit_place"))
                                          Dim p(8) As Double
@@ -82,7 +81,7 @@ Public Class PartTreeTests
                                          UI.PopClick(tree, part, "pop_show_shell")
                                          Assert.Equal(40L, UI.Member(tree, "ShellShowing"))
 
-                                         Dim file = Path.Combine(Path.GetTempPath(), "stepnc-tests", "bracket-part.stp")
+                                         Dim file = Path.Combine(Path.GetTempPath(), "bracket-part.stp")
                                          IO.File.Delete(file)
                                          UI.Answering(UI.Choosing(file), Sub() UI.PopClick(tree, part, "pop_export"))
                                          Assert.Contains("40 | workpiece | part | 1 | Bracket |", IO.File.ReadAllText(file))
@@ -92,22 +91,21 @@ Public Class PartTreeTests
     <Fact>
     Public Sub VoxelResolutionTakesOnlyANumberAboveZero()
         UI.OnSample("bracket.stpnc", Sub(m)
-                                         Dim tree = UI.ShowTab(m, "treePartProp"), refused As New List(Of String)
-                                         UI.Answering(Sub(f)
-                                                          If TypeOf f IsNot DlgVoxelRes Then
-                                                              refused.Add(f.Text)
-                                                              UI.Choosing("OK")(f)
-                                                              Return
-                                                          End If
-                                                          Dim dlg = DirectCast(f, DlgVoxelRes)
-                                                          For Each typed In {"0", "-0.5", "abc", ""}
-                                                              dlg.txtRes.Text = typed
-                                                              dlg.OK_Button.PerformClick()
-                                                              Assert.True(dlg.Visible)
-                                                          Next
-                                                          dlg.Cancel_Button.PerformClick()
-                                                      End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#40"), "pop_voxel_tol"))
-                                         Assert.Equal(Enumerable.Repeat("Voxel Resolution", 4), refused)
+                                         Dim tree = UI.ShowTab(m, "treePartProp")
+                                         Dim said = UI.Said(Sub(f)
+                                                                If TypeOf f IsNot DlgVoxelRes Then
+                                                                    UI.Choosing("OK")(f)
+                                                                    Return
+                                                                End If
+                                                                Dim dlg = DirectCast(f, DlgVoxelRes)
+                                                                For Each typed In {"0", "-0.5", "abc", ""}
+                                                                    dlg.txtRes.Text = typed
+                                                                    dlg.OK_Button.PerformClick()
+                                                                    Assert.True(dlg.Visible)
+                                                                Next
+                                                                dlg.Cancel_Button.PerformClick()
+                                                            End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#40"), "pop_voxel_tol"))
+                                         Assert.Equal({"Voxel Resolution"}.Concat(Enumerable.Repeat("The resolution must be a number greater than zero", 4)), said)
                                          Assert.Equal(1.0, UI.Member(tree, "VoxelRes"))
                                      End Sub)
     End Sub
@@ -118,7 +116,7 @@ Public Class PartTreeTests
                                          Dim tree = UI.ShowTab(m, "treePartProp"), tol = m.ctlExplore.Data.oTol
                                          UI.PopClick(tree, UI.NodeOf(tree, "#75"), "pop_edit_faces")
                                          Dim dlg = Application.OpenForms.OfType(Of DlgFaceManage)().Single()
-                                         UI.CallPrivate(dlg, "ViewPickFace", m.ctlExplore.ViewCtl, New STEPNCLib.GeomView.PickGeomEventArgs(62, 1, 2, 3))
+                                         UI.PickFace(62)
                                          Assert.Equal(2L, tol.GetToleranceFaceCount(75))
                                          Assert.Equal({61L, 62L}, {tol.GetToleranceFaceNext(75, 0), tol.GetToleranceFaceNext(75, 1)})
                                          dlg.Close()
@@ -130,7 +128,7 @@ Public Class PartTreeTests
                                          depth.Close()
 
                                          ' A face picked in the view bolds the tolerances on it (face 63: #73 and #74).
-                                         UI.CallPrivate(m.ctlExplore, "ctlView_PickFace", m.ctlExplore.ViewCtl, New STEPNCLib.GeomView.PickGeomEventArgs(63, 1, 2, 3))
+                                         UI.PickFace(63)
                                          Dim bold = Function(key As String) UI.NodeOf(tree, key).NodeFont IsNot Nothing AndAlso UI.NodeOf(tree, key).NodeFont.Bold
                                          Assert.Equal({False, True, True, False}, {bold("#72"), bold("#73"), bold("#74"), bold("#75")})
                                      End Sub)

@@ -109,20 +109,31 @@ Module UI
 
     ''' <summary>
     ''' Runs a test on the UI thread on a fresh copy of a sample design, opened as the program
-    ''' opens a file (a design left changed before is not saved); the copy is saved at the end,
-    ''' so that no later test is asked whether to save it.
+    ''' opens a file (a design left changed before is not saved); lines given in extra are added
+    ''' to the copy first. At the end the windows the test opened are closed, the tabs it showed
+    ''' are put back and the copy is saved, so that no later test is asked whether to save it.
     ''' </summary>
-    Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main))
+    Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main), Optional ByVal extra As String = "")
         Run(Sub()
                 Dim m = MainForm()
                 Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "sample-copies")).FullName
                 Dim f = Path.Combine(dir, name)
                 File.Copy(Path.Combine(Path.GetDirectoryName(GetType(STEPNCExplorer.Main).Assembly.Location), "samples", name), f, True)
+                File.AppendAllText(f, extra)
                 Answering(Choosing("No"), Sub() m.OpenFile(f))
                 Assert.Equal(f, m.ctlExplore.Data.strFileName)
+                Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+                Dim tabs = {"tabsMain", "tabsProg"}.Select(Function(t) CType(Member(m.ctlExplore, t), TabControl)).ToList()
+                Dim shown = tabs.Select(Function(t) t.SelectedTab).ToList()
                 Try
                     work(m)
                 Finally
+                    For Each opened In Application.OpenForms.Cast(Of Form)().Except(before).ToList()
+                        opened.Close()
+                    Next
+                    For i = 0 To tabs.Count - 1
+                        If tabs(i).TabPages.Contains(shown(i)) Then tabs(i).SelectedTab = shown(i)
+                    Next
                     m.ctlExplore.Data.Save()
                 End Try
             End Sub)
@@ -227,37 +238,6 @@ Module UI
         End While
         Return all
     End Function
-
-    ''' <summary>
-    ''' Runs work on the UI thread with a copy of a sample design opened as File > Open opens it
-    ''' (a design left changed before is not saved). Lines given in extra are added to the copy
-    ''' first. Afterwards the windows work opened are closed, the tabs it showed are put back and
-    ''' the copy is saved, so that the next open asks nothing.
-    ''' </summary>
-    Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main), Optional ByVal extra As String = "")
-        Run(Sub()
-                Dim file = Path.Combine(Path.GetTempPath(), "stepnc-tests", name)
-                Directory.CreateDirectory(Path.GetDirectoryName(file))
-                IO.File.Copy(Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), "samples", name), file, True)
-                IO.File.AppendAllText(file, extra)
-                Dim m = MainForm()
-                Answering(Choosing("No"), Sub() m.OpenFile(file))
-                Dim before = Application.OpenForms.Cast(Of Form)().ToList()
-                Dim tabs = {"tabsMain", "tabsProg"}.Select(Function(t) CType(Member(m.ctlExplore, t), TabControl)).ToList()
-                Dim shown = tabs.Select(Function(t) t.SelectedTab).ToList()
-                Try
-                    work(m)
-                Finally
-                    For Each f In Application.OpenForms.Cast(Of Form)().Except(before).ToList()
-                        f.Close()
-                    Next
-                    For i = 0 To tabs.Count - 1
-                        If tabs(i).TabPages.Contains(shown(i)) Then tabs(i).SelectedTab = shown(i)
-                    Next
-                    m.ctlExplore.Data.Save()
-                End Try
-            End Sub)
-    End Sub
 
     ''' <summary>
     ''' Shows the tab that holds the named control of the explore view (treePartProp, lstFeats, ...)
