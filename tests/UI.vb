@@ -109,20 +109,31 @@ Module UI
 
     ''' <summary>
     ''' Runs a test on the UI thread on a fresh copy of a sample design, opened as the program
-    ''' opens a file (a design left changed before is not saved); the copy is saved at the end,
-    ''' so that no later test is asked whether to save it.
+    ''' opens a file (a design left changed before is not saved); lines given in extra are added
+    ''' to the copy first. At the end the windows the test opened are closed, the tabs it showed
+    ''' are put back and the copy is saved, so that no later test is asked whether to save it.
     ''' </summary>
-    Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main))
+    Public Sub OnSample(ByVal name As String, ByVal work As Action(Of STEPNCExplorer.Main), Optional ByVal extra As String = "")
         Run(Sub()
                 Dim m = MainForm()
                 Dim dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "sample-copies")).FullName
                 Dim f = Path.Combine(dir, name)
                 File.Copy(Path.Combine(Path.GetDirectoryName(GetType(STEPNCExplorer.Main).Assembly.Location), "samples", name), f, True)
+                File.AppendAllText(f, extra)
                 Answering(Choosing("No"), Sub() m.OpenFile(f))
                 Assert.Equal(f, m.ctlExplore.Data.strFileName)
+                Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+                Dim tabs = {"tabsMain", "tabsProg"}.Select(Function(t) CType(Member(m.ctlExplore, t), TabControl)).ToList()
+                Dim shown = tabs.Select(Function(t) t.SelectedTab).ToList()
                 Try
                     work(m)
                 Finally
+                    For Each opened In Application.OpenForms.Cast(Of Form)().Except(before).ToList()
+                        opened.Close()
+                    Next
+                    For i = 0 To tabs.Count - 1
+                        If tabs(i).TabPages.Contains(shown(i)) Then tabs(i).SelectedTab = shown(i)
+                    Next
                     m.ctlExplore.Data.Save()
                 End Try
             End Sub)
@@ -227,4 +238,66 @@ Module UI
         End While
         Return all
     End Function
+
+    ''' <summary>
+    ''' Shows the tab that holds the named control of the explore view (treePartProp, lstFeats, ...)
+    ''' and returns the control.
+    ''' </summary>
+    Public Function ShowTab(ByVal m As STEPNCExplorer.Main, ByVal name As String) As Control
+        Dim c As Control = Member(m.ctlExplore, name)
+        DirectCast(c.Parent.Parent, TabControl).SelectedTab = DirectCast(c.Parent, TabPage)
+        Application.DoEvents()
+        Return c
+    End Function
+
+    ''' <summary>
+    ''' The first node of a tree control with the given key (an entity's is "#" and its id).
+    ''' </summary>
+    Public Function NodeOf(ByVal tree As Control, ByVal key As String) As TreeNode
+        Return DirectCast(Member(tree, "treeVals"), TreeView).Nodes.Find(key, True)(0)
+    End Function
+
+    ''' <summary>
+    ''' Calls a private method of a form or control with the given arguments (a pick handler, ...).
+    ''' </summary>
+    Public Sub CallPrivate(ByVal target As Object, ByVal method As String, ParamArray args() As Object)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
+    End Sub
+
+    ''' <summary>
+    ''' Right-clicks a node where it shows; the tree's own handler opens its context menu.
+    ''' </summary>
+    Public Sub RightClick(ByVal node As TreeNode)
+        node.EnsureVisible()
+        Dim at As New Drawing.Point(node.Bounds.X + 4, node.Bounds.Y + 4)
+        Assert.Same(node, node.TreeView.GetNodeAt(at))
+        CallPrivate(node.TreeView, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, at.X, at.Y, 0))
+    End Sub
+
+    ''' <summary>
+    ''' Right-clicks a node of a tree control and clicks the named item of the menu it offers.
+    ''' </summary>
+    Public Sub PopClick(ByVal tree As Control, ByVal node As TreeNode, ByVal item As String)
+        RightClick(node)
+        Dim it As ToolStripItem = Member(tree, item)
+        Assert.True(it.Visible, item & " is not offered")
+        DirectCast(Member(tree, "mnu_pop"), ContextMenuStrip).Close()
+        it.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Presses a key in a control (Enter is ChrW(13)).
+    ''' </summary>
+    Public Sub PressKey(ByVal c As Control, ByVal ch As Char)
+        CallPrivate(c, "OnKeyPress", New KeyPressEventArgs(ch))
+    End Sub
+
+    ''' <summary>
+    ''' Types text into the edit box of a node being edited and ends the edit as Enter does.
+    ''' </summary>
+    Public Sub TypeLabel(ByVal node As TreeNode, ByVal text As String)
+        Assert.True(node.IsEditing, "no edit started on " & node.Text)
+        node.TreeView.Controls.OfType(Of TextBox)().First().Text = text
+        node.EndEdit(False)
+    End Sub
 End Module
