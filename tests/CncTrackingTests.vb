@@ -96,6 +96,31 @@ Public Class CncTrackingTests
     End Sub
 
     <Fact>
+    Public Sub PluginPaletteTracksTheMachineAtTheToolbarUrl()
+        UI.Run(Sub()
+                   Dim m = UI.MainForm()
+                   m.OpenFile(FileTests.Sample("plate.stpnc"))
+                   Dim url = WriteCurrent(Current("N3", "1.5 2 -0.25"))
+                   TypeUrl(m, url)
+                   ' The built-in reader found beside the program, as the plug-in settings dialog saves it.
+                   ConnectCNCPlugin.ActivePlugin = ConnectCNCPlugin.ScanPlugins()(0)
+                   ConnectCNCPlugin.SaveReg()
+                   m.CNCTrackingPluginToolStripMenuItem.PerformClick()
+                   Dim pal = m.CNCPluginPalette
+                   Assert.True(ConnectCNCPlugin.IsConnected())
+                   Assert.Equal("Mill-T", ConnectCNCPlugin.GetMachineDesc())
+                   UI.Answering(UI.Choosing(Path.Combine(Path.GetTempPath(), "plugin-track.nc")), Sub() pal.bnLoad.PerformClick())
+                   pal.btTrack.PerformClick()
+                   Dim focus = Function() m.ctlExplore.Data.oFind.GetExecutableName(m.ctlExplore.Data.FocusExec)
+                   Assert.True(Until(Function() focus() = "Face plate"))
+                   WriteCurrent(Current("N4", "4 5 6"), url)
+                   Assert.True(Until(Function() focus() = "Mill slot"))
+                   pal.btTrack.PerformClick()
+                   pal.ClosePalette()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub InfoWindowShowsTheMachineAndFollowsIt()
         UI.Run(Sub()
                    Dim m = UI.MainForm()
@@ -123,7 +148,10 @@ Public Class CncTrackingTests
                    Dim m = UI.MainForm()
                    TypeUrl(m, "   ")
                    Assert.Equal("Machine URL", m.tbcnc_url.Text)
+                   ' Leaving the box then keeps the prompt out of the URL.
+                   Raise(m, "OnLeave", EventArgs.Empty)
                    Assert.Equal("", Remote(m).TrackURL)
+                   Assert.Equal("", UserSettings.QueryString("MT Connect", "Machine URL"))
                    For Each url In {"", Path.Combine(Path.GetTempPath(), "no-agent-here", "current")}
                        If url <> "" Then TypeUrl(m, url)
                        m.tbcnc_track.PerformClick()

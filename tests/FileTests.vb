@@ -44,6 +44,9 @@ Public Class FileTests
                                 End Sub, Sub() m.OpenFile(bad))
                    Assert.Equal("Problems loading", shown)
                    Assert.Contains("Roughing", UI.Names(m.ctlExplore.Data))
+                   ' still under its own name, so File > Save does not write over the other file
+                   Assert.Equal(Sample("bracket.stpnc"), m.ctlExplore.Data.strFileName)
+                   Assert.Equal("bracket - STEP-NC Machine", m.Text)
                End Sub)
     End Sub
 

@@ -58,10 +58,19 @@ Public Class LorvelioTests
                    Dim m = UI.MainForm()
                    Dim prog = Path.Combine(Path.GetTempPath(), "lorvelio-load-test.min")
                    File.Delete(prog)
-                   UserSettings.SaveString(Section & " Offset B", "File", prog)
-                   UserSettings.SaveDword(Section & " Offset B", "Work Offset", 2)
-                   UserSettings.SaveBoolean(Section, "Program Load", True)
                    Dim pal = OpenPalette(m)
+                   ' Preset B set in the Configure dialog: its tab shows the saved name.
+                   UI.Answering(Sub(dlg)
+                                    Find(Of CheckBox)(dlg, "cbLoadCNC").Checked = True
+                                    Dim tabs = Find(Of TabControl)(dlg, "alltabs")
+                                    tabs.SelectedIndex = 2
+                                    Dim preset = DirectCast(tabs.SelectedTab.Controls(0), TableLayoutPanel)
+                                    Assert.Equal(pal.rbOfsB.Text, preset.GetControlFromPosition(1, 0).Text)
+                                    preset.GetControlFromPosition(1, 1).Text = prog
+                                    DirectCast(preset.GetControlFromPosition(1, 2), ComboBox).SelectedValue = 2
+                                    dlg.ValidateChildren()
+                                    Find(Of Button)(dlg, "OKButton").PerformClick()
+                                End Sub, Sub() pal.bnConfig.PerformClick())
                    pal.rbOfsB.Checked = True
                    pal.bnLoad.PerformClick()
                    Assert.Equal("Loaded lorvelio-load-test.min", pal.txtStatus.Text)

@@ -135,11 +135,11 @@ Public Class ToolTreeTests
                                        Next
                                        Assert.Equal({21L, 21L}, {find.GetWorkingstepTool(4), find.GetWorkingstepTool(6)})
 
-                                       ' Assembly length: the stand-in reports no ISO 13399 data, so Modify is off; Enter in the box applies it.
+                                       ' Assembly length: the tool's ISO 13399 assembly gives the recommended length, and Modify applies the one typed.
                                        UI.Answering(Sub(f)
-                                                        Assert.False(UI.Member(f, "OKButton").Enabled)
+                                                        Assert.Equal("3.5", UI.Member(f, "txtRec").Text)
                                                         UI.Member(f, "txtNominal").Text = "3.25"
-                                                        UI.PressKey(UI.Member(f, "txtNominal"), ChrW(13))
+                                                        UI.Member(f, "OKButton").PerformClick()
                                                     End Sub, Sub() UI.PopClick(tree, UI.NodeOf(tree, "#20"), "pop_assemble"))
                                        Assert.Equal(3.25, find.GetToolLength(20, isSet))
 

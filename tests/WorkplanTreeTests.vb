@@ -322,7 +322,10 @@ Public Class WorkplanTreeTests
                    Assert.Equal("WORKPLAN", CStr(t.FindNodeForID(3).Tag))
                    ' Toolpath Placement of "Face top" (#4).
                    MenuClick(t, 4, "pop_edit_pathplace")
-                   PlaceAt(Shown(Of DlgPlacement)(), "1", "2", "3")
+                   Dim p = Shown(Of DlgPlacement)(), c = UI.Member(p, "ctlPlace")
+                   ' Never placed: the origin with the standard axes.
+                   Assert.Equal({"0", "0", "1", "1", "0", "0"}, {"txtAxisX", "txtAxisY", "txtAxisZ", "txtRefX", "txtRefY", "txtRefZ"}.Select(Function(b) CStr(UI.Member(c, b).Text)))
+                   PlaceAt(p, "1", "2", "3")
                    Assert.Equal({1, 2, 3, 0, 0, 1, 1, 0, 0}, Placement(AddressOf Data().oFind.GetWorkingstepToolpathOrientation, 4))
                    ' The fixture's machine mount and workpiece mount references of the main workplan.
                    UI.Answering(Sub(d) PlaceAt(d, "4", "5", "6"), Sub() MenuClick(t, 2, "pop_fixture_mountref"))

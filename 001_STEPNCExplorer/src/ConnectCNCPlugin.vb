@@ -39,6 +39,8 @@ Public Class ConnectCNCPlugin
         If ActivePluginObj IsNot Nothing Then ActivePluginObj.UnloadCNC() 'unload current connection if any
         ' DirectCast throws if the created instance does not implement ICNCPlugin.
         ActivePluginObj = DirectCast(PluginServices.CreateInstance(ActivePlugin), stepnc_plugin.ICNCPlugin)
+        ' The built-in reader polls the machine URL that the CNC toolbar keeps.
+        If TypeOf ActivePluginObj Is stepnc_plugin.MTConnectBuiltin Then DirectCast(ActivePluginObj, stepnc_plugin.MTConnectBuiltin).ServerURL = UserSettings.QueryString("MT Connect", "Machine URL")
         ' The returned object does not show whether LoadCNC succeeded. IsConnected reports that.
         LoadCNC()
         Return ActivePluginObj

@@ -174,9 +174,6 @@ Friend Class DlgExportCode
 		' An empty path opens the file picker first. If that is cancelled, the dialog stays open.
 		If String.IsNullOrEmpty(txtPath.Text) AndAlso Not GetFile() Then Exit Sub
 		
-		' Set before validation so a later reset to None can keep the form open after this handler
-		' returns.
-		DialogResult = System.Windows.Forms.DialogResult.OK
 		Cursor = System.Windows.Forms.Cursors.WaitCursor
 		' Repaints so the wait cursor shows before the export starts.
 		Refresh()
@@ -185,13 +182,14 @@ Friend Class DlgExportCode
             ' The prompt text counts as no style entered.
             If lblStyle.Text = "" Or lblStyle.Text = "Specify Export Style" Then
                 MessageBox.Show("Please specify an export style", "Export Code", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                DialogResult = System.Windows.Forms.DialogResult.None
                 Cursor = System.Windows.Forms.Cursors.Default
                 Exit Sub
             End If
             strCodeStyle = lblStyle.Text
             UserSettings.SaveString("CNC Export", "Custom Style", strCodeStyle)
         End If
+		' Set once the checks pass: a message shown while it is OK would close the form.
+		DialogResult = System.Windows.Forms.DialogResult.OK
 		
 		bSyncChanges = False
 		

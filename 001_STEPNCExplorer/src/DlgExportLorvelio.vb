@@ -118,9 +118,10 @@ Friend Class DlgExportLorvelio
         cb.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         cb.ForeColor = System.Drawing.SystemColors.WindowText
         cb.RightToLeft = System.Windows.Forms.RightToLeft.No
-        ' Each picker gets its own BindingSource, so each has its own position. If every combo
-        ' bound the shared list directly, they would share one CurrencyManager, and choosing an
-        ' offset on one tab would move all the others.
+        ' Each picker gets its own BindingContext and BindingSource, so each has its own position.
+        ' If every combo bound the shared list directly, they would share one CurrencyManager, and
+        ' choosing an offset on one tab would move all the others.
+        cb.BindingContext = New BindingContext()
         Dim bdn As New BindingSource()
         bdn.DataSource = AvailableOffsets
         cb.DataSource = bdn
@@ -154,12 +155,6 @@ Friend Class DlgExportLorvelio
         txFile.Anchor = CType((AnchorStyles.Left Or AnchorStyles.Right), AnchorStyles)
         txName.Anchor = CType((AnchorStyles.Left Or AnchorStyles.Right), AnchorStyles)
 
-        txFile.DataBindings.Add(New Binding("Text", cfg, "File"))
-        txName.DataBindings.Add(New Binding("Text", cfg, "Name"))
-
-        ' The saved Wkofs is matched against OfsNum to select the entry.
-        pickOfs.DataBindings.Add(New Binding("SelectedValue", cfg, "Wkofs", True))
-
         tlp.ColumnCount = 3
         tlp.ColumnStyles.Add(New ColumnStyle())
         tlp.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, 100))
@@ -180,6 +175,12 @@ Friend Class DlgExportLorvelio
         tlp.TabIndex = 8
         alltabs.Controls.Add(tabByO)
         tabByO.Controls.Add(tlp)
+        ' Bound once on the form, so that the bindings take hold.
+        txFile.DataBindings.Add(New Binding("Text", cfg, "File"))
+        txName.DataBindings.Add(New Binding("Text", cfg, "Name"))
+
+        ' The saved Wkofs is matched against OfsNum to select the entry.
+        pickOfs.DataBindings.Add(New Binding("SelectedValue", cfg, "Wkofs", True))
         Return pickOfs
     End Function
 

@@ -686,7 +686,7 @@ Partial Public Class Main
 
     Private Sub CNCURL_Set(ByVal newval As String)
         Dim nv As String = newval.Trim()
-        If nv.Length = 0 Then
+        If nv.Length = 0 Or nv = "Machine URL" Then
             ' A blank entry shows the "Machine URL" prompt in the box but stores an empty tracking
             ' URL.
             tbcnc_url.Text = "Machine URL"

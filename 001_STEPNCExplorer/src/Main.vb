@@ -186,7 +186,7 @@ Partial Public Class Main
 
     Private Sub FileNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_new.Click, tb_new.Click
         ctlExplore.NewProject()
-        DoTitle(ctlExplore.Data.strFileName)
+        DoTitle(System.IO.Path.GetFileNameWithoutExtension(ctlExplore.Data.strFileName))
     End Sub
 
     Private Sub FileOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_file_open.Click, tb_open.Click

@@ -82,8 +82,8 @@ Public Class StpData
     Public Sub OpenAsAP224(ByVal strFile As String)
         ' The converted project is written beside the source with a .stpnc extension, e.g.
         ' "part.stp" becomes "part.stpnc". Later saves go to that file, not to the AP224 source.
-        strFileName = System.IO.Path.ChangeExtension(strFile, "stpnc")
         oApt.Open224andMakeWorkingSteps(strFile)
+        strFileName = System.IO.Path.ChangeExtension(strFile, "stpnc")
         oApt.SaveAsModules(strFileName)
         ' Finder opens the file just written, so both objects see the same converted design.
         oFind.Open238(strFileName)
@@ -96,9 +96,10 @@ Public Class StpData
 
     Public Sub OpenAsSTEPNC(ByVal strFile As String)
 
+        oApt.Open238(strFile)
+        oFind.Open238(strFile)
+        ' Named only once opened, so a failed open leaves the design under its own name.
         strFileName = strFile
-        oApt.Open238(strFileName)
-        oFind.Open238(strFileName)
 
         ClearFocus()
 

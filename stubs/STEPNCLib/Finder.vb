@@ -895,6 +895,8 @@ Public Class Finder
 
     Public Sub GetWorkingstepToolpathOrientation(ByVal nDataID As Long, ByRef locX As Double, ByRef locY As Double, ByRef locZ As Double, ByRef dirZX As Double, ByRef dirZY As Double, ByRef dirZZ As Double, ByRef dirXX As Double, ByRef dirXY As Double, ByRef dirXZ As Double)
         Get9(nDataID, "ToolpathOrientation", locX, locY, locZ, dirZX, dirZY, dirZZ, dirXX, dirXY, dirXZ)
+        ' A workingstep never placed sits at the origin with the standard axes.
+        If dirZX = 0 AndAlso dirZY = 0 AndAlso dirZZ = 0 Then dirZZ = 1 : dirXX = 1
     End Sub
 
     Public Function GetWorkingstepType(ByVal nWS As Long) As String

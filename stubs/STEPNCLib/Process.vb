@@ -299,8 +299,9 @@ Public Class Process
     End Sub
 
     Public Sub ToolAssemblyUsingISO13399Data(ByVal nId As Long, ByRef bRebuildTool As Boolean, ByRef bReloadLayout As Boolean)
-        ' Engine computation, not rebuilt: the design stays as it is.
-        bRebuildTool = False : bReloadLayout = False
+        ' Engine computation, not rebuilt: the design stays as it is; the last result answers
+        ' whether the tool has an assembly.
+        bRebuildTool = False : bReloadLayout = ToolAssemblyUsingISO13399DataHasAssembly(nId)
     End Sub
 
     Public Sub ToolAssemblyUsingISO13399DataChangeFilename(ByVal nId As Long, ByVal sFile As String, ByVal p3 As Boolean)
