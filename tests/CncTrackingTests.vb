@@ -100,7 +100,7 @@ Public Class CncTrackingTests
         UI.Run(Sub()
                    Dim m = UI.MainForm()
                    m.OpenFile(FileTests.Sample("plate.stpnc"))
-                   Dim url = WriteCurrent(Current("N3", "1.5 2 -0.25"))
+                   Dim url = WriteCurrent(Current("N4", "4 5 6"))
                    TypeUrl(m, url)
                    ' The built-in reader found beside the program, as the plug-in settings dialog saves it.
                    ConnectCNCPlugin.ActivePlugin = ConnectCNCPlugin.ScanPlugins()(0)
@@ -109,12 +109,15 @@ Public Class CncTrackingTests
                    Dim pal = m.CNCPluginPalette
                    Assert.True(ConnectCNCPlugin.IsConnected())
                    Assert.Equal("Mill-T", ConnectCNCPlugin.GetMachineDesc())
-                   UI.Answering(UI.Choosing(Path.Combine(Path.GetTempPath(), "plugin-track.nc")), Sub() pal.bnLoad.PerformClick())
+                   Dim prog = Path.Combine(Path.GetTempPath(), "plugin-track.nc")
+                   File.Delete(prog)
+                   UI.Answering(UI.Choosing(prog), Sub() pal.bnLoad.PerformClick())
                    pal.btTrack.PerformClick()
                    Dim focus = Function() m.ctlExplore.Data.oFind.GetExecutableName(m.ctlExplore.Data.FocusExec)
-                   Assert.True(Until(Function() focus() = "Face plate"))
-                   WriteCurrent(Current("N4", "4 5 6"), url)
+                   ' Load focuses the first workingstep; the machine is at N4 ("Mill slot"), then N3 ("Face plate").
                    Assert.True(Until(Function() focus() = "Mill slot"))
+                   WriteCurrent(Current("N3", "1.5 2 -0.25"), url)
+                   Assert.True(Until(Function() focus() = "Face plate"))
                    pal.btTrack.PerformClick()
                    pal.ClosePalette()
                End Sub)
