@@ -38,7 +38,7 @@ Public Class ExportCodeTests
     Private Shared Function ExportMenu(ByVal m As Main) As ToolStripMenuItem
         Dim menu = DirectCast(m.Controls.Find("MenuStrip1", True)(0), MenuStrip)
         Dim item = DirectCast(DirectCast(menu.Items("mnu_file"), ToolStripMenuItem).DropDownItems("mnu_export"), ToolStripMenuItem)
-        UI.Click(m, "mnu_export_DropDownOpening", item)
+        UI.Open(item)
         Return item
     End Function
 
@@ -267,7 +267,7 @@ Public Class ExportCodeTests
                                     presetA.GetControlFromPosition(1, 1).Text = "left.nc"
                                     DirectCast(presetA.GetControlFromPosition(1, 2), ComboBox).SelectedValue = 2
                                     d.OKButton.PerformClick()
-                               End Sub, Sub() UI.Click(m, "ExportCNCSettings_Click"))
+                               End Sub, Sub() Item(m, "Settings ...").PerformClick())
                    Dim cfg As New CNCExport.ExportConfig()
                    cfg.GetReg()
                    Assert.Equal(New Object() {"haas", dir, CNCExport.CodeUnit.AlwaysInch, CNCExport.CodeComment.MaxComments, True, 5, True, False},

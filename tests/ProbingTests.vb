@@ -8,15 +8,15 @@ Public Class ProbingTests
         UI.OnSample("bracket.stpnc", Sub(m)
                                          Dim f = m.ctlExplore.Data.oFind
                                          Const roughing As Long = 3
-                                         UI.Click(m, "MakeProbe_Click")
+                                         UI.Click(m, "mnu_probe_create")
                                          Dim d = m.OwnedForms.OfType(Of DlgMakeProbe)().Single()
                                          Assert.Equal(STEPNCLib.GeomView.MouseModeValue.mmPickFace, m.ctlExplore.ViewMode)
                                          ' With no face picked, and with the clearance below the start distance, nothing is made.
-                                         Dim said = UI.Said(UI.Choosing("OK"), Sub() UI.Click(d, "OKButton_Click"))
+                                         Dim said = UI.Said(UI.Choosing("OK"), Sub() UI.Click(d, "OKButton"))
                                          UI.PickFace(61)
                                          Assert.Equal("Face #61 (plane)", CType(UI.Member(d, "txtGeom"), Label).Text)
                                          UI.Type(d, "txtClear", "0.5")
-                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(d, "OKButton_Click")))
+                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(d, "OKButton")))
                                          Assert.Equal({"Please pick a face to probe", "Clearance distance must be greater or equal to the start distance"}, said)
                                          Assert.Equal(2L, f.GetNestedExecutableCount(roughing))
                                          UI.Type(d, "txtClear", "5")
@@ -25,17 +25,17 @@ Public Class ProbingTests
                                          Assert.Equal("Total: 6", CType(UI.Member(d, "labPtTotal"), Label).Text)
                                          ' It goes before the workingstep in focus, the first one once the design is open.
                                          Assert.Equal("Face top", d.pickExecs.Text)
-                                         UI.Click(d, "OKButton_Click")
+                                         UI.Click(d, "OKButton")
                                          Assert.True(d.IsDisposed)
                                          Dim probe = f.GetNestedExecutableNext(roughing, 0)
                                          Assert.Equal({"new probe", "WORKPIECE_PROBING", "3"}, {f.GetExecutableName(probe), f.GetExecutableType(probe), UserSettings.QueryString("Probing", "U Points", "")})
                                          Assert.Equal({probe, 61L}, {m.ctlExplore.Data.FocusExec, m.ctlExplore.Data.oTol.GetCalloutFaceNext(probe, 0)})
                                          ' A cylinder, put at the end of the workplan of the probe now in focus.
-                                         UI.Click(m, "MakeProbe_Click")
+                                         UI.Click(m, "mnu_probe_create")
                                          d = m.OwnedForms.OfType(Of DlgMakeProbe)().Single()
                                          UI.PickFace(63)
                                          CType(UI.Member(d, "pickInsert"), ComboBox).SelectedIndex = 3
-                                         UI.Click(d, "OKButton_Click")
+                                         UI.Click(d, "OKButton")
                                          Dim last = f.GetNestedExecutableNext(roughing, f.GetNestedExecutableCount(roughing) - 1)
                                          Assert.Equal({"new probe", "cylindrical_surface"}, {f.GetExecutableName(last), m.ctlExplore.Data.oTol.GetFaceMeasureGeometryType(m.ctlExplore.Data.oTol.GetCalloutFaceNext(last, 0))})
                                      End Sub)
@@ -47,18 +47,18 @@ Public Class ProbingTests
         Dim results = Path.Combine(Path.GetTempPath(), "probe-results-" & Guid.NewGuid().ToString("N") & ".dat")
         UI.OnSample("plate.stpnc", Sub(m)
                                        Dim units As New List(Of String)
-                                       For Each pick In {"ProbeUnitMM_Click", "ProbeUnitInch_Click", "ProbeUnitAsIs_Click"}
+                                       For Each pick In {"mnu_probe_unit_mm", "mnu_probe_unit_inch", "mnu_probe_unit_asis"}
                                            UI.Click(m, pick)
-                                           UI.Click(m, "ProbeUnit_DropDownOpening")
+                                           UI.Open(UI.Member(m, "mnu_probe_unit"))
                                            units.Add(String.Join("", {"mnu_probe_unit_asis", "mnu_probe_unit_mm", "mnu_probe_unit_inch"}.Select(Function(i) If(CType(UI.Member(m, i), ToolStripMenuItem).Checked, "x", "-"))))
                                        Next
                                        Assert.Equal({"-x-", "--x", "x--"}, units)
-                                       UI.Click(m, "ProbeUnitMM_Click")
-                                       UI.Answering(UI.Choosing(initial), Sub() UI.Click(m, "ProbeExportInitial_Click"))
-                                       UI.Answering(UI.Choosing(initial), Sub() UI.Click(m, "ProbeImportResults_Click"))
+                                       UI.Click(m, "mnu_probe_unit_mm")
+                                       UI.Answering(UI.Choosing(initial), Sub() UI.Click(m, "mnu_probe_export_initial"))
+                                       UI.Answering(UI.Choosing(initial), Sub() UI.Click(m, "mnu_probe_import_result"))
                                        Assert.True(m.ctlExplore.Data.HasChanges())
-                                       UI.Click(m, "ProbeUnitInch_Click")
-                                       UI.Answering(UI.Choosing(results), Sub() UI.Click(m, "ProbeExportResults_Click"))
+                                       UI.Click(m, "mnu_probe_unit_inch")
+                                       UI.Answering(UI.Choosing(results), Sub() UI.Click(m, "mnu_probe_export_result"))
                                        ' The probing operation of the plate, in the units asked for.
                                        Dim written = File.ReadAllLines(initial)
                                        Assert.Contains("(millimeter)", written(0))

@@ -31,7 +31,7 @@ Public Class TolerancesTests
                                          Dim before = m.ctlExplore.ViewMode
                                          Dim made As New List(Of String)
                                          For k As Integer = 0 To 22
-                                             UI.Click(m, "MakeTol_Click")
+                                             UI.Click(m, "mnu_tol_mktol")
                                              Dim d = m.OwnedForms.OfType(Of DlgMakeTol)().Single()
                                              Dim kind = CType(UI.Member(d, "mnu_tols"), ContextMenuStrip).Items.OfType(Of ToolStripMenuItem)()(k)
                                              kind.PerformClick()
@@ -43,7 +43,7 @@ Public Class TolerancesTests
                                              For Each b In boxes
                                                  UI.Type(d, b, New Dictionary(Of String, String) From {{"txtValue", "0.05"}, {"txtPlus", "0.01"}, {"txtMinus", "-0.02"}, {"txtDatums", " a b"}}(b))
                                              Next
-                                             UI.Click(d, "OK_Click")
+                                             UI.Click(d, "OKButton")
                                              Assert.True(d.IsDisposed)
                                              made.Add(kind.Text & ": " & Described(m, Tolerances(m).Last()) & " [" & boxes.Count & "]")
                                          Next
@@ -79,14 +79,14 @@ Public Class TolerancesTests
     Public Sub DatumTakesTheNextFreeLetterAndThePickedFaces()
         UI.OnSample("bracket.stpnc", Sub(m)
                                          Dim t = m.ctlExplore.Data.oTol
-                                         UI.Click(m, "MakeDatum_Click")
+                                         UI.Click(m, "mnu_tol_mkdatum")
                                          Dim d = m.OwnedForms.OfType(Of DlgMakeDatum)().Single()
                                          ' A and B are taken.
                                          Assert.True(CType(UI.Member(d, "optDatumC"), RadioButton).Checked)
                                          UI.PickFace(60)
                                          UI.PickFace(61)
                                          d.optMMC.Checked = True
-                                         UI.Click(d, "OK_Click")
+                                         UI.Click(d, "OKButton")
                                          Assert.True(d.IsDisposed)
                                          Dim c = Datums(m).Last()
                                          Assert.Equal(New Object() {"C", "Maximum material condition", 2L, 60L, 61L},
@@ -99,14 +99,14 @@ Public Class TolerancesTests
     Public Sub SurfaceTextureIsMadeWithTheChosenParameterAndMethod()
         UI.OnSample("bracket.stpnc", Sub(m)
                                          Dim t = m.ctlExplore.Data.oTol
-                                         UI.Click(m, "MakeTexture_Click")
+                                         UI.Click(m, "mnu_tol_mktex")
                                          Dim d = m.OwnedForms.OfType(Of DlgMakeSurfTex)().Single()
                                          UI.PickFace(62)
                                          Dim param = CType(UI.Member(d, "txtLabel"), ComboBox)
                                          param.SelectedItem = param.Items.Cast(Of Object)().Single(Function(p) p.ToString() = "Rz - Determined Roughness")
                                          UI.Type(d, "txtMethod", "ISO 13565")
                                          UI.Type(d, "txtValue", "3.2")
-                                         UI.Click(d, "OKButton_Click")
+                                         UI.Click(d, "OKButton")
                                          Assert.True(d.IsDisposed)
                                          Dim tex = Tolerances(m).Last()
                                          Assert.Equal("SURFACE_TEXTURE_PARAMETER #62 3.2", Described(m, tex))
@@ -120,33 +120,33 @@ Public Class TolerancesTests
                                          Dim tols = Tolerances(m).Count, dats = Datums(m).Count
                                          Dim said As New List(Of String)
                                          ' A tolerance with no face, with no value, and a distance with no target face.
-                                         UI.Click(m, "MakeTol_Click")
+                                         UI.Click(m, "mnu_tol_mktol")
                                          Dim tol = m.OwnedForms.OfType(Of DlgMakeTol)().Single()
                                          CType(UI.Member(tol, "mnu_tols"), ContextMenuStrip).Items.OfType(Of ToolStripMenuItem)().Single(Function(i) i.Text = "Flatness Tolerance").PerformClick()
-                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tol, "OK_Click")))
+                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tol, "OKButton")))
                                          UI.PickFace(60)
                                          UI.Type(tol, "txtValue", " ")
-                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tol, "OK_Click")))
+                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tol, "OKButton")))
                                          CType(UI.Member(tol, "mnu_tols"), ContextMenuStrip).Items.OfType(Of ToolStripMenuItem)().Single(Function(i) i.Text = "Linear Distance").PerformClick()
-                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tol, "OK_Click")))
+                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tol, "OKButton")))
                                          Assert.False(tol.IsDisposed)
                                          tol.Close()
                                          ' A datum with no face, then with an empty label of its own.
-                                         UI.Click(m, "MakeDatum_Click")
+                                         UI.Click(m, "mnu_tol_mkdatum")
                                          Dim dat = m.OwnedForms.OfType(Of DlgMakeDatum)().Single()
-                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(dat, "OK_Click")))
+                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(dat, "OKButton")))
                                          UI.PickFace(61)
                                          dat.optDatumOther.Checked = True
-                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(dat, "OK_Click")))
+                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(dat, "OKButton")))
                                          Assert.False(dat.IsDisposed)
                                          dat.Close()
                                          ' A surface texture with no face, then with no value.
-                                         UI.Click(m, "MakeTexture_Click")
+                                         UI.Click(m, "mnu_tol_mktex")
                                          Dim tex = m.OwnedForms.OfType(Of DlgMakeSurfTex)().Single()
-                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tex, "OKButton_Click")))
+                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tex, "OKButton")))
                                          UI.PickFace(62)
                                          UI.Type(tex, "txtValue", "rough")
-                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tex, "OKButton_Click")))
+                                         said.AddRange(UI.Said(UI.Choosing("OK"), Sub() UI.Click(tex, "OKButton")))
                                          Assert.False(tex.IsDisposed)
                                          tex.Close()
                                          Assert.Equal({"Please pick a face for the tolerance", "Please specify a numeric value for the tolerance", "Please pick a target face for the tolerance",

@@ -156,8 +156,8 @@ Public Class ToolTreeTests
                                        Dim tree = UI.ShowTab(m, "treeToolProp")
                                        Dim unit As ToolStripSplitButton = UI.Member(tree, "tb_unit")
                                        For Each choice In {"tb_unit_in", "tb_unit_mm", "tb_unit_asis"}
-                                           UI.Member(tree, choice).PerformClick()
-                                           UI.Click(tree, "Unit_DropDownOpening", unit)
+                                           UI.Click(tree, choice)
+                                           UI.Open(unit)
                                            Assert.Equal({choice}, unit.DropDownItems.Cast(Of ToolStripMenuItem)().Where(Function(i) i.Checked).Select(Function(i) i.Name))
                                            Assert.Equal(If(choice = "tb_unit_in", "Unit: inch", If(choice = "tb_unit_mm", "Unit: mm", "Unit: File")), unit.Text)
                                        Next

@@ -140,11 +140,32 @@ Module UI
     End Sub
 
     ''' <summary>
-    ''' Calls a Private handler of a form or control, as the user's click would.
+    ''' Clicks the named menu item, toolbar button or button of a form or control, so that the
+    ''' handler the program joins to it runs; a menu item's menus are opened first, as the user does.
     ''' </summary>
-    Public Sub Click(ByVal target As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing)
-        Dim mi = target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
-        mi.Invoke(target, New Object() {sender, EventArgs.Empty})
+    Public Sub Click(ByVal target As Object, ByVal name As String)
+        Dim c = Member(target, name)
+        If TypeOf c Is ToolStripItem Then Open(c.OwnerItem)
+        c.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Opens a menu item's drop-down and the menus that hold it (their opening handlers run and
+    ''' their items paint), then closes them.
+    ''' </summary>
+    Public Sub Open(ByVal item As ToolStripDropDownItem)
+        If item Is Nothing Then Return
+        Dim chain As New List(Of ToolStripDropDownItem)
+        While item IsNot Nothing
+            chain.Insert(0, item)
+            item = TryCast(item.OwnerItem, ToolStripDropDownItem)
+        End While
+        For Each i In chain
+            i.ShowDropDown()
+            Application.DoEvents()
+        Next
+        chain(0).HideDropDown()
+        Application.DoEvents()
     End Sub
 
     ''' <summary>
