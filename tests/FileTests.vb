@@ -58,8 +58,10 @@ Public Class FileTests
                    Assert.True(File.Exists(target))
                    Assert.Equal("saved-bracket - STEP-NC Machine", m.Text)
                    Assert.Equal(target, m.ctlExplore.Data.strFileName)
+                   ' Refresh reads the file again: a name changed in it shows.
+                   File.WriteAllText(target, File.ReadAllText(target).Replace("| Roughing |", "| Roughing again |"))
                    UI.Click(m, "RefreshToolStripMenuItem")
-                   Assert.Contains("Roughing", UI.Names(m.ctlExplore.Data))
+                   Assert.Contains("Roughing again", UI.Names(m.ctlExplore.Data))
                End Sub)
     End Sub
 
@@ -91,10 +93,11 @@ Public Class FileTests
                    File.Copy(Sample("bracket.stpnc"), copy, True)
                    m.OpenFile(copy)
                    m.ctlExplore.Data.Changed()
-                   UI.Answering(UI.Choosing("Cancel"), Sub() UI.Click(m, "mnu_file_exit"))
+                   Dim said = UI.Said(UI.Choosing("Cancel"), Sub() UI.Click(m, "mnu_file_exit"))
                    Assert.True(m.Visible)
                    Assert.True(m.ctlExplore.Data.HasChanges())
                    m.ctlExplore.Data.Save()
+                   Assert.Equal({"Do you want to save your current project?"}, said)
                End Sub)
     End Sub
 

@@ -61,6 +61,7 @@ Public Class ImportExportTests
                                       UI.Answering(UI.Choosing("OK"), Sub() UI.Click(m, "mnu_export_iso13399"))
                                       Assert.Contains("| DR6.8 HSS |", File.ReadAllText(Path.Combine(dir, "iso13399-tools.txt")))
                                       UI.Answering(UI.Choosing(Path.Combine(dir, "cc1.stpnc")), Sub() UI.Click(m, "mnu_export_ap238cc1"))
+                                      Assert.True(File.Exists(Path.Combine(dir, "cc1.stpnc")))
                                       m.OpenFile(Path.Combine(dir, "cc1.stpnc"))
                                       Assert.Contains("Roughing", UI.Names(m.ctlExplore.Data))
                                   End Sub)

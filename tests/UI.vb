@@ -78,7 +78,7 @@ Module UI
     ''' <summary>
     ''' Runs work while a timer hands each modal dialog it opens (nested ones too, and the same
     ''' one each time it opens) to answer, which fills it and closes it through its own buttons. A
-    ''' failed answer closes the dialog and is thrown after work.
+    ''' failed answer, or one that leaves its dialog open, closes the dialog and is thrown after work.
     ''' </summary>
     Public Sub Answering(ByVal answer As Action(Of Form), ByVal work As Action)
         Dim busy As New HashSet(Of Form), failure As Exception = Nothing
@@ -91,6 +91,8 @@ Module UI
                                        f.BeginInvoke(Sub()
                                                          Try
                                                              answer(f)
+                                                             ' A dialog that its answer leaves open (its button joined to nothing) fails the test.
+                                                             If f.Visible AndAlso f.DialogResult = DialogResult.None Then Throw New Exception(f.Text & ": left open by its answer")
                                                          Catch ex As Exception
                                                              failure = ex
                                                              f.Close()

@@ -41,6 +41,8 @@ Public Class ViewTests
                    Assert.True(m.ctlExplore.ViewCtl.Wireframe)
                    Assert.True(UserSettings.QueryBoolean("Settings", "Wireframe", False))
                    UI.Click(m, "tb_view_shade")
+                   Assert.False(m.ctlExplore.ViewCtl.Wireframe)
+                   m.ctlExplore.ViewCtl.Perspective = True
                    UI.Click(m, "tb_view_ortho")
                    Assert.False(m.ctlExplore.ViewCtl.Perspective)
                End Sub)
