@@ -78,7 +78,7 @@ Module UI
     ''' <summary>
     ''' Runs work while a timer hands each modal dialog it opens (nested ones too, and the same
     ''' one each time it opens) to answer, which fills it and closes it through its own buttons. A
-    ''' failed answer closes the dialog and is thrown after work.
+    ''' failed answer, or one that leaves its dialog open, closes the dialog and is thrown after work.
     ''' </summary>
     Public Sub Answering(ByVal answer As Action(Of Form), ByVal work As Action)
         Dim busy As New HashSet(Of Form), failure As Exception = Nothing
@@ -91,6 +91,8 @@ Module UI
                                        f.BeginInvoke(Sub()
                                                          Try
                                                              answer(f)
+                                                             ' A dialog that its answer leaves open (its button joined to nothing) fails the test.
+                                                             If f.Visible AndAlso f.DialogResult = DialogResult.None Then Throw New Exception(f.Text & ": left open by its answer")
                                                          Catch ex As Exception
                                                              failure = ex
                                                              f.Close()
@@ -140,11 +142,32 @@ Module UI
     End Sub
 
     ''' <summary>
-    ''' Calls a Private handler of a form or control, as the user's click would.
+    ''' Clicks the named menu item, toolbar button or button of a form or control, so that the
+    ''' handler the program joins to it runs; a menu item's menus are opened first, as the user does.
     ''' </summary>
-    Public Sub Click(ByVal target As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing)
-        Dim mi = target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
-        mi.Invoke(target, New Object() {sender, EventArgs.Empty})
+    Public Sub Click(ByVal target As Object, ByVal name As String)
+        Dim c = Member(target, name)
+        If TypeOf c Is ToolStripItem Then Open(c.OwnerItem)
+        c.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Opens a menu item's drop-down and the menus that hold it (their opening handlers run and
+    ''' their items paint), then closes them.
+    ''' </summary>
+    Public Sub Open(ByVal item As ToolStripDropDownItem)
+        If item Is Nothing Then Return
+        Dim chain As New List(Of ToolStripDropDownItem)
+        While item IsNot Nothing
+            chain.Insert(0, item)
+            item = TryCast(item.OwnerItem, ToolStripDropDownItem)
+        End While
+        For Each i In chain
+            i.ShowDropDown()
+            Application.DoEvents()
+        Next
+        chain(0).HideDropDown()
+        Application.DoEvents()
     End Sub
 
     ''' <summary>
