@@ -127,24 +127,21 @@ Public Class ExportCodeTests
                    ClearExportSettings()
                    Dim m = OpenPlate()
                    Dim file = Path.Combine(dir, "full.txt")
-                   ' OK with no style shows the message and the dialog stays open, so it is answered
-                   ' a second time with what was entered still there.
-                   Dim tries = 0
                    Dim said = UI.Said(Sub(f)
                                           Dim ctl = Function(name As String) f.Controls.Find(name, True).FirstOrDefault()
                                           If ctl("lblStyle") Is Nothing Then
                                               UI.Choosing("OK")(f)
                                               Return
                                           End If
-                                          tries += 1
-                                          If tries = 1 Then
-                                              Assert.Equal("Specify Export Style", ctl("lblStyle").Text)
-                                              ctl("txtPath").Text = file
-                                              DirectCast(ctl("optUnit_2"), RadioButton).Checked = True
-                                          Else
-                                              Assert.Equal(file, ctl("txtPath").Text)
-                                              ctl("lblStyle").Text = "mill5"
-                                          End If
+                                          Assert.Equal("Specify Export Style", ctl("lblStyle").Text)
+                                          ctl("txtPath").Text = file
+                                          DirectCast(ctl("optUnit_2"), RadioButton).Checked = True
+                                          ' With no style the message shows, and the dialog stays open with what was entered.
+                                          Dim closing = False
+                                          AddHandler f.FormClosing, Sub() closing = True
+                                          DirectCast(ctl("OKButton"), Button).PerformClick()
+                                          Assert.False(closing)
+                                          ctl("lblStyle").Text = "mill5"
                                           DirectCast(ctl("OKButton"), Button).PerformClick()
                                       End Sub, Sub() Item(m, "Other Style ...").PerformClick())
                    Assert.Contains("Please specify an export style", said)

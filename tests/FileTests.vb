@@ -89,18 +89,22 @@ Public Class FileTests
     End Sub
 
     <Fact>
-    Public Sub ExitAsksToSaveAChangedDesignAndCancelKeepsTheWindow()
+    Public Sub ExitAndNewAskToSaveAChangedDesignAndCancelKeepsIt()
         UI.Run(Sub()
                    Dim m = UI.MainForm()
                    Dim copy As String = Path.Combine(Path.GetTempPath(), "exit-bracket.stpnc")
                    File.Copy(Sample("bracket.stpnc"), copy, True)
                    m.OpenFile(copy)
                    m.ctlExplore.Data.Changed()
-                   Dim said = UI.Said(UI.Choosing("Cancel"), Sub() UI.Click(m, "mnu_file_exit"))
+                   Dim said = UI.Said(UI.Choosing("Cancel"), Sub()
+                                                                 UI.Click(m, "mnu_file_exit")
+                                                                 UI.Click(m, "mnu_file_new")
+                                                             End Sub)
                    Assert.True(m.Visible)
+                   Assert.Equal("exit-bracket - STEP-NC Machine", m.Text)
                    Assert.True(m.ctlExplore.Data.HasChanges())
                    m.ctlExplore.Data.Save()
-                   Assert.Equal({"Do you want to save your current project?"}, said)
+                   Assert.Equal({"Do you want to save your current project?", "Do you want to save your current project?"}, said)
                End Sub)
     End Sub
 
