@@ -57,7 +57,6 @@ Public Class CaptureTests
                    Dim m = UI.MainForm()
                    OnScreen(m)
                    Dim path = NewPath("pause")
-                   UI.Click(m, "cap_winmain")
                    UI.Answering(Answer(path, "20"), Sub() UI.Click(m, "cap_dolive"))
                    UI.Click(m, "cap_go")
                    WaitFor(Function() FramesWritten(path) >= 3)
