@@ -6,10 +6,10 @@ Public Class ExportCodeTests
     Private Shared ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "issue10-export")
 
     ''' <summary>
-    ''' Forgets the saved export and plug-in settings, so each test starts from the defaults.
+    ''' Forgets the saved export and plug-in settings (the machine URL too), so each test starts from the defaults.
     ''' </summary>
     Private Shared Sub ClearExportSettings()
-        For Each sec In {"CNC Export", "CNC Export Offset A", "CNC Export Offset B", "CNC Export Offset C", "CNC Export Default Work Offset", "CNC Plugin Export"}
+        For Each sec In {"CNC Export", "CNC Export Offset A", "CNC Export Offset B", "CNC Export Offset C", "CNC Export Default Work Offset", "CNC Plugin Export", "MT Connect"}
             ' The values go, not the keys: Mono's registry loses later writes to a deleted key.
             Using k = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(UserSettings.KeyName(sec), True)
                 If k IsNot Nothing Then
