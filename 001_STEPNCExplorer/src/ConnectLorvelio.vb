@@ -98,7 +98,7 @@ Public Class ConnectLorvelio
                 MsgBox("THINC DLL Load Problem: " + exSub.Message)
                 ic += 1
                 If ic > 5 Then
-                    MsgBox("Total " + ex2.LoaderExceptions.GetUpperBound(0).ToString + " problems")
+                    MsgBox("Total " + ex2.LoaderExceptions.Length.ToString + " problems")
                     Return False
                 End If
             Next
@@ -214,7 +214,7 @@ Public Class ConnectLorvelio
     Public Shared Function GetDefaultProgramPath() As String
         If Not IsConnected() Then Return Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         Try
-            Return workobj.GetType().GetMethod("GetDefaultProgramPath").Invoke(progobj, Nothing)
+            Return workobj.GetType().GetMethod("GetDefaultProgramPath").Invoke(workobj, Nothing)
         Catch ex As Exception
             Return "D:\MD1"    'some OSP-P standard value
         End Try
