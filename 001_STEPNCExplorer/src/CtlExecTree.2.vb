@@ -358,10 +358,10 @@ Partial Public Class CtlExecTree
         Select Case oStp.oTol.GetProbeGrade(nId)
             Case "tolerance red"
                 oNode.ForeColor = Color.Red
-                oNode.NodeFont = New Font(Font, FontStyle.Bold)
+                oNode.NodeFont = BoldFont
             Case "tolerance yellow"
                 oNode.ForeColor = Color.Yellow
-                oNode.NodeFont = New Font(Font, FontStyle.Bold)
+                oNode.NodeFont = BoldFont
             Case "tolerance green"
                 oNode.ForeColor = Color.Green
         End Select
