@@ -129,9 +129,10 @@ Partial Public Class CtlExecTree
         Dim nn As System.Windows.Forms.TreeNode = Nothing
 
         ' This walk descends to the last child, otherwise takes the previous sibling, and climbs
-        ' to a parent when neither exists.
+        ' to a parent when neither exists. The selected node's own children come after it, so
+        ' they are skipped.
         Do Until n Is Nothing
-            nn = n.LastNode
+            If n Is treeVals.SelectedNode Then nn = Nothing Else nn = n.LastNode
             Do While nn Is Nothing And Not n Is Nothing
                 nn = n.PrevNode
                 If nn Is Nothing Then
@@ -516,6 +517,13 @@ Partial Public Class CtlExecTree
             DraggedNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
             If targetNode Is Nothing OrElse targetNode Is DraggedNode Then Exit Sub
             If targetNode.TreeView IsNot DraggedNode.TreeView Then Exit Sub
+
+            ' A node cannot be dropped inside its own subtree.
+            Dim ancestor As TreeNode = targetNode.Parent
+            Do While ancestor IsNot Nothing
+                If ancestor Is DraggedNode Then Exit Sub
+                ancestor = ancestor.Parent
+            Loop
 
             ' Top-level nodes have no parent to insert into, so dropping onto one is ignored.
             If targetNode.Parent Is Nothing Then
