@@ -523,6 +523,7 @@ Partial Public Class CtlExecTree
             ContextNode.ToolTipText = String.Empty
             oStp.Changed()
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub FollowSTRL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_follow_strl.Click
@@ -582,6 +583,7 @@ Partial Public Class CtlExecTree
             ClearParentTips(ContextNode)
             ClearChildTips(ContextNode)
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub pop_import_workplan_Click(sender As Object, e As System.EventArgs) Handles pop_import_workplan.Click
