@@ -607,7 +607,9 @@ Partial Public Class CtlExecTree
                         Return
                     End If
                 Next
-                AddSelectedWS(node.Nodes(0), vals)
+                If node.Nodes.Count > 0 Then
+                    AddSelectedWS(node.Nodes(0), vals)
+                End If
             Case Else
                 ' Steps and other leaves add their own ID.
                 vals.Add(Utilities.EntityStringToNumber(node.Name))
