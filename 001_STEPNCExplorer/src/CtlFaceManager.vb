@@ -125,8 +125,8 @@ Public Class CtlFaceManager
         End Get
         Set(ByVal bNewValue As Boolean)
             If bEnableAddNearby = bNewValue Then Exit Property
-            ' Visibility depends on the current EnablePick value.
-            cmdAddNearby.Visible = bNewValue And EnablePick
+            ' The enabled state depends on the current EnablePick value.
+            cmdAddNearby.Enabled = bNewValue And EnablePick
             bEnableAddNearby = bNewValue
         End Set
     End Property
@@ -349,6 +349,7 @@ Public Class CtlFaceManager
                 oCtl.DoWaitCursor()
                 oStp.oTol.AddFaceToCalloutAdd(nCalloutID, nId)
                 If Err.Number <> 0 Then
+                    oCtl.DoDefaultCursor()
                     AddFace = False
                     Exit Function
                 End If
@@ -361,6 +362,7 @@ Public Class CtlFaceManager
                 oCtl.DoWaitCursor()
                 oStp.oTol.AddFaceToCalloutAdd(nCalloutID, nId)
                 If Err.Number <> 0 Then
+                    oCtl.DoDefaultCursor()
                     AddFace = False
                     Exit Function
                 End If
@@ -378,6 +380,7 @@ Public Class CtlFaceManager
                 'on loading of a setup this geometry should be used to populate the workingsteps
                 oStp.oTol.AddFaceToCalloutAdd(nCalloutID, nId)
                 If Err.Number <> 0 Then
+                    oCtl.DoDefaultCursor()
                     AddFace = False
                     Exit Function
                 End If
@@ -542,6 +545,11 @@ Public Class CtlFaceManager
     End Sub
 
     '------------------------------------------------------------------------------------------------------------
+    Private Sub lstFaces_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstFaces.DragLeave
+        scrollTimer.Enabled = False
+    End Sub
+
+    '------------------------------------------------------------------------------------------------------------
     Private Sub lstFaces_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lstFaces.DragDrop
         Dim lvw As ListView
         Dim pt As Point
@@ -556,6 +564,7 @@ Public Class CtlFaceManager
         Dim tNewItem As ListViewItem
 
         ' Only the order of rows changes here. No callout data is touched.
+        scrollTimer.Enabled = False
         If lstFaces.SelectedItems.Count = 0 Then Exit Sub
         lvw = lstFaces
 
