@@ -951,6 +951,7 @@ clean:
                 Try
                     oStp.oApt.ExportWorkpiece(nWP, dlg.FileName)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, "Export Workpiece", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         End If
