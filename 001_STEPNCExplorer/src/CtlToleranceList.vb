@@ -5,6 +5,7 @@ Partial Public Class CtlToleranceList
     Private WithEvents oStp As StpData
     Private NeedsFocusUpdate As Boolean
     Private LastFocusType As StpData.FocusOnType
+    Private boldFont As Font
 
     Public Event DblClickItem As DblClickItemEventHandler
 
@@ -141,7 +142,7 @@ Partial Public Class CtlToleranceList
     Public Sub EvaluateTols()
         Dim lv As ListViewItem, nId As Long
         ' Create a bold font to use when the tolerance is out of spec
-        Dim boldFont As New Font(Font, FontStyle.Bold)
+        If boldFont Is Nothing Then boldFont = New Font(Font, FontStyle.Bold)
         For Each lv In lstTols.Items
             nId = Utilities.EntityStringToNumber(CType(lv.Tag, String))
             oStp.oTol.EvaluateToleranceUsingProbeResults(nId)
