@@ -1207,7 +1207,7 @@ NoSelection:
         '  look for the existing node in the tool, and the last property node
         For i As Integer = 0 To n.Nodes.Count - 1
 
-            If n.Nodes.Item(i).Tag.Equals(sProp) Then
+            If CStr(n.Nodes.Item(i).Tag) = sProp Then
                 '  already got it
                 ContextNode = n.Nodes.Item(i)
                 treeVals.SelectedNode = ContextNode
@@ -1215,7 +1215,7 @@ NoSelection:
                 Exit Sub
             End If
 
-            If CStr(n.Nodes.Item(i).Tag).StartsWith("PROP-") Then nAddAfter = n.Nodes.Item(i)
+            If CStr(n.Nodes.Item(i).Tag) Like "PROP-*" Then nAddAfter = n.Nodes.Item(i)
 
         Next
 
