@@ -150,6 +150,11 @@ Public Class DlgCreateRawpiece
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Dim v As Double
+        If Not (Double.TryParse(XPadMin.Text, v) AndAlso Double.TryParse(YPadMin.Text, v) AndAlso Double.TryParse(ZPadMin.Text, v) AndAlso Double.TryParse(XPadMax.Text, v) AndAlso Double.TryParse(YPadMax.Text, v) AndAlso Double.TryParse(ZPadMax.Text, v)) Then
+            MsgBox("Invalid Value")
+            Exit Sub
+        End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
 
         ' The change notice goes before MakeRawBox and the full reload after it, so views are
@@ -187,9 +192,17 @@ Public Class DlgCreateRawpiece
 
     Public Overloads Sub Close()
         ' The preview shell is removed here. OK and Cancel both close through this method.
-        If Not previewGeom Is Nothing Then Main.ctlExplore.ViewCtl.DeleteSGShell(previewGeom)
+        If Not previewGeom Is Nothing Then Main.ctlExplore.ViewCtl.DeleteSGShell(previewGeom) : previewGeom = Nothing
         Main.Refresh()
         MyBase.Close()
+    End Sub
+
+    Private Sub DlgCreateRawpiece_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If Not previewGeom Is Nothing Then
+            Main.ctlExplore.ViewCtl.DeleteSGShell(previewGeom)
+            previewGeom = Nothing
+            Main.Refresh()
+        End If
     End Sub
 
     Private Sub Radio_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Workpiece_radio.CheckedChanged, Toolpath_radio.CheckedChanged
