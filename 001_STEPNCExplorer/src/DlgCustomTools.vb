@@ -82,7 +82,9 @@ Friend Class DlgCustomTools
         If bDirtyTool = True Then
             ' Once any cell has changed, every row is written back, not just the edited ones.
             For Each row In toolprops.Rows
-                oStp.oApt.SetCNCexportActualFlutes(CInt(row.Cells("id").Value), CInt(row.Cells("act_flutes").Value))
+                If Not IsDBNull(row.Cells("act_flutes").Value) Then
+                    oStp.oApt.SetCNCexportActualFlutes(CInt(row.Cells("id").Value), CInt(row.Cells("act_flutes").Value))
+                End If
             Next
         End If
         ' -----------------------------------------------------------------------
