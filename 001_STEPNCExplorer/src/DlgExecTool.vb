@@ -94,7 +94,7 @@ Friend Class DlgExecTool
         oStp.oApt.ChangeWorkingstepToolAll(nToolID, lstTool.SelectedTool)
         oStp.NotifyGeometryReload(Me, True)
         oStp.NotifyToolsReload(Me, True)
-        oStp.NotifyFocusOnTool(Me, nToolID)
+        oStp.NotifyFocusOnTool(Me, lstTool.SelectedTool)
         My.Forms.Main.ctlExplore.ZoomAll()
       Else
         oStp.NotifyGeometryChanging(Me)
