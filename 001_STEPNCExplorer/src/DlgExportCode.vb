@@ -70,7 +70,7 @@ Friend Class DlgExportCode
 				dlgFileSave.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*||"
 		End Select
 		
-		dlgFileSave.ShowDialog()
+		If dlgFileSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return False
 		' Both dialogs hold the same name, and only a non-empty name counts as a chosen file.
 		dlgFileOpen.FileName = dlgFileSave.FileName
 		If Not String.IsNullOrEmpty(dlgFileOpen.FileName) Then
@@ -178,7 +178,7 @@ Friend Class DlgExportCode
 		' Repaints so the wait cursor shows before the export starts.
 		Refresh()
 		
-		If lblStyle.Enabled Then
+		If Not lblStyle.ReadOnly Then
             ' The prompt text counts as no style entered.
             If lblStyle.Text = "" Or lblStyle.Text = "Specify Export Style" Then
                 MessageBox.Show("Please specify an export style", "Export Code", MessageBoxButtons.OK, MessageBoxIcon.Warning)
