@@ -25,16 +25,17 @@ Partial Friend Class DlgMachineParams
             Or ("unknown" = oStp.oFind.GetMachineParametersSpindlePowerUnit(nWP)) _
             Or ("unknown" = oStp.oFind.GetMachineParametersSpindleTorqueUnit(nWP)) _
         Then oStp.oProcess.SetMachineParametersSpeedFeed(nWP, 0, 0, 0, 0)
-        txtFeed.Text = CStr(oStp.oFind.GetMachineParametersFeedrate(nWP))
+        txtFeed.Text = Convert.ToString(oStp.oFind.GetMachineParametersFeedrate(nWP), System.Globalization.CultureInfo.InvariantCulture)
         lblUnitFeed.Text = oStp.oFind.GetMachineParamatersFeedrateUnit(nWP)
-        txtSpindle.Text = CStr(oStp.oFind.GetMachineParametersSpindleSpeed(nWP))
+        txtSpindle.Text = Convert.ToString(oStp.oFind.GetMachineParametersSpindleSpeed(nWP), System.Globalization.CultureInfo.InvariantCulture)
         lblUnitSpin.Text = oStp.oFind.GetMachineParametersSpindleSpeedUnit(nWP)
-        txtPower.Text = CStr(oStp.oFind.GetMachineParametersSpindlePower(nWP))
+        txtPower.Text = Convert.ToString(oStp.oFind.GetMachineParametersSpindlePower(nWP), System.Globalization.CultureInfo.InvariantCulture)
         lblUnitPow.Text = oStp.oFind.GetMachineParametersSpindlePowerUnit(nWP)
-        txtTorque.Text = CStr(oStp.oFind.GetMachineParametersSpindleTorque(nWP))
+        txtTorque.Text = Convert.ToString(oStp.oFind.GetMachineParametersSpindleTorque(nWP), System.Globalization.CultureInfo.InvariantCulture)
         lblUnitTorq.Text = oStp.oFind.GetMachineParametersSpindleTorqueUnit(nWP)
         Dim empty As Boolean
         txtName.Text = oStp.oFind.GetMachineParametersMachineName(nWP, empty)
+        bDirty = False
     End Sub
 
     Private Sub txtFeed_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFeed.TextChanged, txtName.TextChanged, txtPower.TextChanged, txtTorque.TextChanged, txtSpindle.TextChanged
