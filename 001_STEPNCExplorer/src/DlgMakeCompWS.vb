@@ -73,7 +73,7 @@ Partial Friend Class DlgMakeCompWS
                 End If
 
             Next
-            cbSetup.SelectedIndex = default_idx
+            If cbSetup.Items.Count > 0 Then cbSetup.SelectedIndex = default_idx
 
 
             nSelection = Me.oStp.oApt.GetFrameDefinitionBestGuessForExecutable(nWPID)
@@ -85,7 +85,7 @@ Partial Friend Class DlgMakeCompWS
                     default_idx = cbRef.Items.Count - 1
                 End If
             Next
-            cbRef.SelectedIndex = default_idx
+            If cbRef.Items.Count > 0 Then cbRef.SelectedIndex = default_idx
         End If
     End Sub
 
