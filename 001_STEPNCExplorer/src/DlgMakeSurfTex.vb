@@ -127,12 +127,18 @@ Friend Class DlgMakeSurfTex
         Me.Cursor = Cursors.WaitCursor
         Me.Refresh()
 
-        ' From here on a failing call does not stop the method, and Err.Number is checked only
-        ' inside the face loop.
+        ' From here on a failing call does not stop the method, and Err.Number is checked after
+        ' creating the callout and inside the face loop.
         On Error Resume Next
 
         dat_id = oStp.oTol.AddSurfaceTextureParameter(face_id, _
                 param, value, txtMethod.Text)
+        If Err.Number <> 0 Then
+            Me.Cursor = Cursors.Default
+            MessageBox.Show("Could not create the surface texture", "", _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
 
         If lstFace.Count > 1 Then
             For i As Integer = 1 To lstFace.Count - 1
