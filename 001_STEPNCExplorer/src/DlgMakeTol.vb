@@ -345,6 +345,7 @@ Friend Class DlgMakeTol
         End If
 
         Dim i As Integer
+        On Error Resume Next
         ' Face 0 was passed when the tolerance was created, so only faces from index 1 onward are
         ' added here.
         If Me.oUseTol.facecnt = 1 AndAlso Me.lstOrigin.Count > 1 Then
@@ -366,6 +367,7 @@ Friend Class DlgMakeTol
                 End If
             Next
         End If
+        Err.Clear()
         If Me.oUseTol.facecnt > 1 AndAlso Me.lstTarget.Count > 1 Then
             For i = 1 To Me.lstTarget.Count - 1
                 oStp.oTol.AddFaceToCalloutAddTarget(v, Me.lstTarget.Item(i))
@@ -375,6 +377,8 @@ Friend Class DlgMakeTol
                 End If
             Next
         End If
+
+        On Error GoTo 0
 
         ' Settings are saved only after the tolerance has been created. Datums are saved only for
         ' datum types and limits only for plus/minus types, so switching types keeps the other
