@@ -34,6 +34,8 @@ Public Class DlgMakeTool
       _height = System.Convert.ToDouble(tb_height.Text)
     Catch
       MessageBox.Show("All input values must be numbers.", "Warning")
+      Me.DialogResult = DialogResult.None
+      Exit Sub
     End Try
 
     oStp.NotifyGeometryChanging(Me)
