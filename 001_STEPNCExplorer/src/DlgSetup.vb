@@ -59,7 +59,7 @@ Friend Class DlgSetup
     Private Sub DlgFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Lets every restore step run even if an earlier one fails.
         On Error Resume Next
-        oCtl.ViewMode = saved_viewmode
+        If nId <> 0 Then oCtl.ViewMode = saved_viewmode
         RemoveHandler oCtl.ViewCtl.PickFace, AddressOf ViewPickFace
         RemoveHandler oCtl.ViewModeChanged, AddressOf ViewModeChanged
     End Sub
@@ -168,7 +168,7 @@ Friend Class DlgSetup
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         ' nId stays 0 when Initialize was given a zero or non-workplan id.
         If nId = 0 Then Exit Sub
-        If SavePlacement() Then Me.Close()
+        If SavePlacement() Then Me.Close() Else Me.DialogResult = System.Windows.Forms.DialogResult.None
     End Sub
 
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
