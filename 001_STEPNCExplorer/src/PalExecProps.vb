@@ -242,7 +242,7 @@ Public Class PalExecProps
         AddDoubleRow("Previous Diameter", dMaxDia)
         AddDoubleRow("Step Depth", dStepRetract)
         AddDoubleRow("First Depth", dFirstDepth)
-        AddDoubleRow("Retract Distance", dStepRetract)
+        AddDoubleRow("Retract Distance", dRetract)
         AddDoubleRow("Dwell At Step", dStepDwell)
 
     End Sub
