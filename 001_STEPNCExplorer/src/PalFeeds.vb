@@ -805,10 +805,10 @@ Public Class PalFeeds
     End Sub
 
     Private Sub do_cleanup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles do_cleanup.Click
-        ' Rows are rebuilt only when duplicates were actually merged. Resetting the current IDs
-        ' forces the next focus event to rebuild, even for the same workingstep or tool.
+        ' Rows are rebuilt only when duplicates were actually merged. The current IDs are kept so
+        ' the rebuild shows the same workingstep or tool.
         If oStp.oApt.CompressTechnology > 0 Then
-            FileReloadEvent(sender)
+            Reload()
             oStp.Changed()
         End If
     End Sub
