@@ -226,7 +226,11 @@ Public Class PalLorvelio
         Else
             btTrack.Text = "Start Tracking"
         End If
-        simtime.Interval = IIf(cbSim.Checked, IntervalSim, IntervalTrack)
+        If ConnectLorvelio.IsConnected Then
+            simtime.Interval = IIf(cbSim.Checked, IntervalSim, IntervalTrack)
+        Else
+            simtime.Interval = IntervalOffline
+        End If
         simtime.Enabled = yn
     End Sub
 
