@@ -72,6 +72,7 @@ Module ProbeParse
             probenum = 0
             ' The file is read byte by byte, so LF, CR and the 1A end-of-file byte all end a line.
             FileOpen(iFileNum, FileName, OpenMode.Binary)
+            Try
             Do While Not EOF(iFileNum)
                 FileGet(iFileNum, ch)
                 Select Case ch
@@ -99,7 +100,9 @@ Module ProbeParse
                     LineBuffer = Nothing
                 End If
             End If
-            FileClose(iFileNum)
+            Finally
+                FileClose(iFileNum)
+            End Try
             Return True
         End If
     End Function
@@ -122,7 +125,7 @@ Module ProbeParse
         buf = Mid(buf, iPos + 2) ' skip past the ",
         iPos = InStr(buf, ")")  ' look for the end paren
         ' left of the paren should be the value
-        dt = CDbl(Left(buf, iPos - 1))
+        dt = Double.Parse(Left(buf, iPos - 1), System.Globalization.CultureInfo.InvariantCulture)
 
         ' determine if X,Y or Z and increment probenum
         'after ); (comment)
@@ -162,6 +165,7 @@ Module ProbeParse
             ' in English or French. With axis still 0, nothing is saved.
             ClearHeidenhainValues(axis, x, y, z, measured_value)
             FileOpen(iFileNum, FileName, OpenMode.Binary)
+            Try
             Do While Not EOF(iFileNum)
                 FileGet(iFileNum, ch)
                 Select Case ch
@@ -188,7 +192,9 @@ Module ProbeParse
                     ClearHeidenhainValues(axis, x, y, z, measured_value)
                 End If
             End If
-            FileClose(iFileNum)
+            Finally
+                FileClose(iFileNum)
+            End Try
             Return True
         End If
     End Function
@@ -202,7 +208,7 @@ Module ProbeParse
             buf = LTrim(Mid(buf, i + Len(marker)))
             If Left(buf, 1) = ":" Then buf = Mid(buf, 2) 'chop off the colon
             value = CShort(buf)
-            GetMarkedInt = True
+            Return True
         End If
         GetMarkedInt = False
     End Function
@@ -212,8 +218,8 @@ Module ProbeParse
         If i Then
             buf = LTrim(Mid(buf, i + Len(marker)))
             If Left(buf, 1) = ":" Then buf = Mid(buf, 2) 'chop off the colon
-            value = CDbl(buf)
-            GetMarkedDouble = True
+            value = Double.Parse(buf, System.Globalization.CultureInfo.InvariantCulture)
+            Return True
         End If
         GetMarkedDouble = False
     End Function
