@@ -341,6 +341,7 @@ Public Class TrackMTRemote
 
         oStp.oApt.SetCNCexportIsTracking(True)
         res = CNCExport.ExportCode(oStp, oOpt, cfg)
+        IO.File.Delete(cfg.File)
 
         cncblock = 0
 
