@@ -377,7 +377,7 @@ Public Module Utilities
             xdd = Int(timeinsecs / 86400)
             xhh = Int((timeinsecs Mod 86400) / 3600)
             xmm = Int((timeinsecs Mod 3600) / 60)
-            xss = CInt(timeinsecs Mod 60)
+            xss = Int(timeinsecs Mod 60)
 
             strsecs = timeinsecs.ToString & "// "
             ' Only the leading unit is unpadded; the units after it are zero-padded to two
@@ -705,10 +705,12 @@ Public Module Utilities
 
         ' Text is centred vertically in the bounds. For example, Top 40, height 20 and text 15
         ' tall give 42.5, which CInt rounds to 42.
-        e.Graphics.DrawString(e.Node.Text, nodefont, _
-            New SolidBrush(forecolor), _
-            e.Bounds.Left, CInt(e.Bounds.Top + ( _
-            e.Bounds.Height - sz.Height) / 2))
+        Using textBrush As New SolidBrush(forecolor)
+            e.Graphics.DrawString(e.Node.Text, nodefont, _
+                textBrush, _
+                e.Bounds.Left, CInt(e.Bounds.Top + ( _
+                e.Bounds.Height - sz.Height) / 2))
+        End Using
     End Sub
 
     ''' <summary>
