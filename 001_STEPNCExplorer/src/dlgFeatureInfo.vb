@@ -240,7 +240,7 @@ Friend Class DlgFeatureInfo
 
                 ElseIf oStp.oFind.GetFeatureOutsideProfileOpenLinear(nId, nProfile, dDepth, dLength, x, y, z) Then
 
-                    AddGroup("Circular Profile")
+                    AddGroup("Linear Profile")
                     grid_pos.Rows.Add(New Object() {"Depth", dDepth})
                     grid_pos.Rows.Add(New Object() {"Length", dLength})
 
