@@ -152,5 +152,15 @@ Friend Class DlgMachineAxis
             oCtl.ViewCtl.SetWorkpieceOffset(posx.Value, posy.Value, posz.Value)
         Catch ex As Exception
         End Try
+        ' The offsets are read back even after a failed set, so the spinners show what the viewer
+        ' actually holds.
+        Dim x1, y1, z1, wpinc As Double
+        Try
+            oCtl.ViewCtl.GetWorkpieceOffset(x1, y1, z1, wpinc)
+            posx.Value = x1
+            posy.Value = y1
+            posz.Value = z1
+        Catch ex As Exception
+        End Try
     End Sub
 End Class
