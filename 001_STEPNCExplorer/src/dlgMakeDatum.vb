@@ -106,8 +106,8 @@ Friend Class DlgMakeDatum
             strDatLabel = txtDatLab.Text.Trim
         End If
 
-        ' From here on, errors do not stop the method. Only the face loop checks Err, and it stops
-        ' at the first face that fails.
+        ' From here on, errors do not stop the method. Err is checked after creating the datum and
+        ' in the face loop, which stops at the first face that fails.
         On Error Resume Next
 
         If strDatLabel <> "" Then
@@ -118,6 +118,12 @@ Friend Class DlgMakeDatum
             Else
                 lDatId = oStp.oTol.AddDatum(strDatLabel, vFaceId)
             End If
+        End If
+        If Err.Number <> 0 Then
+            Err.Clear()
+            Cursor = System.Windows.Forms.Cursors.Default
+            MessageBox.Show("Could not create the datum", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End If
         If lstFace.Count > 1 Then
             For i = 1 To lstFace.Count - 1
