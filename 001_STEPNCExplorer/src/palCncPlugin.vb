@@ -34,6 +34,7 @@ Public Class PalCNCPlugin
         Call InitPlugin()
         oStp.oApt.SetCNCexportIsTracking(True)
         simblock = 0
+        If simtime IsNot Nothing Then simtime.Dispose()
         simtime = New Timer()
         DoTrack(False)
         ' we may now safely bump up font size
@@ -214,8 +215,7 @@ Public Class PalCNCPlugin
     End Sub
 
     Private Sub Sim_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSimulate.CheckedChanged
-        ' Offline always uses the fast rate, but DoTrack sets the interval from the checkbox
-        ' alone, so the offline rate holds only until the next DoTrack call.
+        ' Offline always uses the fast rate.
         If IsConnected() Then
             simtime.Interval = IIf(cbSimulate.Checked, IntervalSim, IntervalTrack)
         Else
@@ -250,7 +250,11 @@ Public Class PalCNCPlugin
         Else
             btTrack.Text = "Start Tracking"
         End If
-        simtime.Interval = IIf(cbSimulate.Checked, IntervalSim, IntervalTrack)
+        If IsConnected() Then
+            simtime.Interval = IIf(cbSimulate.Checked, IntervalSim, IntervalTrack)
+        Else
+            simtime.Interval = IntervalOffline
+        End If
         simtime.Enabled = yn
     End Sub
 
