@@ -53,4 +53,16 @@ Public Class ExploreTests
                    Assert.False(m.ctlExplore.chkSim.Enabled)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub BackFromAWorkplanGoesToTheStepBeforeIt()
+        ' "spot drill B" (#10) given a toolpath, so that the selective's own steps are ones Back
+        ' could land on.
+        UI.OnSample("plate.stpnc", Sub(m)
+                                       Dim plans As TreeView = Tree(m, "treeWorkplans")
+                                       plans.SelectedNode = UI.AllNodes(plans).Single(Function(n) n.Name = "#8")
+                                       UI.Click(m.ctlExplore, "cmd_rev")
+                                       Assert.Equal("#6", plans.SelectedNode.Name)
+                                   End Sub, "20 | path | CUTTER_LOCATION_TRAJECTORY | 10 | spot B" & vbLf)
+    End Sub
 End Class

@@ -194,6 +194,8 @@ Public Class ExportCodeTests
                                         ' FM2 plans 5 flutes; the actual count starts from it
                                         Assert.Equal(5, CInt(rows(0).Cells("act_flutes").Value))
                                         rows(0).Cells("act_flutes").Value = 4
+                                        ' a cell left empty keeps that tool's count
+                                        rows(1).Cells("act_flutes").Value = DBNull.Value
                                         DirectCast(f.Controls.Find("OKButton", True)(0), Button).PerformClick()
                                     Else
                                         Dim d = DirectCast(f, DlgExportPlugin)
@@ -203,6 +205,7 @@ Public Class ExportCodeTests
                                     End If
                                 End Sub, Sub() Item(m, "Settings ...").PerformClick())
                    Assert.Equal(4L, m.ctlExplore.Data.oApt.GetCNCexportActualFlutes(tool))
+                   Assert.Equal(0L, m.ctlExplore.Data.oApt.GetCNCexportActualFlutes(m.ctlExplore.Data.oFind.GetToolAllNext(1)))
                    Item(m, "Quick Export").PerformClick()
                    Assert.Contains("ToolOpts=1", HoldsWorkingsteps(Path.Combine(dir, "tools.fanuc"), m))
                    Assert.Contains("ActualFlutes=4", File.ReadAllText(Path.Combine(dir, "tools.fanuc")))
@@ -244,6 +247,7 @@ Public Class ExportCodeTests
                    ' with a toolpath, the last being "Mill slot".
                    pal.btTrack.PerformClick()
                    Assert.Equal("Stop Tracking", pal.btTrack.Text)
+                   Assert.Equal(20, CType(UI.Member(pal, "simtime"), Windows.Forms.Timer).Interval)
                    Dim till = Date.Now.AddSeconds(5)
                    While m.ctlExplore.Data.oFind.GetExecutableName(m.ctlExplore.Data.FocusExec) <> "Mill slot" AndAlso Date.Now < till
                        Application.DoEvents()

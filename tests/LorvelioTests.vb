@@ -23,6 +23,10 @@ Public Class LorvelioTests
                    Assert.True(pal.Visible)
                    Assert.False(ConnectLorvelio.IsConnected())
                    Assert.Equal(UserSettings.QueryString(Section & " Offset B", "Name", "Offset B"), pal.rbOfsB.Text)
+                   ' Offline, tracking steps at the offline rate.
+                   pal.btTrack.PerformClick()
+                   Assert.Equal(20, CType(UI.Member(pal, "simtime"), Windows.Forms.Timer).Interval)
+                   pal.btTrack.PerformClick()
                    m.TestingToolStripMenuItem.PerformClick()
                    Assert.False(pal.Visible)
                End Sub)

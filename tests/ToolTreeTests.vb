@@ -86,6 +86,18 @@ Public Class ToolTreeTests
     End Sub
 
     <Fact>
+    Public Sub AddsAParameterToAToolWithVendorLines()
+        UI.OnSample("bracket.stpnc", Sub(m)
+                                         Dim tree = UI.ShowTab(m, "treeToolProp"), tv As TreeView = UI.Member(tree, "treeVals")
+                                         Dim tool = UI.NodeOf(tree, "#21")
+                                         Assert.Contains(tool.Nodes.Cast(Of TreeNode)(), Function(n) n.Text = "Vendor Name = Drills Inc.")
+                                         AddParameter(tree, tool, "PROP-RADIUS")
+                                         Assert.Equal("PROP-RADIUS", CStr(tv.SelectedNode.Tag))
+                                         Assert.Same(tool, tv.SelectedNode.Parent)
+                                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RefusedValuesShowTheMessageAndChangeNothing()
         UI.OnSample("plate.stpnc", Sub(m)
                                        Dim tree = UI.ShowTab(m, "treeToolProp"), find = m.ctlExplore.Data.oFind
@@ -134,6 +146,8 @@ Public Class ToolTreeTests
                                            UI.Member(dlg, "OKButton").PerformClick()
                                        Next
                                        Assert.Equal({21L, 21L}, {find.GetWorkingstepTool(4), find.GetWorkingstepTool(6)})
+                                       ' The focus follows the tool the workingsteps now use.
+                                       Assert.Equal(21L, m.ctlExplore.Data.FocusTool)
 
                                        ' Assembly length: the tool's ISO 13399 assembly gives the recommended length, and Modify applies the one typed.
                                        UI.Answering(Sub(f)

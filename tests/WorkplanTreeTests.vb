@@ -197,6 +197,13 @@ Public Class WorkplanTreeTests
                    Dim msgs = UI.Said(Sub(d) Press(d, "OK"), Sub() none.OK_Button.PerformClick())
                    Assert.Contains("Unknown NC Function type - could not create", msgs.Single())
                    Assert.Equal(before, Kids(3).Count)
+                   ' With no frame definition yet, the compensation dialog opens with an empty
+                   ' reference list.
+                   SelectNode(t, 4)
+                   Item(t, "tb_new_compws").PerformClick()
+                   Dim noFrame = Shown(Of DlgMakeCompWS)()
+                   Assert.Equal(0, CType(UI.Member(noFrame, "cbRef"), ComboBox).Items.Count)
+                   noFrame.Close()
                    ' Insert Frame Definition after "Face plate" (#4) from three picked faces, then a
                    ' compensation workingstep in the setup "Side 1" (#3) that refers to it.
                    SelectNode(t, 4)
@@ -252,6 +259,11 @@ Public Class WorkplanTreeTests
                    ' Drag the probing step (#11) on to "Side 1" (#3): it goes first in it.
                    Assert.Equal(DragDropEffects.Move, Drop(t, 11, 3))
                    Assert.Equal({11L, 4L, 6L}, Kids(3))
+                   Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
+                   ' Nor into its own subtree: "Side 1" dropped on its step "Face plate" stays.
+                   Drop(t, 3, 4)
+                   Assert.Equal({11L, 4L, 6L}, Kids(3))
+                   Assert.Equal(Steps(2), NodeIds(t.FindNodeForID(2)))
                    Assert.Equal(Kids(3), NodeIds(t.FindNodeForID(3)))
                    ' Enable/Disable: untick "Slot" (#6) as a click on its box does, then tick it.
                    Item(t, "tb_enable").PerformClick()
@@ -357,6 +369,10 @@ Public Class WorkplanTreeTests
                                  Press(d, "OK")
                              End Sub, Sub() MenuClick(t, 3, "pop_workpieceprops"))
                    Assert.Equal("Brass", f.GetMaterialName(f.GetExecutableWorkpieceAsIs(3)))
+                   ' OK with nothing edited leaves the design unchanged.
+                   Data().Save()
+                   UI.Answering(Sub(d) Press(d, "OK"), Sub() MenuClick(t, 3, "pop_machparams"))
+                   Assert.False(Data().HasChanges())
                    UI.Answering(Sub(d)
                                  UI.Type(d, "txtFeed", "250")
                                  Press(d, "OK")
@@ -383,6 +399,11 @@ Public Class WorkplanTreeTests
                    ' Create Initial Shape of "Side 1": a block of its own.
                    MenuClick(t, 3, "pop_raw_create")
                    Dim raw = Shown(Of DlgCreateRawpiece)()
+                   Dim asis = f.GetExecutableWorkpieceAsIs(3)
+                   raw.XPadMax.Text = "seven"
+                   Assert.Equal({"Invalid Value"}, UI.Said(Sub(d) Press(d, "OK"), Sub() raw.OK_Button.PerformClick()))
+                   Assert.True(raw.Visible)
+                   Assert.Equal(asis, f.GetExecutableWorkpieceAsIs(3))
                    raw.XPadMax.Text = "7"
                    raw.OK_Button.PerformClick()
                    Dim b(5) As Double
