@@ -169,46 +169,47 @@ Partial Public Class CtlExecTree
                 If oStp.oFind.IsWorkplanWithSetup(nElemId) Then
                     ' The icon follows IsExpanded, so it must be refreshed after a node expands or
                     ' collapses.
-                    nImage = IIf(n.IsExpanded, 54S, 53S)
+                    nImage = IIf(n.IsExpanded, Icons.IDX_SETUP_OPEN, Icons.IDX_SETUP_CLOSED)
                     ' Switching the Tag means a workplan that later loses or gains a setup is
                     ' handled by the other branch on the next refresh.
                     n.Tag = "WORKPLAN_WITH_SETUP"
                 Else
-                    nImage = IIf(n.IsExpanded, 2S, 1S)
+                    nImage = IIf(n.IsExpanded, Icons.IDX_FOLDER_OPEN, Icons.IDX_FOLDER_CLOSED)
                 End If
                 n.ImageIndex = nImage
                 n.SelectedImageIndex = nImage
             Case "WORKPLAN_WITH_SETUP"
                 Dim nImage As Integer
                 If Not oStp.oFind.IsWorkplanWithSetup(nElemId) Then
-                    nImage = IIf(n.IsExpanded, 2S, 1S)
+                    nImage = IIf(n.IsExpanded, Icons.IDX_FOLDER_OPEN, Icons.IDX_FOLDER_CLOSED)
                     n.Tag = "WORKPLAN"
                 Else
-                    nImage = IIf(n.IsExpanded, 54S, 53S)
+                    nImage = IIf(n.IsExpanded, Icons.IDX_SETUP_OPEN, Icons.IDX_SETUP_CLOSED)
                 End If
                 n.ImageIndex = nImage
                 n.SelectedImageIndex = nImage
             Case "WORKINGSTEP"
-                ' Icon 14 is the default. Compensation steps pick 55 or 56 by whether compensation
-                ' is applied, and other steps whose text contains "drill" get 12.
-                Dim nImage As Integer = 14
+                ' The mill icon is the default. Compensation steps pick theirs by whether
+                ' compensation is applied, and other steps whose text contains "drill" get the
+                ' drill icon.
+                Dim nImage As Integer = Icons.IDX_WS_MILL
                 If (oStp.oFind.IsCompensationWorkingstep(nElemId)) Then
                     If (oStp.oTol.CompensationWorkingstepIsApplied(nElemId) <> 0) Then
-                        nImage = 55
+                        nImage = Icons.IDX_WS_COMPENSATE
                     Else
-                        nImage = 56
+                        nImage = Icons.IDX_WS_COMPENSATE_OFF
                     End If
                 ElseIf InStr(n.Text, "drill") Then
-                    nImage = 12
+                    nImage = Icons.IDX_WS_DRILL
                 End If
                 n.ImageIndex = nImage
                 n.SelectedImageIndex = nImage
             Case "PROBING"
-                n.ImageIndex = 11S
-                n.SelectedImageIndex = 11S
+                n.ImageIndex = Icons.IDX_PROBE
+                n.SelectedImageIndex = Icons.IDX_PROBE
             Case Else
-                n.ImageIndex = 10S
-                n.SelectedImageIndex = 10S
+                n.ImageIndex = Icons.IDX_NCFUNC
+                n.SelectedImageIndex = Icons.IDX_NCFUNC
         End Select
     End Sub
 
@@ -250,7 +251,7 @@ Partial Public Class CtlExecTree
         If String.IsNullOrEmpty(strName) Then
             strName = "Project"
         End If
-        Dim oNode As TreeNode = treeVals.Nodes.Add(strKey, strName, 7S, 7S)
+        Dim oNode As TreeNode = treeVals.Nodes.Add(strKey, strName, Icons.IDX_PROJECT, Icons.IDX_PROJECT)
         oNode.Tag = "PROJECT"
         Return oNode
     End Function
@@ -312,7 +313,7 @@ Partial Public Class CtlExecTree
         If (Not oParent Is Nothing) Then
             oNodes = oParent.Nodes
         End If
-        Dim oNode As TreeNode = oNodes.Add(strKey, strWords, 4S, 4S)
+        Dim oNode As TreeNode = oNodes.Add(strKey, strWords, Icons.IDX_SELECT_CLOSED, Icons.IDX_SELECT_CLOSED)
         oNode.Tag = "SELECTIVE"
 
         For i As Long = 0 To oStp.oFind.GetNestedExecutableCount(nId) - 1S
@@ -351,7 +352,7 @@ Partial Public Class CtlExecTree
             oNodes = oParent.Nodes
         End If
 
-        Dim oNode As TreeNode = oNodes.Add(strKey, strWords, 11S, 11S)
+        Dim oNode As TreeNode = oNodes.Add(strKey, strWords, Icons.IDX_PROBE, Icons.IDX_PROBE)
         oNode.Tag = "PROBING"
         ' A grade other than these three leaves the default colour and font. Probing nodes never
         ' go through RefreshNodeFont.
@@ -380,7 +381,7 @@ Partial Public Class CtlExecTree
         End If
         ' The text starts empty. RefreshNodeText fills it from the Tag, which is the executable
         ' type.
-        Dim oNode As TreeNode = oNodes.Add(strKey, "", 10S, 10S)
+        Dim oNode As TreeNode = oNodes.Add(strKey, "", Icons.IDX_NCFUNC, Icons.IDX_NCFUNC)
         oNode.Tag = oStp.oFind.GetExecutableType(nId)
         RefreshNodeText(oNode)
         RefreshNodeFont(oNode)

@@ -8,14 +8,14 @@ Partial Public Class CtlExecTree
         ' Workplan-type nodes switch to their closed icon. Other tags keep their image.
         Select Case CType(e.Node.Tag, String)
             Case "WORKPLAN"
-                e.Node.ImageIndex = 1
-                e.Node.SelectedImageIndex = 1
+                e.Node.ImageIndex = Icons.IDX_FOLDER_CLOSED
+                e.Node.SelectedImageIndex = Icons.IDX_FOLDER_CLOSED
             Case "WORKPLAN_WITH_SETUP"
-                e.Node.ImageIndex = 53
-                e.Node.SelectedImageIndex = 53
+                e.Node.ImageIndex = Icons.IDX_SETUP_CLOSED
+                e.Node.SelectedImageIndex = Icons.IDX_SETUP_CLOSED
             Case "SELECTIVE"
-                e.Node.ImageIndex = 4
-                e.Node.SelectedImageIndex = 4
+                e.Node.ImageIndex = Icons.IDX_SELECT_CLOSED
+                e.Node.SelectedImageIndex = Icons.IDX_SELECT_CLOSED
         End Select
     End Sub
 
@@ -23,14 +23,14 @@ Partial Public Class CtlExecTree
         ' Workplan-type nodes switch to their open icon before expanding.
         Select Case CType(e.Node.Tag, String)
             Case "WORKPLAN"
-                e.Node.ImageIndex = 2
-                e.Node.SelectedImageIndex = 2
+                e.Node.ImageIndex = Icons.IDX_FOLDER_OPEN
+                e.Node.SelectedImageIndex = Icons.IDX_FOLDER_OPEN
             Case "WORKPLAN_WITH_SETUP"
-                e.Node.ImageIndex = 54
-                e.Node.SelectedImageIndex = 54
+                e.Node.ImageIndex = Icons.IDX_SETUP_OPEN
+                e.Node.SelectedImageIndex = Icons.IDX_SETUP_OPEN
             Case "SELECTIVE"
-                e.Node.ImageIndex = 5
-                e.Node.SelectedImageIndex = 5
+                e.Node.ImageIndex = Icons.IDX_SELECT_OPEN
+                e.Node.SelectedImageIndex = Icons.IDX_SELECT_OPEN
         End Select
     End Sub
 

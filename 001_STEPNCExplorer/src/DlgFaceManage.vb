@@ -48,7 +48,7 @@ Friend Class DlgFaceManage
     End Sub
     Public Sub ManageDatum(ByVal nId As Long)
         If nId = 0 Then Exit Sub
-        pixCallout.Image = GetList.Images(51)
+        pixCallout.Image = GetList.Images(IDX_DATUM)
         lblCallout.Text = "Datum " & oCtl.Data.oTol.GetDatumLabel(nId)
         lstFace.LoadDatum(nId)
     End Sub
@@ -56,7 +56,7 @@ Friend Class DlgFaceManage
         ' Or evaluates both sides, so IsWorkingstep also runs for 0. Ids that are not workingsteps
         ' are ignored.
         If nId = 0 Or Not oCtl.Data.oFind.IsWorkingstep(nId) Then Exit Sub
-        pixCallout.Image = GetList.Images(14)
+        pixCallout.Image = GetList.Images(IDX_WS_MILL)
         lblCallout.Text = oCtl.Data.oFind.GetExecutableName(nId)
         lstFace.LoadWorkingstep(nId)
     End Sub

@@ -31,7 +31,7 @@ Friend Class DlgFaceManageComp
                 Exit Sub
             End If
 
-            Me.pixCallout.Image = Icons.GetList.Images(14)
+            Me.pixCallout.Image = Icons.GetList.Images(Icons.IDX_WS_MILL)
             Me.lblCallout.Text = oCtl.Data.oFind.GetExecutableName(nId)
 
             ' A zero result leaves nWSID at 0, so OK closes without saving anything.

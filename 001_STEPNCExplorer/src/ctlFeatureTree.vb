@@ -352,16 +352,16 @@ done:
     Private Sub treeWorkplans_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles treeVals.BeforeCollapse
         Select Case CStr(e.Node.Tag)
             Case "CATEGORY"
-                e.Node.ImageIndex = 1
-                e.Node.SelectedImageIndex = 1
+                e.Node.ImageIndex = Icons.IDX_FOLDER_CLOSED
+                e.Node.SelectedImageIndex = Icons.IDX_FOLDER_CLOSED
         End Select
     End Sub
 
     Private Sub treeWorkplans_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles treeVals.BeforeExpand
         Select Case CStr(e.Node.Tag)
             Case "CATEGORY"
-                e.Node.ImageIndex = 2
-                e.Node.SelectedImageIndex = 2
+                e.Node.ImageIndex = Icons.IDX_FOLDER_OPEN
+                e.Node.SelectedImageIndex = Icons.IDX_FOLDER_OPEN
         End Select
     End Sub
 
