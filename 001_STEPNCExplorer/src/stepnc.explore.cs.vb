@@ -428,7 +428,7 @@ Partial Public Class CtlSTEPNCExplore
     ''' either way.
     ''' </summary>
     Public Sub OpenStpFile(ByVal strFile As String)
-        Dim viewmd5 As Double
+        Dim viewt As Double
         Dim viewwp As Long, viewexec As Long, viewseq As Long
         Try
             DoMoveSim(False)
@@ -473,10 +473,10 @@ Partial Public Class CtlSTEPNCExplore
 
             ' A nonzero result means the file carried a saved position, which is shown in the tree
             ' and applied to the view.
-            If oStp.oFind.Opened238Strl(viewwp, viewseq, viewexec, viewmd5) <> 0 Then
+            If oStp.oFind.Opened238Strl(viewwp, viewseq, viewexec, viewt) <> 0 Then
                 DoStatus("Restoring Saved STRL")
                 treeWorkplans.ShowNodeForID(viewseq)
-                ctlView.SetT(viewmd5)
+                ctlView.SetT(viewt)
             End If
             If oStp.oApt.URLHas Then
                 Dim url As String
@@ -496,12 +496,12 @@ Partial Public Class CtlSTEPNCExplore
     End Sub
 
     Private Sub STRLRestore()
-        Dim viewmd5 As Double
+        Dim viewt As Double
         Dim viewwp As Long, viewexec As Long, viewseq As Long
 
-        If oStp.oApt.STRLRestore(viewwp, viewseq, viewexec, viewmd5) <> 0 Then
+        If oStp.oApt.STRLRestore(viewwp, viewseq, viewexec, viewt) <> 0 Then
             treeWorkplans.ShowNodeForID(viewseq)
-            ctlView.SetT(viewmd5)
+            ctlView.SetT(viewt)
         End If
         ' The navigation text is set even when no saved position was found.
         Main.nav_text.Text = oStp.oApt.URLGet

@@ -469,9 +469,9 @@ Public Class AptStepMaker
         Cur.View = {CDbl(view_as), CDbl(view_f), CDbl(view_ag), view_t}
     End Sub
 
-    Public Function STRLRestore(ByRef viewwp As Long, ByRef viewseq As Long, ByRef viewexec As Long, ByRef viewmd5 As Double) As Integer
+    Public Function STRLRestore(ByRef viewwp As Long, ByRef viewseq As Long, ByRef viewexec As Long, ByRef viewt As Double) As Integer
         If Cur.View Is Nothing Then Return 0
-        viewwp = CLng(Cur.View(0)) : viewseq = CLng(Cur.View(1)) : viewexec = CLng(Cur.View(2)) : viewmd5 = Cur.View(3)
+        viewwp = CLng(Cur.View(0)) : viewseq = CLng(Cur.View(1)) : viewexec = CLng(Cur.View(2)) : viewt = Cur.View(3)
         Return 1
     End Function
 

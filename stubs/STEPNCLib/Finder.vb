@@ -1035,9 +1035,9 @@ Public Class Finder
         If Not (Designs.Contains(Cur) AndAlso SamePath(Cur.FileName, strFileName)) Then OpenDesign(strFileName)
     End Sub
 
-    Public Function Opened238Strl(ByRef viewwp As Long, ByRef viewseq As Long, ByRef viewexec As Long, ByRef viewmd5 As Double) As Integer
+    Public Function Opened238Strl(ByRef viewwp As Long, ByRef viewseq As Long, ByRef viewexec As Long, ByRef viewt As Double) As Integer
         Dim a = Nums(Proj(), "SavedView")
-        viewwp = CLng(a(0)) : viewseq = CLng(a(1)) : viewexec = CLng(a(2)) : viewmd5 = a(3)
+        viewwp = CLng(a(0)) : viewseq = CLng(a(1)) : viewexec = CLng(a(2)) : viewt = a(3)
         Return If(Has(Proj(), "SavedView"), 1, 0)
     End Function
 

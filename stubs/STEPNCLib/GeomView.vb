@@ -425,7 +425,7 @@ Public Class GeomView
     Public Sub SetMachineMode(ByVal p1 As String)
     End Sub
 
-    Public Sub SetT(ByVal viewmd5 As Double)
+    Public Sub SetT(ByVal viewt As Double)
     End Sub
 
     Public Sub SetToolLength(ByVal tool_id As Long, ByVal dLenPrevious As Double)
