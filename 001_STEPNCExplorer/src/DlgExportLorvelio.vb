@@ -22,7 +22,7 @@ Friend Class DlgExportLorvelio
         ' it is added.
         opts.GetReg()
         ' have to resize stuff
-        Dim newFont = CType(New System.Drawing.Font(Font.FontFamily, CInt(Font.Size * 1.5)), System.Drawing.Font)
+        Dim newFont = New System.Drawing.Font(Font.FontFamily, CInt(Font.Size * 1.5))
         alltabs.Font = newFont
         OKButton.Font = newFont
         btnCancel.Font = newFont

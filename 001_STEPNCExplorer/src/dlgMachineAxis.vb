@@ -78,7 +78,7 @@ Friend Class DlgMachineAxis
         Try
             oCtl.ViewCtl.GetWorkpieceOffset(x1, y1, z1, wpinc)
             ' The step is a twentieth of the reported increment, so a wpinc of 10 gives 0.5.
-            inc = CDbl(wpinc / 20)
+            inc = wpinc / 20
             posx = addspinner("Ofs X", x1, inc, 2)
             posy = addspinner("Ofs Y", y1, inc, 3)
             posz = addspinner("Ofs Z", z1, inc, 4)
@@ -107,7 +107,7 @@ Friend Class DlgMachineAxis
             axval = oCtl.ViewCtl.GetAxisValue(i)
             ' A range of -100 to 300 gives steps of 20. Abs keeps the step positive, since a
             ' negative Increment throws.
-            inc = Math.Abs(CDbl(axmax - axmin) / CDbl(20))
+            inc = Math.Abs((axmax - axmin) / 20)
             Dim s As NumericUpDown = addspinner(oCtl.ViewCtl.GetAxisName(i), axval, inc, CInt(6 + i))
             ' Tag holds the axis index that AxisValueChanged passes to the viewer.
             s.Tag = i

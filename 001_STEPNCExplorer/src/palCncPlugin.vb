@@ -76,7 +76,6 @@ Public Class PalCNCPlugin
     End Sub
 
     Private Sub DlgVisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        Dim unused = Me.Visible
         Call PaletteVisibleChanged()
     End Sub
 
