@@ -3,7 +3,7 @@
 ''' the reminder, custom tools and the CNC plug-in palette; then the rules the export rests on.
 ''' </summary>
 Public Class ExportCodeTests
-    Private Shared ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "issue10-export")
+    Private Shared ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "export-code")
 
     ''' <summary>
     ''' Forgets the saved export and plug-in settings (the machine URL too), so each test starts from the defaults.
