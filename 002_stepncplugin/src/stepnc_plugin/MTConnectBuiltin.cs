@@ -63,34 +63,34 @@ namespace stepnc_plugin
                 // The prefix is rebuilt on each load from the root namespace, so the XPath queries
                 // match whatever namespace the feed declares.
                 nsmgr = new XmlNamespaceManager(f_mtdoc.NameTable);
-                nsmgr.AddNamespace("foo", documentElement.NamespaceURI);
+                nsmgr.AddNamespace("mt", documentElement.NamespaceURI);
                 // The machine name is read once per connection; later polls skip DeviceStream.
                 if (f_machinename == null)
                 {
-                    var reportNode = documentElement.SelectSingleNode("//foo:DeviceStream", nsmgr);
+                    var reportNode = documentElement.SelectSingleNode("//mt:DeviceStream", nsmgr);
                     f_machinename = reportNode.Attributes.GetNamedItem("name").InnerText;
                 }
-                var xmlNode = documentElement.SelectSingleNode("//foo:PathPosition", nsmgr);
+                var xmlNode = documentElement.SelectSingleNode("//mt:PathPosition", nsmgr);
                 var innerText = xmlNode.InnerText;
                 // Expects space-separated coordinates, as "10.5 -3 20" giving x 10.5, y -3, z 20;
                 // fewer than three parts throws and zeroes all three.
-                var array = innerText.Split(' ');
+                var coords = innerText.Split(' ');
                 try
                 {
-                    x = Convert.ToDouble(array[0], CultureInfo.InvariantCulture);
-                    y = Convert.ToDouble(array[1], CultureInfo.InvariantCulture);
-                    z = Convert.ToDouble(array[2], CultureInfo.InvariantCulture);
+                    x = Convert.ToDouble(coords[0], CultureInfo.InvariantCulture);
+                    y = Convert.ToDouble(coords[1], CultureInfo.InvariantCulture);
+                    z = Convert.ToDouble(coords[2], CultureInfo.InvariantCulture);
                 }
                 catch (Exception)
                 {
                     x = y = z = 0.0;
                 }
-                xmlNode = documentElement.SelectSingleNode("//foo:Line", nsmgr);
-                var innerText2 = xmlNode.InnerText;
+                xmlNode = documentElement.SelectSingleNode("//mt:Line", nsmgr);
+                var lineText = xmlNode.InnerText;
                 try
                 {
                     // Strips leading spaces and N characters, so "N120" gives 120.
-                    block = Convert.ToInt64(innerText2.TrimStart(new[] { ' ', 'N' }));
+                    block = Convert.ToInt64(lineText.TrimStart(new[] { ' ', 'N' }));
                 }
                 catch (Exception)
                 {
@@ -133,7 +133,7 @@ namespace stepnc_plugin
             {
                 // Selects the path feedrate item by its dataItemId; a feed using other ids yields
                 // 0.
-                var xmlNode = f_mtdoc.DocumentElement.SelectSingleNode("//foo:PathFeedrate[@dataItemId='p1_Fcmd']",
+                var xmlNode = f_mtdoc.DocumentElement.SelectSingleNode("//mt:PathFeedrate[@dataItemId='p1_Fcmd']",
                     nsmgr);
                 var innerText = xmlNode.InnerText;
                 return double.Parse(innerText, CultureInfo.InvariantCulture);
@@ -148,7 +148,7 @@ namespace stepnc_plugin
         {
             try
             {
-                var xmlNode = f_mtdoc.DocumentElement.SelectSingleNode("//foo:PathFeedrate[@dataItemId='p1_Fact']",
+                var xmlNode = f_mtdoc.DocumentElement.SelectSingleNode("//mt:PathFeedrate[@dataItemId='p1_Fact']",
                     nsmgr);
                 var innerText = xmlNode.InnerText;
                 return double.Parse(innerText, CultureInfo.InvariantCulture);
@@ -166,7 +166,7 @@ namespace stepnc_plugin
         {
             try
             {
-                var xmlNode = f_mtdoc.DocumentElement.SelectSingleNode("//foo:Block", nsmgr);
+                var xmlNode = f_mtdoc.DocumentElement.SelectSingleNode("//mt:Block", nsmgr);
                 return xmlNode.InnerText;
             }
             catch (Exception)
@@ -179,7 +179,7 @@ namespace stepnc_plugin
         {
             try
             {
-                var xmlNode = f_mtdoc.DocumentElement.SelectSingleNode("//foo:Program", nsmgr);
+                var xmlNode = f_mtdoc.DocumentElement.SelectSingleNode("//mt:Program", nsmgr);
                 return xmlNode.InnerText;
             }
             catch (Exception)
