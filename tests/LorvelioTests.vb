@@ -15,6 +15,20 @@ Public Class LorvelioTests
         Return CType(dlg.Controls.Find(name, True).Single(), T)
     End Function
 
+    ''' <summary>Picks a folder in Mono's folder browser, down from its file system root, and presses OK.</summary>
+    Private Shared Sub PickFolder(ByVal dlg As Form, ByVal folder As String)
+        Dim tv = UI.AllControls(dlg).OfType(Of TreeView)().Single()
+        Dim node = tv.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "My Computer")
+        node.Expand()
+        node = node.Nodes(0)
+        For Each part In folder.Split({"/"c}, StringSplitOptions.RemoveEmptyEntries)
+            node.Expand()
+            node = node.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = part)
+        Next
+        tv.SelectedNode = node
+        UI.AllControls(dlg).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+    End Sub
+
     <Fact>
     Public Sub ViewMenuTogglesPaletteNotConnected()
         UI.Run(Sub()
@@ -38,12 +52,24 @@ Public Class LorvelioTests
                    Dim m = UI.MainForm()
                    Dim pal = OpenPalette(m)
                    Dim blknums = Not UserSettings.QueryBoolean(Section, "Use Block Numbers")
+                   Dim dir = Path.Combine(Path.GetTempPath(), "lorvelio-dir"), picked = Path.Combine(dir, "programs"), txtDir = ""
+                   Directory.CreateDirectory(picked)
+                   UserSettings.SaveString(Section, "Program Directory", dir)
                    UI.Answering(Sub(dlg)
+                                    If Not TypeOf dlg Is DlgExportLorvelio Then
+                                        PickFolder(dlg, picked)
+                                        Return
+                                    End If
                                     Find(Of ComboBox)(dlg, "pickComments").SelectedIndex = 4
                                     Find(Of CheckBox)(dlg, "chkBlknums").Checked = blknums
+                                    ' The browsed directory shows in its box.
+                                    Find(Of Button)(dlg, "bnDirPick").PerformClick()
+                                    txtDir = Find(Of TextBox)(dlg, "txtDir").Text
                                     dlg.ValidateChildren()
                                     Find(Of Button)(dlg, "OKButton").PerformClick()
                                 End Sub, Sub() pal.bnConfig.PerformClick())
+                   Assert.Equal(picked, txtDir)
+                   Assert.Equal(picked, UserSettings.QueryString(Section, "Program Directory"))
                    Assert.Equal(CInt(CNCExport.CodeComment.EachPoint), UserSettings.QueryDword(Section, "Comments"))
                    Assert.Equal(blknums, UserSettings.QueryBoolean(Section, "Use Block Numbers"))
                    Dim shown As Object() = Nothing

@@ -193,6 +193,8 @@ Friend Class DlgExportLorvelio
         ' value.
         If Not String.IsNullOrEmpty(dlgDirBrowse.SelectedPath) Then
             opts.ProgDir = dlgDirBrowse.SelectedPath
+            ' ExportConfig raises no change event, so the bound box is read again to show it.
+            txtDir.DataBindings("Text").ReadValue()
         End If
     End Sub
 
