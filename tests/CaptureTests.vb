@@ -84,6 +84,21 @@ Public Class CaptureTests
                    Assert.Equal("Error Opening Movie File", Shown)
                    Assert.False(m.cap_go.Visible)
                    Assert.False(m.cap_stop.Visible)
+
+                   ' Cancelled movie options leave the file free: a capture to it goes on.
+                   Dim path = NewPath("again"), again = Answer(path, "10")
+                   UI.Answering(Sub(f)
+                                    If TypeOf f Is DlgAviOpts Then UI.Click(f, "Cancel_Button") Else again(f)
+                                End Sub, Sub() UI.Click(m, "cap_dolive"))
+                   Assert.False(m.cap_go.Visible)
+                   ' The save dialog asks to replace the file the cancelled capture made.
+                   UI.Answering(Sub(f)
+                                    If f.GetType().Name = "MessageBoxForm" AndAlso f.Text <> "Error Opening Movie File" Then UI.Choosing("OK")(f) Else again(f)
+                                End Sub, Sub() UI.Click(m, "cap_dolive"))
+                   Assert.Null(Shown)
+                   Assert.True(m.cap_go.Visible)
+                   UI.Click(m, "cap_stop")
+                   Assert.Equal(0, New Avi(path).Frames)
                End Sub)
     End Sub
 

@@ -165,6 +165,8 @@ Module ScreenCap
         Dim opts As New DlgAviOpts(Main.ctlExplore.Data, FPS)
 
         If opts.ShowDialog(Main.FindForm) <> DialogResult.OK Then
+            opts.Dispose()
+            CapClose()
             Return False
         End If
         FPS = opts.Framerate()
